@@ -226,7 +226,7 @@ Public Class Frm_Menu
             Me.Close()
 
         ElseIf listView1.FocusedItem.Tag.ToString = "3" Then
-            Dim frm3 As New Frm_UrunKabul_AnaEkran
+            Dim frm3 As New Frm_UrunKabul_filtre
             frm3.Show()
             Me.Close()
             ' toplama kontrolü
