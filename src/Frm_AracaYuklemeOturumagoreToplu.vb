@@ -525,6 +525,7 @@ Public Class Frm_AracaYuklemeOturumagoreToplu
             Frm_AracaYukleme_Kont_Toplu.gelenPlaka = comboArac.Text
             Frm_AracaYukleme_Kont_Toplu.gelenSoforKod = comboBoxSofor.Text
             Frm_AracaYukleme_Kont_Toplu.gelenYuklemeEmirNo = YuklemeEmirno.ToString
+            Frm_AracaYukleme_Kont_Toplu.gelenaracyuklemeoturum = Me
             Dim frm As New Frm_AracaYukleme_Kont_Toplu
             frm.ShowDialog()
         Catch

@@ -24,7 +24,6 @@ Public Class Frm_AracaYukleme_KontYeni
         Public Shared gelen_tur As String
         Public Shared gelen_fislogref As String
         Public Shared gelenYuklemeNo As String
-        Public Shared gelenYuklemeEmirNo As String
         Public Shared gelenPlaka As String
         Public Shared gelenSoforKod As String
 
@@ -161,7 +160,7 @@ Public Class Frm_AracaYukleme_KontYeni
             End Try
             Try
                 Frm_Menu.depo_webservis.OturumAc()
-                If Frm_Menu.depo_webservis.pda_yukleme_bilgi_al(tablom, gelen_tur, gelen_fislogref, Frm_Menu.TerminalAdi, Frm_Menu.KullaniciAdi, Frm_Menu.FirmaNo, Frm_Menu.DonemNo, gelenPlaka, gelenYuklemeEmirNo, gelenSoforKod, Frm_Menu.Logo) Then
+                If Frm_Menu.depo_webservis.pda_yukleme_bilgi_al(tablom, gelen_tur, gelen_fislogref, Frm_Menu.TerminalAdi, Frm_Menu.KullaniciAdi, Frm_Menu.FirmaNo, Frm_Menu.DonemNo, gelenPlaka, gelenYuklemeNo, gelenSoforKod, Frm_Menu.Logo) Then
                     Dim komutSil As New SqlCeCommand
                     komutSil.Connection = Frm_Menu.baglantim
                     ' The header table keys the type on FISTUR, while the detail table uses TUR.
@@ -516,7 +515,7 @@ Public Class Frm_AracaYukleme_KontYeni
                 sorgu = sorgu & " AND DURUM=0"
 
             End If
-            sorgu += "ORDER BY ID"
+            sorgu += " ORDER BY ID"
             Dim myAdapter As New SqlCeDataAdapter(sorgu, Frm_Menu.baglantim)
             myAdapter.SelectCommand.Parameters.Add("@FISLOGREF", SqlDbType.NVarChar).Value = gelen_fislogref & ""
             Dim tablo As New DataTable

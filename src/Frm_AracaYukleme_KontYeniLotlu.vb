@@ -14,7 +14,6 @@ Public Class Frm_AracaYukleme_KontYeniLotlu
     Public Shared gelen_tur As String
     Public Shared gelen_fislogref As String
     Public Shared gelenYuklemeNo As String
-    Public Shared gelenYuklemeEmirNo As String
     Public Shared gelenPlaka As String
     Public Shared gelenSoforKod As String
     Public Shared gelenaracyuklemeoturumlotlu As Frm_AracaYuklemeOturumagoreLotlu
@@ -196,7 +195,7 @@ Public Class Frm_AracaYukleme_KontYeniLotlu
             ' the loading can be resumed.
             Try
                 Frm_Menu.depo_webservis.OturumAc()
-                If Frm_Menu.depo_webservis.pda_yukleme_bilgi_al(toplama_tablo, gelen_tur, gelen_fislogref, Frm_Menu.TerminalAdi, Frm_Menu.KullaniciAdi, Frm_Menu.FirmaNo, Frm_Menu.DonemNo, gelenPlaka, gelenYuklemeEmirNo, gelenSoforKod, Frm_Menu.Logo) Then
+                If Frm_Menu.depo_webservis.pda_yukleme_bilgi_al(toplama_tablo, gelen_tur, gelen_fislogref, Frm_Menu.TerminalAdi, Frm_Menu.KullaniciAdi, Frm_Menu.FirmaNo, Frm_Menu.DonemNo, gelenPlaka, gelenYuklemeNo, gelenSoforKod, Frm_Menu.Logo) Then
                     Dim comm As New SqlServerCe.SqlCeCommand()
                     comm.Connection = Frm_Menu.baglantim
                     comm.CommandText = "DELETE FROM TBL_YUKLEME WHERE FISLOGREF LIKE @FISLOGREF AND FISTUR LIKE @TUR  "
@@ -722,6 +721,7 @@ Public Class Frm_AracaYukleme_KontYeniLotlu
                 miktar = Convert.ToDecimal(tablo.Rows(0).Item(2).ToString)
             Catch
             End Try
+            Asilmiktar = miktar
             Dim carpan As Decimal
             Try
                 carpan = Convert.ToDecimal(tablo.Rows(0).Item(3).ToString)
@@ -883,6 +883,7 @@ Public Class Frm_AracaYukleme_KontYeniLotlu
                     miktar = Convert.ToDecimal(tablo.Rows(0).Item(2).ToString)
                 Catch
                 End Try
+                Asilmiktar = miktar
                 ' The amount offered is the smaller of what the line still needs and what the lot
                 ' holds.
                 If miktar > lotmiktari Then

@@ -430,7 +430,7 @@ Public Class Frm_AracaYukleme_KontYeniOnline
         If checkBoxToplnmamislar.Checked = True Then
             sorgu += " AND DURUM=0"
         End If
-        sorgu += "ORDER BY ID"
+        sorgu += " ORDER BY ID"
         Dim contactsDa As New SqlCeDataAdapter(sorgu, Frm_Menu.baglantim)
         contactsDa.SelectCommand.Parameters.Add("@P1", SqlDbType.NVarChar).Value = gelen_fislogref
         Dim contactsDs As New DataTable

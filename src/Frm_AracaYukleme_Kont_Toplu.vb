@@ -11,7 +11,7 @@ Public Class Frm_AracaYukleme_Kont_Toplu
     Public Shared gelenYuklemeEmirNo As String
     Public Shared gelenPlaka As String
     Public Shared gelenSoforKod As String
-    Public Shared gelenaracyuklemeoturum As Frm_AracaYuklemeOturumagore
+    Public Shared gelenaracyuklemeoturum As Frm_AracaYuklemeOturumagoreToplu
     ''' <summary>
     ''' Number of lines returned by the service on the last successful fetch.
     ''' </summary>
@@ -125,8 +125,24 @@ Public Class Frm_AracaYukleme_Kont_Toplu
 
         '****************************
         Try
-            ' A failure only shows a message. The menu handler returns normally either way.
+            ' A failure only shows a message. On success the local lines are deleted, the list
+            ' form is refreshed and this form closes.
             Frm_Menu.depo_webservis.OturumAc()
+            If Frm_Menu.depo_webservis.pda_yukleme_bilgi_al(DETAY_TABLO, "1", "T" + gelenYuklemeEmirNo, Frm_Menu.TerminalAdi, Frm_Menu.KullaniciAdi, Frm_Menu.FirmaNo, Frm_Menu.DonemNo, gelenPlaka, gelenYuklemeEmirNo, gelenSoforKod, Frm_Menu.Logo) Then
+                Dim sil As New SqlCeCommand
+                sil.Connection = Frm_Menu.baglantim
+                sil.CommandText = "DELETE FROM TBL_YUKLEMEDETAY WHERE FISLOGREF LIKE @FIS AND TUR LIKE'1'  "
+                sil.Parameters.Add("@FIS", SqlDbType.NVarChar).Value = "T" + gelenYuklemeEmirNo
+                Try
+                    sil.ExecuteNonQuery()
+                Finally
+                    sil.Dispose()
+                    gelenaracyuklemeoturum.yenile()
+                    Me.Close()
+                End Try
+            Else
+                MessageBox.Show("Dikkat Merkeze Aktarımda Hata!!!")
+            End If
         Catch
             MessageBox.Show("Merkez İle Bağlantı Kurulamadı!", "Dikkat!")
         End Try

@@ -236,7 +236,7 @@ Public Class Frm_Bilgi_Al
 
                 Next
 
-                listBox1.Items.Add((urun_Table.Rows.Count - 1).ToString() & " Adet " & kategori_Table.Rows(kategori_sayisi)(0).ToString() & " Grubu Malzeme Veritabanına Aktarıldı.")
+                listBox1.Items.Add(urun_Table.Rows.Count.ToString() & " Adet " & kategori_Table.Rows(kategori_sayisi)(0).ToString() & " Grubu Malzeme Veritabanına Aktarıldı.")
             Catch ex As Exception
                 MessageBox.Show("Hata Oluştu : " & ex.Message)
             End Try
@@ -383,7 +383,7 @@ Public Class Frm_Bilgi_Al
 
             ' Any failure in this pass ends it and shows a message. The completion lines below
             ' are still added.
-            listBox1.Items.Add((urun_Table.Rows.Count - 1).ToString() & " Adet Katagoriye Ayrılmamış Malzeme Veritabanına Aktarıldı.")
+            listBox1.Items.Add(urun_Table.Rows.Count.ToString() & " Adet Katagoriye Ayrılmamış Malzeme Veritabanına Aktarıldı.")
         Catch ex As Exception
             MessageBox.Show("Hata Oluştu : " & ex.Message)
         End Try

@@ -68,6 +68,24 @@ Public Class Frm_Menu
         Dim item4 As New ListViewItem
         Dim item5 As New ListViewItem
         Dim item6 As New ListViewItem
+        Dim item7 As New ListViewItem
+        Dim item8 As New ListViewItem
+        Dim item9 As New ListViewItem
+        Dim item10 As New ListViewItem
+        Dim item11 As New ListViewItem
+        Dim item12 As New ListViewItem
+        Dim item13 As New ListViewItem
+        Dim item14 As New ListViewItem
+        Dim item15 As New ListViewItem
+        Dim item16 As New ListViewItem
+        Dim item17 As New ListViewItem
+        Dim item18 As New ListViewItem
+        Dim item19 As New ListViewItem
+        Dim item20 As New ListViewItem
+        Dim item21 As New ListViewItem
+        Dim item22 As New ListViewItem
+        Dim item23 As New ListViewItem
+        Dim item24 As New ListViewItem
 
 
         ' Tag values must match the strings tested in Menusec. ImageIndex must stay within the 23
@@ -100,6 +118,78 @@ Public Class Frm_Menu
         item6.Tag = "18"
         item6.Text = "Mal Kabul Online"
 
+        item7.ImageIndex = 2
+        item7.Tag = "2"
+        item7.Text = "Sayım İçin Seçim Yapınız"
+
+        item8.ImageIndex = 3
+        item8.Tag = "3"
+        item8.Text = "Mal Kabul Fişleri"
+
+        item9.ImageIndex = 4
+        item9.Tag = "4"
+        item9.Text = "Ürün Toplama Ve Kontrol"
+
+        item10.ImageIndex = 8
+        item10.Tag = "8"
+        item10.Text = "Onaylama"
+
+        item11.ImageIndex = 10
+        item11.Tag = "10"
+        item11.Text = "Ürün Borç Fişleri"
+
+        item12.ImageIndex = 12
+        item12.Tag = "12"
+        item12.Text = "Sevkiyattan Dönen Fatura Bul"
+
+        item13.ImageIndex = 13
+        item13.Tag = "13"
+        item13.Text = "Araca Yükleme"
+
+        item14.ImageIndex = 14
+        item14.Tag = "14"
+        item14.Text = "Toplu Araca Yükleme"
+
+        item15.ImageIndex = 15
+        item15.Tag = "15"
+        item15.Text = "Araca Yükleme"
+
+        item16.ImageIndex = 16
+        item16.Tag = "16"
+        item16.Text = "Ürün Lotlama Ve Yerleştirme"
+
+        item17.ImageIndex = 17
+        item17.Tag = "17"
+        item17.Text = "Üretim İşlemleri"
+
+        item18.ImageIndex = 19
+        item18.Tag = "19"
+        item18.Text = "Faturalar"
+
+        item19.ImageIndex = 20
+        item19.Tag = "20"
+        item19.Text = "Üretim Lotlama Ve Yerleştirme"
+
+        item20.ImageIndex = 21
+        item20.Tag = "21"
+        item20.Text = "Araca Yükleme Lotlu"
+
+        item21.ImageIndex = 22
+        item21.Tag = "22"
+        item21.Text = "Paletli Sayımlar"
+
+        item22.ImageIndex = 0
+        item22.Tag = "23"
+        item22.Text = "Üretim Lotlama Siparişe Göre"
+
+        item23.ImageIndex = 1
+        item23.Tag = "24"
+        item23.Text = "Araca Yükleme Kontrolü"
+
+        item24.ImageIndex = 2
+        item24.Tag = "25"
+        item24.Text = "Toplama Fişleri"
+
         listView1.Items.Add(item1)
 
         listView1.Items.Add(item2)
@@ -111,6 +201,24 @@ Public Class Frm_Menu
         listView1.Items.Add(item5)
 
         listView1.Items.Add(item6)
+        listView1.Items.Add(item7)
+        listView1.Items.Add(item8)
+        listView1.Items.Add(item9)
+        listView1.Items.Add(item10)
+        listView1.Items.Add(item11)
+        listView1.Items.Add(item12)
+        listView1.Items.Add(item13)
+        listView1.Items.Add(item14)
+        listView1.Items.Add(item15)
+        listView1.Items.Add(item16)
+        listView1.Items.Add(item17)
+        listView1.Items.Add(item18)
+        listView1.Items.Add(item19)
+        listView1.Items.Add(item20)
+        listView1.Items.Add(item21)
+        listView1.Items.Add(item22)
+        listView1.Items.Add(item23)
+        listView1.Items.Add(item24)
 
 
         Try
@@ -329,6 +437,10 @@ Public Class Frm_Menu
             Dim frm24 As New Frm_YuklemeKontrolOturumagore
             frm24.Show()
             Me.Close()
+        ElseIf listView1.FocusedItem.Tag.ToString = "25" Then
+            Dim frm25 As New Frm_Toplama_Filtre
+            frm25.Show()
+            Me.Close()
         End If
 
 
@@ -338,10 +450,10 @@ Public Class Frm_Menu
 
         If MessageBox.Show("Yeni Versiyon Kontrolu Yapılacak Onaylıyormusunuz?", "Dikkat!..", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = DialogResult.Yes Then
             Dim sPath As String
-            ' CodeBase gives this assembly's path, so Guncelle.exe is expected in the program's
-            ' own folder. The app exits right after starting it, without waiting for it.
-            sPath = System.IO.Path.GetDirectoryName( _
-                  System.Reflection.Assembly.GetExecutingAssembly().GetName().CodeBase)
+            ' CodeBase gives this assembly's path as a file: URI (LocalPath makes it a path), so
+            ' Guncelle.exe is expected in the program's own folder. The app exits right after starting it, without waiting for it.
+            sPath = System.IO.Path.GetDirectoryName(New Uri( _
+                  System.Reflection.Assembly.GetExecutingAssembly().GetName().CodeBase).LocalPath)
             System.Diagnostics.Process.Start(sPath & _
                 "\Guncelle.exe", "")
             System.Windows.Forms.Application.Exit()
@@ -423,9 +535,8 @@ deneme11:
                 depo_webservis.OturumAc()
                 ' The warehouse list is fetched before TBL_AMBAR is emptied. If the service call
                 ' throws, the old rows stay and ta stays an empty table, so the insert loop below
-                ' does nothing. The lookup uses the current shared FirmaNo, not the firm number
-                ' just downloaded in Tb1.
-                ta = depo_webservis.pda_ambar_listesi_getiryenivers(FirmaNo)
+                ' does nothing. The lookup uses the firm number just downloaded in Tb1.
+                ta = depo_webservis.pda_ambar_listesi_getiryenivers(Tb1.Rows(0).Item(3).ToString)
                 komut3.Parameters.Clear()
                 komut3.CommandText = "DELETE FROM TBL_AMBAR "
                 komut3.Connection = baglantim

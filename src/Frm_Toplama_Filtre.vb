@@ -429,9 +429,9 @@ Public Class Frm_Toplama_Filtre
             End If
 
 
+            Frm_Toplama_KontYeni.gelentoplamaoturumagore = Me
             Dim frm As New Frm_Toplama_KontYeni()
-            frm.Show()
-            Me.Close()
+            frm.ShowDialog()
         End If
 
     End Sub
@@ -450,6 +450,15 @@ Public Class Frm_Toplama_Filtre
 
     End Sub
 
+
+    ''' <summary>
+    ''' Refills the list and totals; Frm_Toplama_KontYeni calls it when the slip is finished or
+    ''' cancelled.
+    ''' </summary>
+    Public Sub yenile()
+        yuklemeleri_listele(comboBolge.Text, False)
+        yuklemeleriListeleTopla(comboBolge.Text)
+    End Sub
 
     Private Sub buttonBul_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         yuklemeleri_listele(comboBolge.Text, True)

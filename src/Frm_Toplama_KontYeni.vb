@@ -28,7 +28,8 @@ Public Class Frm_Toplama_KontYeni
 
     ''' <summary>
     ''' The caller sets these shared fields before showing the form, because Load reads them.
-    ''' gelentoplamaoturumagore must be set before any path that calls yenile.
+    ''' gelentoplamaoturumagore (Frm_ToplamaOturumagoreYeni or Frm_Toplama_Filtre, both with a
+    ''' public yenile) must be set before any path that calls yenile.
     ''' </summary>
     Public Shared gelen_no As String
     Public Shared gelen_tarih As Date
@@ -39,7 +40,7 @@ Public Class Frm_Toplama_KontYeni
     Public Shared gelen_tur As String
     Public Shared gelen_fislogref As String
     Public Shared gelen_YuklemeEmirNo As String
-    Public Shared gelentoplamaoturumagore As Frm_ToplamaOturumagoreYeni
+    Public Shared gelentoplamaoturumagore As Object
     Dim brc As Intermec.DataCollection.BarcodeReader
     Dim yuklenecekkalemsayisi As Integer
 

@@ -752,6 +752,7 @@ Public Class Frm_Toplama_KontYeniLotlu
             Catch
 
             End Try
+            Asilmiktar = yuk
             Dim carpan As Decimal
             Try
                 carpan = Convert.ToDecimal(TBL_ID.Rows(0).Item(3).ToString)
@@ -1093,6 +1094,7 @@ Public Class Frm_Toplama_KontYeniLotlu
                 Catch
 
                 End Try
+                Asilmiktar = yuk
                 'Lot Miktarından fazla yüklenemez.
                 If yuk > Lotmiktari Then
                     ' The proposal is capped at the lot amount: 80 remaining with 70 in the lot

@@ -28,7 +28,6 @@ Public Class Frm_YuklemeKontrol_KontYeni
     Public Shared gelen_fislogref As String
 
     Public Shared gelenYuklemeNo As String
-    Public Shared gelenYuklemeEmirNo As String
     Public Shared gelenPlaka As String
     Public Shared gelenSoforKod As String
     Public Shared gelenaracyuklemeoturum As Frm_YuklemeKontrolOturumagore
@@ -171,7 +170,7 @@ Public Class Frm_YuklemeKontrol_KontYeni
         'terminal tablosunu merkeze aktar.
         Try
             depo_webservis.OturumAc()
-            If depo_webservis.pda_yuklemekontrol_bilgi_al(table, gelen_tur, gelen_fislogref, TerminalAdi, KullaniciAdi, FirmaNo, DonemNo, gelenPlaka, gelenYuklemeEmirNo, gelenSoforKod, logo) = True Then
+            If depo_webservis.pda_yuklemekontrol_bilgi_al(table, gelen_tur, gelen_fislogref, TerminalAdi, KullaniciAdi, FirmaNo, DonemNo, gelenPlaka, gelenYuklemeNo, gelenSoforKod, logo) = True Then
 
                 'terminaldeki verileri sil
                 Dim SILKOMUT As New SqlCeCommand
@@ -464,7 +463,7 @@ Public Class Frm_YuklemeKontrol_KontYeni
 
         ' With the filter on, only lines not yet checked (DURUM=0) are listed.
         If checkBoxToplnmamislar.Checked = True Then listeleKomut = listeleKomut + " AND DURUM=0"
-        listeleKomut = listeleKomut + "ORDER BY ID"
+        listeleKomut = listeleKomut + " ORDER BY ID"
 
         Dim adapter As SqlCeDataAdapter = New SqlCeDataAdapter(listeleKomut, baglantim)
         adapter.SelectCommand.Parameters.Add("@P1", SqlDbType.NVarChar).Value = gelen_fislogref

@@ -14,12 +14,17 @@ Friend NotInheritable Class Tarama
 
     Private Shared ReadOnly dinleyiciler As New List(Of Dinleyici)
     Private Shared izleyici As Thread
+    Private Shared dosya As String
+    Private Shared konum As Long
 
     Public Shared Sub Dinle(ByVal sahip As Object, ByVal teslim As Action(Of String))
         SyncLock dinleyiciler
             Birak(sahip)
             dinleyiciler.Add(New Dinleyici With {.Sahip = sahip, .Baglam = SynchronizationContext.Current, .Teslim = teslim})
             If izleyici Is Nothing Then
+                dosya = Environment.GetEnvironmentVariable("MOBILDEPO_TARAMA")
+                If String.IsNullOrEmpty(dosya) Then Return
+                konum = If(File.Exists(dosya), New FileInfo(dosya).Length, 0)
                 izleyici = New Thread(AddressOf Izle)
                 izleyici.IsBackground = True
                 izleyici.Start()
@@ -47,9 +52,6 @@ Friend NotInheritable Class Tarama
     End Sub
 
     Private Shared Sub Izle()
-        Dim dosya As String = Environment.GetEnvironmentVariable("MOBILDEPO_TARAMA")
-        If String.IsNullOrEmpty(dosya) Then Return
-        Dim konum As Long = If(File.Exists(dosya), New FileInfo(dosya).Length, 0)
         Dim kalan As String = ""
         Do
             Thread.Sleep(100)
@@ -57,9 +59,7 @@ Friend NotInheritable Class Tarama
             Using akis As New FileStream(dosya, FileMode.Open, FileAccess.Read, FileShare.ReadWrite Or FileShare.Delete)
                 If akis.Length < konum Then konum = 0
                 akis.Seek(konum, SeekOrigin.Begin)
-                Using okuyucu As New StreamReader(akis)
-                    kalan &= okuyucu.ReadToEnd()
-                End Using
+                kalan &= New StreamReader(akis).ReadToEnd()
                 konum = akis.Length
             End Using
             Dim son As Integer = kalan.LastIndexOf(ControlChars.Lf)
