@@ -79,6 +79,10 @@ Public Class Frm_UrunKabul
         ' Type "1" removes the return tab and type "2" removes the purchase tab. Any other value
         ' keeps both tabs and no type text is shown.
         If gelen_tur = "1" Then
+            ' Selected first, so the purchase tab stays the shown one when the return tab before it
+            ' is removed (Mono's TabControl does not show the page that moves into a removed
+            ' selected page's place, and SelectedIndex = 0 is then no change).
+            Me.tabControl1.SelectedIndex = 1
             Me.tabControl1.TabPages.RemoveAt(0)
             Me.tabControl1.SelectedIndex = 0
             textBox_bilgitur.Text = "1-Mal Alım"

@@ -48,15 +48,15 @@ Partial Public Class Servis
     ' 5 ADRES, 6 ILILCE, 7 ACIKLAMA, 8 BOLGE_KOD, 9 KG (net), 10 TUTAR, 11 BRUTKG, 12 HACIM,
     ' 13 CARIKOD, 14 YUKLEMEEMRI_NO, 15 SUBE, 16 SEVKADRES, 17 SIRANO, 18 BELGENO.
 
-    Private Const BelgeSecimi As String =
+    Private Const YuklemeBelgeSecimi As String =
         "SELECT b.FISLOGREF, b.FISNO, b.TARIH, b.FISTUR, b.CARIAD, b.ADRES, b.ILILCE, b.ACIKLAMA, b.BOLGE_KOD, " &
         "b.KG, b.TUTAR, b.BRUTKG, b.HACIM, b.CARIKOD, b.YUKLEMEEMRI_NO, b.SUBE, b.SEVKADRES, b.SIRANO, b.BELGENO FROM BELGE b "
 
     ' Documents of the firm/period (empty = any), of one loading order and one region (by code or
     ' name; empty = any), that meet kosul (a fixed SQL condition; @P5 is the flag sent with it).
-    Private Function BelgeListesi(firma As String, donemno As String, emir As String, bolge As String,
+    Private Function YuklemeBelgeListesi(firma As String, donemno As String, emir As String, bolge As String,
                                   kosul As String, bayrak As Boolean) As DataTable
-        Return Sorgu("BELGE", BelgeSecimi &
+        Return Sorgu("BELGE", YuklemeBelgeSecimi &
             "WHERE (@P1 = '' OR b.FIRMANO = @P1) AND (@P2 = '' OR b.DONEMNO IS NULL OR b.DONEMNO = @P2) " &
             "AND (@P3 = '' OR b.YUKLEMEEMRI_NO = @P3) " &
             "AND (@P4 = '' OR b.BOLGE_KOD = @P4 OR b.BOLGE_KOD IN (SELECT KOD FROM BOLGE WHERE ADI = @P4)) " &
@@ -69,7 +69,7 @@ Partial Public Class Servis
     <WebMethod()>
     Public Function pda_AracYuklemeFisListeGetir(firma As String, donemno As String, AracaYuklemeDurum As Boolean, arackodu As String,
             yuklemeno As Integer, bolge As String, sofor As String, yuklemeemirid As String, kullaniciadi As String) As DataTable
-        Return BelgeListesi(firma, donemno, yuklemeemirid, bolge,
+        Return YuklemeBelgeListesi(firma, donemno, yuklemeemirid, bolge,
                             "b.YUKLEMEDURUM = @P5 AND (@P5 = 1 OR b.TOPLUKONTROL = 0)", AracaYuklemeDurum)
     End Function
 
@@ -78,7 +78,7 @@ Partial Public Class Servis
     <WebMethod()>
     Public Function pda_AracYuklemeFisListeGetirYeni(firma As String, donemno As String, AracaYuklemeDurum As Boolean, arackodu As String,
             bolge As String, sofor As String, yuklemeemirid As String, kullaniciadi As String) As DataTable
-        Return BelgeListesi(firma, donemno, yuklemeemirid, bolge,
+        Return YuklemeBelgeListesi(firma, donemno, yuklemeemirid, bolge,
                             "b.YUKLEMEDURUM = @P5 AND (@P5 = 1 OR b.TOPLUKONTROL = 0)", AracaYuklemeDurum)
     End Function
 
@@ -87,7 +87,7 @@ Partial Public Class Servis
     <WebMethod()>
     Public Function pda_AracYuklemeFisListeGetirTopluYukleme(firma As String, donemno As String, AracaYuklemeDurum As Boolean,
             arackodu As String, bolge As String, sofor As String, yuklemeemirid As String) As DataTable
-        Return BelgeListesi(firma, donemno, yuklemeemirid, bolge,
+        Return YuklemeBelgeListesi(firma, donemno, yuklemeemirid, bolge,
                             "((@P5 = 1 AND b.TOPLUKONTROL = 1) OR (@P5 = 0 AND b.TOPLUKONTROL = 0 AND b.YUKLEMEDURUM = 0))",
                             AracaYuklemeDurum)
     End Function
@@ -97,7 +97,7 @@ Partial Public Class Servis
     <WebMethod()>
     Public Function pda_AracYuklemeFisListeGetirBagimsizSatisFatura(firma As String, donemno As String, faturano As String,
             yuklemeemirid As String) As DataTable
-        Return Sorgu("BELGE", BelgeSecimi &
+        Return Sorgu("BELGE", YuklemeBelgeSecimi &
             "WHERE (@P1 = '' OR b.FIRMANO = @P1) AND (@P2 = '' OR b.DONEMNO IS NULL OR b.DONEMNO = @P2) AND b.FISTUR = '1' " &
             "AND (@P3 = '' OR b.FISNO = @P3 OR b.BELGENO = @P3) " &
             "AND (@P4 = '' OR b.YUKLEMEEMRI_NO IN (SELECT NO FROM YUKLEMEEMRI WHERE NO = @P4 OR CAST(SEVKIYAT_ID AS TEXT) = @P4)) " &
@@ -107,7 +107,7 @@ Partial Public Class Servis
     ' Every document of a loading order (its shipment), loaded or not.
     <WebMethod()>
     Public Function pda_SevkEdilecekFisListesiGetir(firma As String, donemno As String, yuklemeemirno As String) As DataTable
-        Return Sorgu("BELGE", BelgeSecimi &
+        Return Sorgu("BELGE", YuklemeBelgeSecimi &
             "WHERE (@P1 = '' OR b.FIRMANO = @P1) AND (@P2 = '' OR b.DONEMNO IS NULL OR b.DONEMNO = @P2) " &
             "AND b.YUKLEMEEMRI_NO = @P3 ORDER BY b.SIRANO, b.FISLOGREF",
             Metin(firma), Metin(donemno), Metin(yuklemeemirno))
@@ -122,7 +122,7 @@ Partial Public Class Servis
                   sonuc = Komut("UPDATE BELGE SET YUKLEMEEMRI_NO = NULL, PLAKA = NULL, SOFOR = NULL, YUKLEMEDURUM = 0, " &
                                 "TOPLUKONTROL = 0, KONTROLDURUM = 0 WHERE FISLOGREF = @P1 AND YUKLEMEEMRI_NO IN " &
                                 "(SELECT NO FROM YUKLEMEEMRI WHERE SEVKIYAT_ID = @P2)", fislogref, EmirId) > 0
-                  If sonuc Then SatirlariSifirla(CStr(fislogref), True)
+                  If sonuc Then YuklemeSatirlariSifirla(CStr(fislogref), True)
               End Sub)
         Return sonuc
     End Function
@@ -131,7 +131,7 @@ Partial Public Class Servis
     ' Lines: 0 LINE_LOGREF, 1 URUNKOD, 2 URUNAD, 3 BARKOD1, 4 BARKOD2, 5 MIKTAR (base units),
     ' 6 CARPAN, 7 BIRIM1, 8 BIRIM2, 9 ADRES, 10 KOLICARPAN, 11 BARKOD3.
 
-    Private Function SatirSecimi(miktar As String) As String
+    Private Function YuklemeSatirSecimi(miktar As String) As String
         Return "SELECT s.LINE_LOGREF, u.KODU AS URUNKOD, u.ADI AS URUNAD, u.BARKODU AS BARKOD1, u.BARKODU2 AS BARKOD2, " &
                miktar & " AS MIKTAR, CAST(COALESCE(NULLIF(s.CARPAN, 0), 1) AS REAL) AS CARPAN, " &
                "COALESCE(s.BIRIM1, u.BIRIM1) AS BIRIM1, COALESCE(s.BIRIM2, u.BIRIM2) AS BIRIM2, s.ADRES, " &
@@ -142,23 +142,25 @@ Partial Public Class Servis
     ' The lines of one document, with the quantity to load.
     <WebMethod()>
     Public Function pda_AracaYuklemeFisDetayiGetir(fisturu As String, fislogref As String, firmano As String) As DataTable
-        Return Sorgu("BELGE_SATIR", SatirSecimi("s.MIKTAR") & "WHERE CAST(s.FISLOGREF AS TEXT) = @P1 ORDER BY s.LINE_LOGREF",
+        Return Sorgu("BELGE_SATIR", YuklemeSatirSecimi("s.MIKTAR") & "WHERE CAST(s.FISLOGREF AS TEXT) = @P1 ORDER BY s.LINE_LOGREF",
                      Metin(fislogref))
     End Function
 
     ' The lines of every document of a loading order marked for the bulk loading and not loaded yet.
     <WebMethod()>
     Public Function pda_AracaYuklemeFisDetayiGetirTopluYukleme(fisturu As String, YuklemeEmirNo As String, firmano As String) As DataTable
-        Return Sorgu("BELGE_SATIR", SatirSecimi("s.MIKTAR") &
+        Return Sorgu("BELGE_SATIR", YuklemeSatirSecimi("s.MIKTAR") &
             "JOIN BELGE b ON b.FISLOGREF = s.FISLOGREF WHERE b.YUKLEMEEMRI_NO = @P1 AND b.TOPLUKONTROL = 1 " &
             "AND b.YUKLEMEDURUM = 0 ORDER BY s.FISLOGREF, s.LINE_LOGREF", Metin(YuklemeEmirNo))
     End Function
 
-    ' The lines of a document to check: the quantity is the loaded one when it was recorded.
+    ' The lines of a document to check: the quantity is the loaded one when it was recorded;
+    ' lines loaded with 0 are left out.
     <WebMethod()>
     Public Function pda_AracaYuklemeKontrolFisDetayiGetir(fisturu As String, fislogref As String, firmano As String) As DataTable
-        Return Sorgu("BELGE_SATIR", SatirSecimi("CAST(COALESCE(s.YUKLENEN, s.MIKTAR) AS REAL)") &
-            "WHERE CAST(s.FISLOGREF AS TEXT) = @P1 ORDER BY s.LINE_LOGREF", Metin(fislogref))
+        Return Sorgu("BELGE_SATIR", YuklemeSatirSecimi("CAST(COALESCE(s.YUKLENEN, s.MIKTAR) AS REAL)") &
+            "WHERE CAST(s.FISLOGREF AS TEXT) = @P1 AND (s.YUKLENEN IS NULL OR s.YUKLENEN > 0) ORDER BY s.LINE_LOGREF",
+            Metin(fislogref))
     End Function
 
     ' Lines of a document not picked or picked short/over (read by name): DURUM ('Toplanmadı',
@@ -189,7 +191,7 @@ Partial Public Class Servis
     ' ===== Loading state =====
 
     ' Clears the loading (and, with kontrolde, the check) recorded on a document's lines.
-    Private Sub SatirlariSifirla(fislogref As String, kontrolde As Boolean)
+    Private Sub YuklemeSatirlariSifirla(fislogref As String, kontrolde As Boolean)
         Komut("UPDATE BELGE_SATIR SET YUKLENEN = NULL, YUKLEMEDURUM = '0' WHERE CAST(FISLOGREF AS TEXT) = @P1", fislogref)
         If kontrolde Then
             Komut("UPDATE BELGE_SATIR SET KONTROLEDILEN = NULL, KONTROLDURUM = '0' WHERE CAST(FISLOGREF AS TEXT) = @P1", fislogref)
@@ -203,7 +205,7 @@ Partial Public Class Servis
         Dim sonuc As Boolean = False
         Islem(Sub()
                   sonuc = Komut("UPDATE BELGE SET YUKLEMEDURUM = 0 WHERE CAST(FISLOGREF AS TEXT) = @P1", Metin(fislogref)) > 0
-                  If sonuc Then SatirlariSifirla(Metin(fislogref), False)
+                  If sonuc Then YuklemeSatirlariSifirla(Metin(fislogref), False)
               End Sub)
         Return sonuc
     End Function
@@ -216,7 +218,7 @@ Partial Public Class Servis
         Islem(Sub()
                   sonuc = Komut("UPDATE BELGE SET YUKLEMEDURUM = 0, KONTROLDURUM = 0, TOPLUKONTROL = 0, PLAKA = NULL, SOFOR = NULL " &
                                 "WHERE CAST(FISLOGREF AS TEXT) = @P1", Metin(fislogref)) > 0
-                  If sonuc Then SatirlariSifirla(Metin(fislogref), True)
+                  If sonuc Then YuklemeSatirlariSifirla(Metin(fislogref), True)
               End Sub)
         Return sonuc
     End Function
@@ -238,7 +240,7 @@ Partial Public Class Servis
                   sonuc = Komut("UPDATE BELGE SET TOPLUKONTROL = 0, YUKLEMEDURUM = 0, KONTROLDURUM = 0, PLAKA = NULL, SOFOR = NULL " &
                                 "WHERE CAST(FISLOGREF AS TEXT) = @P1 AND (@P2 = '' OR YUKLEMEEMRI_NO = @P2)",
                                 Metin(fislogref), Metin(yuklemeemirno)) > 0
-                  If sonuc Then SatirlariSifirla(Metin(fislogref), True)
+                  If sonuc Then YuklemeSatirlariSifirla(Metin(fislogref), True)
               End Sub)
         Return sonuc
     End Function
@@ -256,7 +258,7 @@ Partial Public Class Servis
     <WebMethod()>
     Public Function pda_yukleme_bilgi_al(tablo As DataTable, tur As String, fislogref As String, terminal As String, kullanici As String,
             firma_no As String, donemno As String, plaka As String, yuklemeemirno As String, sofor As String, logo As Boolean) As Boolean
-        Return BilgiAl(False, tablo, fislogref, terminal, kullanici, plaka, yuklemeemirno, sofor)
+        Return YuklemeBilgiAl(False, tablo, fislogref, terminal, kullanici, plaka, yuklemeemirno, sofor)
     End Function
 
     ' The checked document sent by Frm_YuklemeKontrol_KontYeni: same table and arguments as
@@ -265,10 +267,10 @@ Partial Public Class Servis
     <WebMethod()>
     Public Function pda_yuklemekontrol_bilgi_al(tablo As DataTable, tur As String, fislogref As String, terminal As String, kullanici As String,
             firma_no As String, donemno As String, plaka As String, yuklemeemirno As String, sofor As String, logo As Boolean) As Boolean
-        Return BilgiAl(True, tablo, fislogref, terminal, kullanici, plaka, yuklemeemirno, sofor)
+        Return YuklemeBilgiAl(True, tablo, fislogref, terminal, kullanici, plaka, yuklemeemirno, sofor)
     End Function
 
-    Private Function BilgiAl(kontrol As Boolean, tablo As DataTable, fislogref As String, terminal As String, kullanici As String,
+    Private Function YuklemeBilgiAl(kontrol As Boolean, tablo As DataTable, fislogref As String, terminal As String, kullanici As String,
                              plaka As String, yuklemeemirno As String, sofor As String) As Boolean
         Dim fis As String = Metin(fislogref), emir As String = Metin(yuklemeemirno)
         Dim toplu As Boolean = fis.StartsWith("T", StringComparison.OrdinalIgnoreCase)
@@ -328,18 +330,24 @@ Partial Public Class Servis
     <WebMethod()>
     Public Function pda_AracYuklemeKontrolFisListeGetirYeni(firma As String, donemno As String, KontrolDurum As Boolean, arackodu As String,
             bolge As String, sofor As String, yuklemeemirid As String, kullaniciadi As String) As DataTable
-        Return BelgeListesi(firma, donemno, yuklemeemirid, bolge, "b.YUKLEMEDURUM = 1 AND b.KONTROLDURUM = @P5", KontrolDurum)
+        Return YuklemeBelgeListesi(firma, donemno, yuklemeemirid, bolge, "b.YUKLEMEDURUM = 1 AND b.KONTROLDURUM = @P5", KontrolDurum)
     End Function
 
     ' Puts a document back to "not checked" (its check was left or cancelled on the device).
+    ' False for an unknown document.
     <WebMethod()>
     Public Function pda_YuklemeKontrolu_Yuklenmedi_KonumaAl(fisturu As String, fislogref As String, firmano As String) As Boolean
-        Return Komut("UPDATE BELGE SET KONTROLDURUM = 0 WHERE CAST(FISLOGREF AS TEXT) = @P1", Metin(fislogref)) > 0
+        Return YuklemeKontrolGeriAl(fislogref)
     End Function
 
     ' Undoes the check of a checked document (it returns to the unchecked list; its loading stays).
+    ' False for an unknown document.
     <WebMethod()>
     Public Function pda_YuklemeKontrol_AracaVeSoforesilAracayuklemeiptal(fisturu As String, fislogref As String, firmano As String) As Boolean
+        Return YuklemeKontrolGeriAl(fislogref)
+    End Function
+
+    Private Function YuklemeKontrolGeriAl(fislogref As String) As Boolean
         Dim sonuc As Boolean = False
         Islem(Sub()
                   sonuc = Komut("UPDATE BELGE SET KONTROLDURUM = 0 WHERE CAST(FISLOGREF AS TEXT) = @P1", Metin(fislogref)) > 0

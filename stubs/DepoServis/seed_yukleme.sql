@@ -14,13 +14,13 @@ INSERT INTO SOFOR (KOD, ADI) VALUES ('S03', 'Kemal Şahin');
 
 -- Loading orders. YE2002 has no vehicle/driver yet (to be given one on the device).
 INSERT INTO YUKLEMEEMRI (NO, ACIKLAMA, TARIH, PLAKA, SOFOR_KOD, BOLGE_KOD, SEVKIYAT_ID, KULLANICI, FIRMANO, DURUM)
- VALUES ('YE2001', 'Çankaya Hattı', datetime('now', '-1 days'), '34ABC001', 'S01', NULL, 2001, 'depo1', '1', 0);
+ VALUES ('YE2001', 'Çankaya Hattı', datetime('now', '-1 days'), '34ABC001', 'S01', NULL, 2001, NULL, '1', 0);
 INSERT INTO YUKLEMEEMRI (NO, ACIKLAMA, TARIH, PLAKA, SOFOR_KOD, BOLGE_KOD, SEVKIYAT_ID, KULLANICI, FIRMANO, DURUM)
- VALUES ('YE2002', 'Keçiören Hattı', datetime('now', '-1 days'), NULL, NULL, NULL, 2002, 'depo1', '1', 0);
+ VALUES ('YE2002', 'Keçiören Hattı', datetime('now', '-1 days'), NULL, NULL, NULL, 2002, NULL, '1', 0);
 INSERT INTO YUKLEMEEMRI (NO, ACIKLAMA, TARIH, PLAKA, SOFOR_KOD, BOLGE_KOD, SEVKIYAT_ID, KULLANICI, FIRMANO, DURUM)
- VALUES ('YE2003', 'Etimesgut Toplu Yükleme', datetime('now', '-1 days'), '34DEF002', 'S02', NULL, 2003, 'depo1', '1', 0);
+ VALUES ('YE2003', 'Etimesgut Toplu Yükleme', datetime('now', '-1 days'), '34DEF002', 'S02', NULL, 2003, NULL, '1', 0);
 INSERT INTO YUKLEMEEMRI (NO, ACIKLAMA, TARIH, PLAKA, SOFOR_KOD, BOLGE_KOD, SEVKIYAT_ID, KULLANICI, FIRMANO, DURUM)
- VALUES ('YE2004', 'Lotlu Yükleme', datetime('now', '-1 days'), '06XYZ003', 'S03', NULL, 2004, 'depo1', '1', 0);
+ VALUES ('YE2004', 'Lotlu Yükleme', datetime('now', '-1 days'), '06XYZ003', 'S03', NULL, 2004, NULL, '1', 0);
 
 -- Documents. FISTUR 1 Fatura, 2 Sipariş, 4 İrsaliye. All picked (TOPLAMADURUM 1) except one line
 -- of 2002.

@@ -134,11 +134,15 @@ Namespace System.Data.SqlServerCe
 
         Public Function Fill(ByVal dataTable As DataTable) As Integer
             Dim ilk As Integer = dataTable.Rows.Count
+            ' Load names the table after the queried table; Fill keeps the caller's name, which
+            ' the forms' DataGridTableStyle (MappingName "") is matched against.
+            Dim ad As String = dataTable.TableName
             Using komut As SqliteCommand = SelectCommand.SqliteKomutu(SqlCeCevirici.Cevir(SelectCommand.CommandText)(0))
                 Using okuyucu As SqliteDataReader = komut.ExecuteReader()
                     dataTable.Load(okuyucu)
                 End Using
             End Using
+            dataTable.TableName = ad
             Return dataTable.Rows.Count - ilk
         End Function
 
