@@ -58,7 +58,8 @@ Public Module Arayuz
             Dim alan As FieldInfo = kutu.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
             Mesajlar.Add(If(alan Is Nothing, kutu.Text, CStr(alan.GetValue(kutu))))
             Dim dugmeler As List(Of Button) = kutu.Controls.OfType(Of Button)().ToList()
-            Dim dugme As Button = If(dugmeler.FirstOrDefault(Function(b) b.DialogResult = Cevap), If(dugmeler.FirstOrDefault(Function(b) b.DialogResult = DialogResult.OK), dugmeler.First()))
+            ' Mono's box buttons carry no DialogResult: they are told apart by their text.
+            Dim dugme As Button = If(dugmeler.FirstOrDefault(Function(b) b.DialogResult = Cevap OrElse b.Text.Replace("&", "") = Cevap.ToString()), dugmeler.First())
             dugme.PerformClick()
         Next
     End Sub
@@ -91,6 +92,9 @@ Public Module Arayuz
         Do While tur IsNot Nothing
             Dim f As FieldInfo = tur.GetField(ad, BindingFlags.Instance Or BindingFlags.Static Or BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.IgnoreCase Or BindingFlags.DeclaredOnly)
             If f IsNot Nothing Then Return f.GetValue(nesne)
+            ' WithEvents fields are stored with a leading underscore.
+            f = tur.GetField("_" & ad, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.IgnoreCase Or BindingFlags.DeclaredOnly)
+            If f IsNot Nothing Then Return f.GetValue(nesne)
             tur = tur.BaseType
         Loop
         Throw New MissingFieldException(nesne.GetType().Name, ad)
@@ -103,8 +107,10 @@ Public Module Arayuz
 
     ' Chooses a list item as a tap does: it gets the focus and the list raises ItemActivate.
     Public Sub Sec(ByVal liste As ListView, ByVal oge As ListViewItem)
+        liste.Focus()
         oge.Selected = True
         oge.Focused = True
+        Bekle(Function() liste.FocusedItem Is oge, 2)
         liste.GetType().GetMethod("OnItemActivate", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(liste, New Object() {EventArgs.Empty})
     End Sub
 

@@ -26,6 +26,7 @@ Public Module Kurulum
         Frm_Menu.baglantim = Nothing
         File.Delete(Veritabani)
         hazir = False
+        Mesajlar.Clear()
         Assert.IsType(Of Frm_sql_yapilandir)(Baslat())
         Assert.True(MesajGeldi("İşlemler Tamamlandı"))
     End Sub

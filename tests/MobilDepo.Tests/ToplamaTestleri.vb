@@ -11,6 +11,7 @@ Public Class ToplamaTestleri
         Dim menu As Frm_Menu = Kurulum.Menu()
         Calistir(Sub()
                      Cevap = DialogResult.Yes
+                     Mesajlar.Clear()
                      Dokun(menu, "4")
                      Dim oturum As Frm_ToplamaOturumagoreYeni = Acik(Of Frm_ToplamaOturumagoreYeni)()
                      EmriSec(oturum, "YE1001")
@@ -89,6 +90,7 @@ Public Class ToplamaTestleri
         Dim menu As Frm_Menu = Kurulum.Menu()
         Calistir(Sub()
                      Cevap = DialogResult.Yes
+                     Mesajlar.Clear()
                      Dokun(menu, "19")
                      Dim faturalar As Frm_Faturalar = Acik(Of Frm_Faturalar)()
                      Ogesi(Of TextBox)(faturalar, "textBoxFisno").Text = "SF-1008"
@@ -122,6 +124,7 @@ Public Class ToplamaTestleri
         Dim menu As Frm_Menu = Kurulum.Menu()
         Calistir(Sub()
                      Cevap = DialogResult.Yes
+                     Mesajlar.Clear()
                      Dokun(menu, "25")
                      Dim filtre As Frm_Toplama_Filtre = Acik(Of Frm_Toplama_Filtre)()
                      Bas(filtre, "buttonGuncelle")
@@ -167,6 +170,7 @@ Public Class ToplamaTestleri
         Dim menu As Frm_Menu = Kurulum.Menu()
         Calistir(Sub()
                      Cevap = DialogResult.Yes
+                     Mesajlar.Clear()
                      Dokun(menu, "4")
                      Dim oturum As Frm_ToplamaOturumagoreYeni = Acik(Of Frm_ToplamaOturumagoreYeni)()
                      EmriSec(oturum, "YE1002")
@@ -199,6 +203,7 @@ Public Class ToplamaTestleri
         Dim menu As Frm_Menu = Kurulum.Menu()
         Calistir(Sub()
                      Cevap = DialogResult.Yes
+                     Mesajlar.Clear()
                      Dokun(menu, "25")
                      Dim filtre As Frm_Toplama_Filtre = Acik(Of Frm_Toplama_Filtre)()
                      Bas(filtre, "buttonGuncelle")
@@ -235,6 +240,7 @@ Public Class ToplamaTestleri
         Dim menu As Frm_Menu = Kurulum.Menu()
         Calistir(Sub()
                      Cevap = DialogResult.Yes
+                     Mesajlar.Clear()
                      Dokun(menu, "12")
                      Dim filtre As Frm_SevkiyattanDonen_Filtre = DonenBul("1007")
                      Mesajlar.Clear()

@@ -1,0 +1,378 @@
+' Truck loading and its check against the central service stand-in (issue 6) and the loading items
+' of issue 9 (3: the loading order number reaches the server; 4: the bulk upload; 5: a part-loaded
+' lot line stays open). Loading seed: orders YE2001-YE2004, documents 2001-2011.
+Imports Mono.Data.Sqlite
+
+Public Class YuklemeTestleri
+
+    ' The list screen gives a loading order with none its vehicle and driver; head office then
+    ' returns them for the order. Without a driver nothing is saved.
+    <Fact>
+    Public Sub YuklemeEmrineAracVeSoforVerilir()
+        Dim menu As Frm_Menu = Kurulum.Menu()
+        Calistir(Sub()
+                     menu.Close()
+                     Mesajlar.Clear()
+                     MenudenAc("13")
+                     Dim oturum As Frm_AracaYuklemeOturumagore = Acik(Of Frm_AracaYuklemeOturumagore)()
+                     EmriSec(oturum, "YE2002")
+                     Frm_Menu.depo_webservis.OturumAc()
+                     Bas(oturum, "btnAracaYukle")
+                     Assert.True(MesajGeldi("Dikkat Şöför Seçilmemiş."))
+                     Assert.Equal("", Frm_Menu.depo_webservis.pda_YuklemeEmirSoforugetir("YE2002"))
+
+                     SecKutu(Ogesi(Of ComboBox)(oturum, "comboArac"), "34DEF002")
+                     SecKutu(Ogesi(Of ComboBox)(oturum, "comboBoxSofor"), "Kemal Şahin")
+                     Bas(oturum, "btnAracaYukle")
+                     Assert.Equal(1, Ogesi(Of TabControl)(oturum, "tabControl1").SelectedIndex)
+                     oturum.Close()
+                     Assert.Equal("34DEF002", Frm_Menu.depo_webservis.pda_YuklemeEmirAracigetir("YE2002"))
+                     Assert.Equal("S03", Frm_Menu.depo_webservis.pda_YuklemeEmirSoforugetir("YE2002"))
+
+                     ' A new list screen shows them as soon as the order is chosen.
+                     MenudenAc("13")
+                     oturum = Acik(Of Frm_AracaYuklemeOturumagore)()
+                     EmriSec(oturum, "YE2002")
+                     Assert.Equal("34DEF002", Ogesi(Of ComboBox)(oturum, "comboArac").Text)
+                     Assert.Equal("Kemal Şahin", Ogesi(Of ComboBox)(oturum, "comboBoxSofor").Text)
+                     Assert.Equal("S03", Ogesi(Of TextBox)(oturum, "textBoxSoforKod").Text)
+                     oturum.Close()
+                 End Sub)
+    End Sub
+
+    ' Document 2001 of YE2001 loaded line by line by barcode and uploaded: head office lists it as
+    ' loaded on the order's vehicle and driver with the loaded quantities.
+    <Fact>
+    Public Sub BelgeBarkodlaYuklenipMerkezeAktarilir()
+        Dim menu As Frm_Menu = Kurulum.Menu()
+        Calistir(Sub()
+                     menu.Close()
+                     Mesajlar.Clear()
+                     MenudenAc("13")
+                     Dim oturum As Frm_AracaYuklemeOturumagore = Acik(Of Frm_AracaYuklemeOturumagore)()
+                     EmriSec(oturum, "YE2001")
+                     Assert.Equal("34ABC001", Ogesi(Of ComboBox)(oturum, "comboArac").Text)
+                     Assert.Equal("Hasan Yıldırım", Ogesi(Of ComboBox)(oturum, "comboBoxSofor").Text)
+                     BelgeSec(Ogesi(Of ListView)(oturum, "listv_Yuklenmemisler"), 1, "YF-2001")
+                     Dialogda(Of Frm_AracaYukleme_KontYeni)(Sub() Bas(oturum, "buttonEkle"),
+                         Sub(yukleme)
+                             Assert.Equal(3, Sorgu("SELECT ID FROM TBL_YUKLEMEDETAY WHERE FISLOGREF = '2001' AND DURUM = 0").Rows.Count)
+                             ' The whole line is proposed in cases and units: 40 = 2 cases of 20.
+                             Okut(yukleme, "8690000000017", "GD001")
+                             Assert.Equal({"2", "0"}, {Ogesi(Of TextBox)(yukleme, "textBox_koli").Text, Ogesi(Of TextBox)(yukleme, "textBox_adet").Text})
+                             Bas(yukleme, "buttonKaydet")
+                             Okut(yukleme, "8691111000014", "IC001")
+                             Bas(yukleme, "buttonKaydet")
+                             Okut(yukleme, "8692222000011", "TM001")
+                             Bas(yukleme, "buttonKaydet")
+                             Assert.Equal("20001:40:1,20002:48:1,20003:16:1", Yerelde("2001"))
+                             Bas(yukleme, "menuItem4")
+                         End Sub)
+                     ' The list screen moves it to the loaded list.
+                     Assert.Contains("YF-2001", Ogesi(Of ListView)(oturum, "listViewYuklenmisler").Items.Cast(Of ListViewItem)().Select(Function(o) o.Text))
+                     Assert.DoesNotContain("YF-2001", Ogesi(Of ListView)(oturum, "listv_Yuklenmemisler").Items.Cast(Of ListViewItem)().Select(Function(o) o.SubItems(1).Text))
+                     oturum.Close()
+                     Assert.Equal(0, Sorgu("SELECT ID FROM TBL_YUKLEMEDETAY WHERE FISLOGREF = '2001'").Rows.Count)
+                     Assert.Contains("2001", Yuklenenler("YE2001"))
+                     Assert.Equal({"20001:40:1", "20002:48:1", "20003:16:1"}, Merkezde("SELECT LINE_LOGREF || ':' || CAST(YUKLENEN AS INTEGER) || ':' || YUKLEMEDURUM FROM BELGE_SATIR WHERE FISLOGREF = 2001 ORDER BY LINE_LOGREF"))
+                     Assert.Equal({"34ABC001:S01:depo1"}, Merkezde("SELECT PLAKA || ':' || SOFOR || ':' || KULLANICI FROM BELGE WHERE FISLOGREF = 2001"))
+                 End Sub)
+    End Sub
+
+    ' Issue 9 item 3: the loading order chosen on the list screen goes with the upload. Head office
+    ' has taken document 2002 off its order meanwhile, so only the number the device sends puts it
+    ' back on YE2001.
+    <Fact>
+    Public Sub YuklemeEmriNumarasiMerkezeUlasir()
+        Dim menu As Frm_Menu = Kurulum.Menu()
+        Calistir(Sub()
+                     menu.Close()
+                     Mesajlar.Clear()
+                     MenudenAc("13")
+                     Dim oturum As Frm_AracaYuklemeOturumagore = Acik(Of Frm_AracaYuklemeOturumagore)()
+                     EmriSec(oturum, "YE2001")
+                     BelgeSec(Ogesi(Of ListView)(oturum, "listv_Yuklenmemisler"), 1, "YI-2002")
+                     Dialogda(Of Frm_AracaYukleme_KontYeni)(Sub() Bas(oturum, "buttonEkle"),
+                         Sub(yukleme)
+                             DepoYaz("UPDATE BELGE SET YUKLEMEEMRI_NO = NULL WHERE FISLOGREF = 2002")
+                             Okut(yukleme, "8690000000031", "GD002")
+                             Bas(yukleme, "buttonKaydet")
+                             ' GD003 was never picked: the form warns and the user goes on.
+                             Bas(yukleme, "menuItem4")
+                         End Sub)
+                     oturum.Close()
+                     Assert.True(MesajGeldi("1 Kalem Yüklenmeyen Ürünler Var"))
+                     Assert.Contains("2002", Yuklenenler("YE2001"))
+                     Assert.Equal({"YE2001:1"}, Merkezde("SELECT YUKLEMEEMRI_NO || ':' || YUKLEMEDURUM FROM BELGE WHERE FISLOGREF = 2002"))
+                 End Sub)
+    End Sub
+
+    ' Rules of the line-by-line loading on document 2005: a product not on the document and a line
+    ' already loaded are not found; leaving with "İptal" drops the local lines and sends nothing.
+    <Fact>
+    Public Sub YuklemedeListedeOlmayanVeYuklenmisUrunBulunmazIptalGondermez()
+        Dim menu As Frm_Menu = Kurulum.Menu()
+        Calistir(Sub()
+                     menu.Close()
+                     Mesajlar.Clear()
+                     MenudenAc("13")
+                     Dim oturum As Frm_AracaYuklemeOturumagore = Acik(Of Frm_AracaYuklemeOturumagore)()
+                     EmriSec(oturum, "YE2002")
+                     Bas(oturum, "buttonEkle")
+                     Assert.True(MesajGeldi("Dikkat Yüklenecek Kaydı Listeden Seçiniz!.."))
+                     For Each secim As String In {"comboArac", "comboBoxSofor"}
+                         If Ogesi(Of ComboBox)(oturum, secim).Text = "" Then Ogesi(Of ComboBox)(oturum, secim).SelectedIndex = 1
+                     Next
+                     BelgeSec(Ogesi(Of ListView)(oturum, "listv_Yuklenmemisler"), 1, "YF-2005")
+                     Dialogda(Of Frm_AracaYukleme_KontYeni)(Sub() Bas(oturum, "buttonEkle"),
+                         Sub(yukleme)
+                             Dim ad As TextBox = Ogesi(Of TextBox)(yukleme, "textBox_adi")
+                             Tara("8692222000011")
+                             Assert.True(Bekle(Function() ad.Text = "Bu Ürün Sevk Edilecek Listesinde Yok!!!"))
+                             Assert.False(Ogesi(Of Button)(yukleme, "buttonKaydet").Enabled)
+                             Okut(yukleme, "8690000000031", "GD002")
+                             Bas(yukleme, "buttonKaydet")
+                             Tara("8690000000031")
+                             Assert.True(Bekle(Function() ad.Text = "Bu Ürün Sevk Edilecek Listesinde Yok!!!"))
+                             Assert.Equal("20009:10:1,20010::0", Yerelde("2005"))
+                             Bas(yukleme, "menuItem1")
+                         End Sub)
+                     oturum.Close()
+                     Assert.Equal(0, Sorgu("SELECT ID FROM TBL_YUKLEMEDETAY WHERE FISLOGREF = '2005'").Rows.Count)
+                     Assert.Equal({"0:0"}, Merkezde("SELECT b.YUKLEMEDURUM || ':' || COUNT(s.YUKLENEN) FROM BELGE b JOIN BELGE_SATIR s ON s.FISLOGREF = b.FISLOGREF WHERE b.FISLOGREF = 2005"))
+                 End Sub)
+    End Sub
+
+    ' Bulk loading of YE2003 (issue 9 item 4): 2007 and 2008 marked (2009 marked and taken off
+    ' again), their lines loaded together, "Bitir Ve Yükle" uploads them as loaded.
+    <Fact>
+    Public Sub TopluYuklemeMerkezeAktarilir()
+        Dim menu As Frm_Menu = Kurulum.Menu()
+        Calistir(Sub()
+                     menu.Close()
+                     Mesajlar.Clear()
+                     MenudenAc("14")
+                     Dim toplu As Frm_AracaYuklemeOturumagoreToplu = Acik(Of Frm_AracaYuklemeOturumagoreToplu)()
+                     EmriSec(toplu, "YE2003")
+                     Dim yuklenmemis As ListView = Ogesi(Of ListView)(toplu, "listv_Yuklenmemisler")
+                     Dim secilen As ListView = Ogesi(Of ListView)(toplu, "listViewYuklenmisler")
+                     For Each no As String In {"YF-2007", "YF-2008", "YI-2009"}
+                         BelgeSec(yuklenmemis, 0, no)
+                         Bas(toplu, "buttonEkle")
+                     Next
+                     BelgeSec(secilen, 0, "YI-2009")
+                     Bas(toplu, "buttonCikar")
+                     Assert.Equal({"YF-2007", "YF-2008"}, secilen.Items.Cast(Of ListViewItem)().Select(Function(o) o.Text).ToArray())
+                     Assert.Equal({"YI-2009"}, yuklenmemis.Items.Cast(Of ListViewItem)().Select(Function(o) o.Text).ToArray())
+
+                     Dialogda(Of Frm_AracaYukleme_Kont_Toplu)(Sub() Bas(toplu, "menuItem2"),
+                         Sub(kontrol)
+                             Assert.Equal(4, Sorgu("SELECT ID FROM TBL_YUKLEMEDETAY WHERE FISLOGREF = 'TYE2003' AND DURUM = 0").Rows.Count)
+                             For Each urun As String() In {({"8690000000017", "GD001"}), ({"8690000000031", "GD002"}), ({"8691111000038", "IC002"}), ({"8692222000035", "TM002"})}
+                                 Okut(kontrol, urun(0), urun(1))
+                                 Bas(kontrol, "buttonKaydet")
+                             Next
+                             Bas(kontrol, "menuItem4")
+                         End Sub)
+                     toplu.Close()
+                     Assert.Equal(0, Sorgu("SELECT ID FROM TBL_YUKLEMEDETAY WHERE FISLOGREF = 'TYE2003'").Rows.Count)
+                     Assert.Equal({"2007", "2008"}, Yuklenenler("YE2003"))
+                     Assert.Equal({"20012:20:1", "20013:10:1", "20014:12:1", "20015:24:1"}, Merkezde("SELECT LINE_LOGREF || ':' || CAST(YUKLENEN AS INTEGER) || ':' || YUKLEMEDURUM FROM BELGE_SATIR WHERE FISLOGREF IN (2007, 2008) ORDER BY LINE_LOGREF"))
+                     Assert.Equal({"2007:34DEF002:S02", "2008:34DEF002:S02", "2009::"}, Merkezde("SELECT FISLOGREF || ':' || COALESCE(PLAKA, '') || ':' || COALESCE(SOFOR, '') FROM BELGE WHERE FISLOGREF BETWEEN 2007 AND 2009 ORDER BY FISLOGREF"))
+                 End Sub)
+    End Sub
+
+    ' The loading check of document 2011 (loaded, not checked): its lines are checked by barcode and
+    ' uploaded; head office then lists it as checked.
+    <Fact>
+    Public Sub YuklenenBelgeKontrolEdilipMerkezeAktarilir()
+        Dim menu As Frm_Menu = Kurulum.Menu()
+        Calistir(Sub()
+                     menu.Close()
+                     Mesajlar.Clear()
+                     MenudenAc("24")
+                     Dim oturum As Frm_YuklemeKontrolOturumagore = Acik(Of Frm_YuklemeKontrolOturumagore)()
+                     EmriSec(oturum, "YE2001")
+                     BelgeSec(Ogesi(Of ListView)(oturum, "listv_Yuklenmemisler"), 1, "YF-2011")
+                     Dialogda(Of Frm_YuklemeKontrol_KontYeni)(Sub() Bas(oturum, "buttonEkle"),
+                         Sub(kontrol)
+                             Okut(kontrol, "8691111000014", "IC001")
+                             Bas(kontrol, "buttonKaydet")
+                             Okut(kontrol, "8690000000031", "GD002")
+                             Bas(kontrol, "buttonKaydet")
+                             Assert.Equal("20019:24:1,20020:10:1", Yerelde("2011"))
+                             Bas(kontrol, "menuItem4")
+                         End Sub)
+                     Assert.Contains("YF-2011", Ogesi(Of ListView)(oturum, "listViewYuklenmisler").Items.Cast(Of ListViewItem)().Select(Function(o) o.Text))
+                     oturum.Close()
+                     Frm_Menu.depo_webservis.OturumAc()
+                     Dim kontrolEdilen As DataTable = Frm_Menu.depo_webservis.pda_AracYuklemeKontrolFisListeGetirYeni(Frm_Menu.FirmaNo, Frm_Menu.DonemNo, True, "", "", "", "YE2001", Frm_Menu.KullaniciAdi)
+                     Assert.Contains("2011", kontrolEdilen.Rows.Cast(Of DataRow)().Select(Function(r) r(0).ToString()))
+                     Assert.Equal({"20019:24:1", "20020:10:1"}, Merkezde("SELECT LINE_LOGREF || ':' || CAST(KONTROLEDILEN AS INTEGER) || ':' || KONTROLDURUM FROM BELGE_SATIR WHERE FISLOGREF = 2011 ORDER BY LINE_LOGREF"))
+                 End Sub)
+    End Sub
+
+    ' Issue 9 item 5: in the lot loading, one 20-unit case of lot LT000101 on the 40-unit GD001 line
+    ' of document 2010 leaves the line open (DURUM 2); the second case completes it (DURUM 1).
+    <Fact>
+    Public Sub KismenYuklenenLotluSatirAcikKalir()
+        Dim menu As Frm_Menu = Kurulum.Menu()
+        Calistir(Sub()
+                     menu.Close()
+                     Mesajlar.Clear()
+                     MenudenAc("21")
+                     Dim oturum As Frm_AracaYuklemeOturumagoreLotlu = Acik(Of Frm_AracaYuklemeOturumagoreLotlu)()
+                     EmriSec(oturum, "YE2004")
+                     BelgeSec(Ogesi(Of ListView)(oturum, "listv_Yuklenmemisler"), 1, "YF-2010")
+                     Dialogda(Of Frm_AracaYukleme_KontYeniLotlu)(Sub() Bas(oturum, "buttonEkle"),
+                         Sub(lotlu)
+                             Tara("LT000101")
+                             Assert.True(Bekle(Function() Yerelde("2010").StartsWith("20017:20:")), Yerelde("2010"))
+                             Assert.Equal("20017:20:2,20018:0:0", Yerelde("2010"))
+                             Tara("LT000101")
+                             Assert.True(Bekle(Function() Yerelde("2010").StartsWith("20017:40:")), Yerelde("2010"))
+                             Assert.Equal("20017:40:1,20018:0:0", Yerelde("2010"))
+                             Bas(lotlu, "menuItem1")
+                         End Sub)
+                     oturum.Close()
+                     Assert.Equal(0, Sorgu("SELECT ID FROM TBL_YUKLEMEDETAY WHERE FISLOGREF = '2010'").Rows.Count)
+                 End Sub)
+    End Sub
+
+    ' ----- helpers -----
+
+    ' A control of a form; designer fields declared WithEvents keep it in "_name".
+    Private Shared Function Ogesi(Of T)(ByVal form As Object, ByVal ad As String) As T
+        Try
+            Return CType(Alan(form, ad), T)
+        Catch ex As MissingFieldException
+            Return CType(Alan(form, "_" & ad), T)
+        End Try
+    End Function
+
+    ' Clicks a menu item, or a button after bringing up the tab page it is on, as the user does.
+    Private Shared Sub Bas(ByVal form As Object, ByVal ad As String)
+        Dim o As Object = Ogesi(Of Object)(form, ad)
+        If TypeOf o Is MenuItem Then
+            CType(o, MenuItem).PerformClick()
+            Return
+        End If
+        Dim dugme As Button = CType(o, Button)
+        Dim sayfa As Control = dugme.Parent
+        Do Until sayfa Is Nothing OrElse TypeOf sayfa Is TabPage
+            sayfa = sayfa.Parent
+        Loop
+        If sayfa IsNot Nothing Then CType(sayfa.Parent, TabControl).SelectedTab = CType(sayfa, TabPage)
+        dugme.PerformClick()
+    End Sub
+
+    Private Shared Sub SecKutu(ByVal kutu As ComboBox, ByVal metin As String)
+        kutu.SelectedIndex = kutu.Items.IndexOf(metin)
+    End Sub
+
+    ' Chooses the loading order in the list screen's first combo ("NO-label").
+    Private Shared Sub EmriSec(ByVal oturum As Form, ByVal no As String)
+        Dim emirler As ComboBox = Ogesi(Of ComboBox)(oturum, "comboBoxBolgeveoturumlar")
+        emirler.SelectedIndex = emirler.Items.Cast(Of Object)().ToList().FindIndex(Function(o) o.ToString().StartsWith(no & "-"))
+    End Sub
+
+    ' Taps the document whose number is in this column of the list.
+    Private Shared Sub BelgeSec(ByVal liste As ListView, ByVal sutun As Integer, ByVal no As String)
+        Dim oge As ListViewItem = liste.Items.Cast(Of ListViewItem)().First(Function(o) o.SubItems(sutun).Text = no)
+        oge.Selected = True
+        oge.Focused = True
+    End Sub
+
+    ' Scans a barcode into the detail form and waits until it shows the product.
+    Private Shared Sub Okut(ByVal form As Form, ByVal barkod As String, ByVal kod As String)
+        Dim kodu As TextBox = Ogesi(Of TextBox)(form, "textBox_Kodu")
+        kodu.Text = ""
+        Tara(barkod)
+        Assert.True(Bekle(Function() kodu.Text = kod), barkod & " → " & kodu.Text)
+    End Sub
+
+    ' The local lines of a document: LINE_LOGREF:YUKLENENMIKTAR:DURUM in line order.
+    Private Shared Function Yerelde(ByVal fislogref As String) As String
+        Return String.Join(",", Sorgu("SELECT LINE_LOGREF,YUKLENENMIKTAR,DURUM FROM TBL_YUKLEMEDETAY WHERE FISLOGREF = '" & fislogref & "' ORDER BY LINE_LOGREF").Rows.Cast(Of DataRow)().
+                           Select(Function(r) r(0).ToString() & ":" & If(IsDBNull(r(1)), "", CDec(r(1)).ToString("0")) & ":" & r(2).ToString()))
+    End Function
+
+    ' The documents head office lists as loaded on the order (FISLOGREF).
+    Private Shared Function Yuklenenler(ByVal emir As String) As String()
+        Frm_Menu.depo_webservis.OturumAc()
+        Return Frm_Menu.depo_webservis.pda_AracYuklemeFisListeGetirYeni(Frm_Menu.FirmaNo, Frm_Menu.DonemNo, True, "", "", "", emir, Frm_Menu.KullaniciAdi).
+            Rows.Cast(Of DataRow)().Select(Function(r) r(0).ToString()).ToArray()
+    End Function
+
+    ' ShowDialog holds the caller until the dialog closes: the steps on the dialog run from a timer
+    ' inside its loop. A local copy of the document left by an earlier opening is discarded ("No"
+    ' to continuing it); every later question is answered Yes. The steps must end by closing the
+    ' dialog through the form (upload or cancel); otherwise the test closes it and fails.
+    Private Shared Sub Dialogda(Of T As Form)(ByVal ac As Action, ByVal adimlar As Action(Of T))
+        Dim acildi As Boolean = False
+        Dim kapandi As Boolean = False
+        Dim hata As Exception = Nothing
+        Dim zamanlayici As New Timer With {.Interval = 100}
+        AddHandler zamanlayici.Tick, Sub()
+                                         Dim f As T = Acik(Of T)()
+                                         ' Not while its Load is still running (a message box it shows runs this loop too).
+                                         If f Is Nothing OrElse Not f.Visible OrElse New StackTrace().GetFrames().Any(Function(k) k.GetMethod() IsNot Nothing AndAlso k.GetMethod().Name = "OnLoad") Then Return
+                                         zamanlayici.Stop()
+                                         acildi = True
+                                         Cevap = DialogResult.Yes
+                                         AddHandler f.FormClosed, Sub() kapandi = True
+                                         Try
+                                             adimlar(f)
+                                         Catch ex As Exception
+                                             hata = ex
+                                         End Try
+                                         If Not kapandi Then
+                                             f.Close()
+                                             kapandi = False
+                                         End If
+                                     End Sub
+        Cevap = DialogResult.No
+        zamanlayici.Start()
+        Try
+            ac()
+        Finally
+            zamanlayici.Dispose()
+            Cevap = DialogResult.Yes
+        End Try
+        If hata IsNot Nothing Then Throw New Exception(hata.ToString(), hata)
+        Assert.True(acildi, GetType(T).Name & " did not open: " & String.Join(" | ", Mesajlar))
+        Assert.True(kapandi, GetType(T).Name & " stayed open: " & String.Join(" | ", Mesajlar))
+    End Sub
+
+    ' The server's store, as a head-office administrator sees it.
+    Private Shared Function DepoBaglantisi() As SqliteConnection
+        Dim bag As New SqliteConnection("Data Source=" & Environment.GetEnvironmentVariable("MOBILDEPO_STORE"))
+        bag.Open()
+        Using k As SqliteCommand = bag.CreateCommand()
+            k.CommandText = "PRAGMA busy_timeout = 5000"
+            k.ExecuteNonQuery()
+        End Using
+        Return bag
+    End Function
+
+    Private Shared Sub DepoYaz(ByVal sql As String)
+        Using bag As SqliteConnection = DepoBaglantisi(), k As SqliteCommand = bag.CreateCommand()
+            k.CommandText = sql
+            k.ExecuteNonQuery()
+        End Using
+    End Sub
+
+    ' A one-column query on the store, as text.
+    Private Shared Function Merkezde(ByVal sql As String) As String()
+        Dim sonuc As New List(Of String)
+        Using bag As SqliteConnection = DepoBaglantisi(), k As SqliteCommand = bag.CreateCommand()
+            k.CommandText = sql
+            Using okuyucu As SqliteDataReader = k.ExecuteReader()
+                Do While okuyucu.Read()
+                    sonuc.Add(Convert.ToString(okuyucu.GetValue(0)))
+                Loop
+            End Using
+        End Using
+        Return sonuc.ToArray()
+    End Function
+End Class
