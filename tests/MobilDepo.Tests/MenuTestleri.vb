@@ -191,7 +191,7 @@ Public Class MenuTestleri
         AddHandler zamanlayici.Tick, Sub()
                                          Dim f As T = Acik(Of T)()
                                          ' Not while its Load is still running (a message box it shows runs this loop too).
-                                         If f Is Nothing OrElse Not f.Visible OrElse New StackTrace().GetFrames().Any(Function(k) k.GetMethod().Name = "OnLoad") Then Return
+                                         If f Is Nothing OrElse Not f.Visible OrElse New StackTrace().GetFrames().Any(Function(k) k.GetMethod() IsNot Nothing AndAlso k.GetMethod().Name = "OnLoad") Then Return
                                          zamanlayici.Stop()
                                          Try
                                              ne(f)
