@@ -1,7 +1,9 @@
 ' Test helper: runs the program's forms on one UI thread, answers its message boxes as a user
-' would, and scans through the scanner stand-in's file.
+' would, scans through the scanner stand-in's file, and reads and writes the service stand-in's store.
+Imports System.Globalization
 Imports System.Reflection
 Imports System.Threading
+Imports Mono.Data.Sqlite
 
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
@@ -113,6 +115,146 @@ Public Module Arayuz
         Bekle(Function() liste.FocusedItem Is oge, 2)
         liste.GetType().GetMethod("OnItemActivate", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(liste, New Object() {EventArgs.Empty})
     End Sub
+
+    ' A control or menu item of a form, as T.
+    Public Function Ogesi(Of T)(ByVal form As Object, ByVal ad As String) As T
+        Return CType(Alan(form, ad), T)
+    End Function
+
+    ' A text box of a form.
+    Public Function Kutu(ByVal form As Object, ByVal ad As String) As TextBox
+        Return CType(Alan(form, ad), TextBox)
+    End Function
+
+    ' Clicks a menu item, or a button after bringing up the tab page it is on, as the user does.
+    Public Sub Bas(ByVal form As Object, ByVal ad As String)
+        Dim o As Object = Alan(form, ad)
+        If TypeOf o Is MenuItem Then
+            CType(o, MenuItem).PerformClick()
+            Return
+        End If
+        Dim dugme As Button = CType(o, Button)
+        Dim sayfa As Control = dugme.Parent
+        Do Until sayfa Is Nothing OrElse TypeOf sayfa Is TabPage
+            sayfa = sayfa.Parent
+        Loop
+        If sayfa IsNot Nothing Then CType(sayfa.Parent, TabControl).SelectedTab = CType(sayfa, TabPage)
+        dugme.PerformClick()
+    End Sub
+
+    ' Taps the item with this tag on the menu that is shown.
+    Public Sub Dokun(ByVal menu As Frm_Menu, ByVal etiket As String)
+        Dim liste As ListView = CType(Alan(menu, "listView1"), ListView)
+        Sec(liste, liste.Items.Cast(Of ListViewItem)().First(Function(o) o.Tag.ToString() = etiket))
+    End Sub
+
+    ' A tap on a list row: it takes the focus and the selection.
+    Public Sub Dokun(ByVal liste As ListView, ByVal oge As ListViewItem)
+        oge.Focused = True
+        oge.Selected = True
+        Sec(liste, oge)
+    End Sub
+
+    ' Chooses the item with this text in the combo box.
+    Public Sub SecKutu(ByVal kutu As ComboBox, ByVal metin As String)
+        kutu.SelectedIndex = kutu.Items.IndexOf(metin)
+    End Sub
+
+    ' Chooses the loading order in the session screen's first combo ("NO-label").
+    Public Sub EmriSec(ByVal oturum As Form, ByVal no As String)
+        Dim emirler As ComboBox = Ogesi(Of ComboBox)(oturum, "comboBoxBolgeveoturumlar")
+        emirler.SelectedIndex = emirler.Items.Cast(Of Object)().ToList().FindIndex(Function(o) o.ToString().StartsWith(no & "-"))
+        Assert.Equal(no & "-", emirler.Text.Substring(0, no.Length + 1))
+    End Sub
+
+    ' Scans a barcode into the open checking form and waits until it shows the product.
+    Public Sub Okut(ByVal form As Form, ByVal barkod As String, ByVal kod As String)
+        Dim kodu As TextBox = Kutu(form, "textBox_Kodu")
+        kodu.Text = ""
+        Tara(barkod)
+        Assert.True(Bekle(Function() kodu.Text = kod), barkod & " → " & kodu.Text)
+    End Sub
+
+    ' ShowDialog holds the caller until the dialog closes: the steps on the dialog run from a timer
+    ' inside its loop, once its Load is over. Questions asked while it opens get acilirkenCevap,
+    ' later ones Yes. The steps must end by closing the dialog; otherwise the test closes it and fails.
+    Public Sub Dialogda(Of T As Form)(ByVal ac As Action, ByVal adimlar As Action(Of T), Optional ByVal acilirkenCevap As DialogResult = DialogResult.Yes)
+        Dim acildi As Boolean = False
+        Dim kapandi As Boolean = False
+        Dim hata As Exception = Nothing
+        Dim zamanlayici As New System.Windows.Forms.Timer With {.Interval = 100}
+        AddHandler zamanlayici.Tick, Sub()
+                                         Dim f As T = Acik(Of T)()
+                                         ' Not while its Load is still running (a message box it shows runs this loop too).
+                                         If f Is Nothing OrElse Not f.Visible OrElse New StackTrace().GetFrames().Any(Function(k) k.GetMethod() IsNot Nothing AndAlso k.GetMethod().Name = "OnLoad") Then Return
+                                         zamanlayici.Stop()
+                                         acildi = True
+                                         Cevap = DialogResult.Yes
+                                         AddHandler f.FormClosed, Sub() kapandi = True
+                                         Try
+                                             adimlar(f)
+                                         Catch ex As Exception
+                                             hata = ex
+                                         End Try
+                                         If Not kapandi Then
+                                             f.Close()
+                                             kapandi = False
+                                         End If
+                                     End Sub
+        Cevap = acilirkenCevap
+        zamanlayici.Start()
+        Try
+            ac()
+        Finally
+            zamanlayici.Dispose()
+            Cevap = DialogResult.Yes
+        End Try
+        If hata IsNot Nothing Then Throw New Exception(hata.ToString(), hata)
+        Assert.True(acildi, GetType(T).Name & " did not open: " & String.Join(" | ", Mesajlar))
+        Assert.True(kapandi, GetType(T).Name & " stayed open: " & String.Join(" | ", Mesajlar))
+    End Sub
+
+    ' A connection to the service stand-in's store, as a head-office administrator has it.
+    Public Function DepoBaglantisi() As SqliteConnection
+        Dim bag As New SqliteConnection("Data Source=" & Environment.GetEnvironmentVariable("MOBILDEPO_STORE"))
+        bag.Open()
+        Using k As SqliteCommand = bag.CreateCommand()
+            k.CommandText = "PRAGMA busy_timeout = 5000"
+            k.ExecuteNonQuery()
+        End Using
+        Return bag
+    End Function
+
+    ' A command on the store with the values as @P1, @P2, ...
+    Public Function DepoKomutu(ByVal bag As SqliteConnection, ByVal sql As String, ByVal degerler() As Object) As SqliteCommand
+        Dim k As SqliteCommand = bag.CreateCommand()
+        k.CommandText = sql
+        For i As Integer = 0 To degerler.Length - 1
+            k.Parameters.AddWithValue("@P" & (i + 1), degerler(i))
+        Next
+        Return k
+    End Function
+
+    ' Runs a statement on the store; the number of rows it changed.
+    Public Function DepoYaz(ByVal sql As String, ByVal ParamArray degerler() As Object) As Integer
+        Using bag As SqliteConnection = DepoBaglantisi(), k As SqliteCommand = DepoKomutu(bag, sql, degerler)
+            Return k.ExecuteNonQuery()
+        End Using
+    End Function
+
+    ' Rows of the store, each as its columns joined with "|".
+    Public Function Merkezde(ByVal sql As String) As String()
+        Dim sonuc As New List(Of String)
+        Using bag As SqliteConnection = DepoBaglantisi(), k As SqliteCommand = bag.CreateCommand()
+            k.CommandText = sql
+            Using okuyucu As SqliteDataReader = k.ExecuteReader()
+                Do While okuyucu.Read()
+                    sonuc.Add(String.Join("|", Enumerable.Range(0, okuyucu.FieldCount).Select(Function(i) Convert.ToString(okuyucu.GetValue(i), CultureInfo.InvariantCulture))))
+                Loop
+            End Using
+        End Using
+        Return sonuc.ToArray()
+    End Function
 
     Public Sub Cagir(ByVal nesne As Object, ByVal ad As String, ParamArray argumanlar() As Object)
         nesne.GetType().GetMethod(ad, BindingFlags.Instance Or BindingFlags.Static Or BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.IgnoreCase).Invoke(nesne, argumanlar)

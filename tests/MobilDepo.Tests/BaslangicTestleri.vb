@@ -88,12 +88,12 @@ Public Class BaslangicTestleri
                      kayit = Sorgu(satir)
                      Assert.Equal(1, kayit.Rows.Count)
                      Assert.Equal(12D, kayit.Rows(0)(0))
-                     Bas(sayim, "menuItem3")
+                     Tikla(sayim, "menuItem3")
 
                      MenudenAc("7")
                      Dim gonder As Frm_Bilgi_Gonder = Acik(Of Frm_Bilgi_Gonder)()
                      Mesajlar.Clear()
-                     Bas(gonder, "btn_bilgial")
+                     Tikla(gonder, "btn_bilgial")
                      Assert.True(MesajGeldi("Aktarım Tamamlandı."))
                      Assert.Equal("1", Sorgu(satir).Rows(0)("AKTARIM").ToString())
                      gonder.Close()
@@ -157,8 +157,8 @@ Public Class BaslangicTestleri
                      Dim urun As Frm_Urun = Acik(Of Frm_Urun)()
                      For Each aranan As String In {"çamaşır suyu", "ÇAMAŞ"}
                          Kutu(urun, "textBox_aranan").Text = aranan
-                         Bas(urun, "button1")
-                         Dim liste As DataTable = CType(CType(Al(urun, "dataGrid_URUN"), DataGrid).DataSource, DataTable)
+                         Tikla(urun, "button1")
+                         Dim liste As DataTable = CType(CType(Alan(urun, "dataGrid_URUN"), DataGrid).DataSource, DataTable)
                          Assert.Equal({"TM002"}, liste.Rows.Cast(Of DataRow)().Select(Function(r) r("KODU").ToString()).ToArray())
                      Next
                      urun.Close()
@@ -215,31 +215,6 @@ Public Class BaslangicTestleri
                  End Sub)
     End Sub
 
-    ' Taps the item with this tag on the menu that is shown.
-    Private Shared Sub Dokun(ByVal menu As Frm_Menu, ByVal etiket As String)
-        Dim liste As ListView = CType(Alan(menu, "listView1"), ListView)
-        Sec(liste, liste.Items.Cast(Of ListViewItem)().First(Function(o) o.Tag.ToString() = etiket))
-    End Sub
-
-    ' A control of a form; designer fields declared WithEvents keep it in "_name".
-    Private Shared Function Al(ByVal form As Object, ByVal ad As String) As Object
-        Try
-            Return Alan(form, ad)
-        Catch ex As MissingFieldException
-            Return Alan(form, "_" & ad)
-        End Try
-    End Function
-
-    ' Clicks a button or menu item as Tikla does, WithEvents fields included.
-    Private Shared Sub Bas(ByVal form As Object, ByVal ad As String)
-        Dim o As Object = Al(form, ad)
-        If TypeOf o Is MenuItem Then CType(o, MenuItem).PerformClick() Else CType(o, Button).PerformClick()
-    End Sub
-
-    Private Shared Function Kutu(ByVal form As Object, ByVal ad As String) As TextBox
-        Return CType(Al(form, ad), TextBox)
-    End Function
-
     ' The count filter with the group TEMİZLİK and the first warehouse chosen.
     Private Shared Function SayimFiltresi() As Frm_sayim_filtre
         Dim filtre As Frm_sayim_filtre = Acik(Of Frm_sayim_filtre)()
@@ -250,14 +225,14 @@ Public Class BaslangicTestleri
 
     ' Taps the product's row, opens the count tab, types cases and units in the first pair and saves.
     Private Shared Sub Say(ByVal sayim As Frm_sayim, ByVal kod As String, ByVal koli As String, ByVal adet As String)
-        Dim izgara As DataGrid = CType(Al(sayim, "dataGrid_URUN"), DataGrid)
+        Dim izgara As DataGrid = CType(Alan(sayim, "dataGrid_URUN"), DataGrid)
         Dim liste As DataTable = CType(izgara.DataSource, DataTable)
         Dim sira As Integer = liste.Rows.IndexOf(liste.Rows.Cast(Of DataRow)().First(Function(r) r("KODU").ToString() = kod))
         izgara.CurrentCell = New DataGridCell(sira, 1)
         Assert.Equal(kod, Kutu(sayim, "textBox_urunkod").Text)
-        Bas(sayim, "buttonSayim")
+        Tikla(sayim, "buttonSayim")
         Kutu(sayim, "text_s_koli1").Text = koli
         Kutu(sayim, "text_s_adet1").Text = adet
-        Bas(sayim, "btn_guncelle")
+        Tikla(sayim, "btn_guncelle")
     End Sub
 End Class

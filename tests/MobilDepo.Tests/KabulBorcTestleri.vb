@@ -19,7 +19,7 @@ Public Class KabulBorcTestleri
                      Ogesi(Of ComboBox)(filtre, "comboBoxAmbar").SelectedIndex = 0
                      Ogesi(Of DateTimePicker)(filtre, "dateTimePickerTarih").Value = Date.Today.AddDays(-1)
                      Ogesi(Of TextBox)(filtre, "textBoxAciklama").Text = aciklama
-                     Bas(filtre, "buttonYeni")
+                     Tikla(filtre, "buttonYeni")
                      Dim kabul As Frm_UrunKabul = Acik(Of Frm_UrunKabul)()
                      Assert.Equal({no, "1-Mal Alım", "Merkez Depo", aciklama},
                                   {Ogesi(Of TextBox)(kabul, "text_bilgino").Text, Ogesi(Of TextBox)(kabul, "textBox_bilgitur").Text,
@@ -30,14 +30,14 @@ Public Class KabulBorcTestleri
                      Assert.True(Bekle(Function() Ogesi(Of ListView)(kabul, "listView_Urunler_alim").Items.Count = 1))
                      Assert.Equal("GD002", Ogesi(Of ListView)(kabul, "listView_Urunler_alim").Items(0).Text)
                      Ogesi(Of TextBox)(kabul, "textBox_koli_alim").Text = "1"
-                     Bas(kabul, "button2")
+                     Tikla(kabul, "button2")
                      Dim satir As DataRow = Sorgu("SELECT URUNKODU,ANABRM,TUR,AMBAR,NOT_,TARIH FROM TBL_URUNKABUL WHERE FISNO=" & no).Rows(0)
                      Assert.Equal({"GD002", "1", "1", aciklama}, {satir(0).ToString(), satir(2).ToString(), satir(3).ToString(), satir(4).ToString()})
                      Assert.Equal(10D, Convert.ToDecimal(satir(1)))
                      Assert.Equal(Date.Today.AddDays(-1), Convert.ToDateTime(satir(5)).Date)
 
                      ' "Bitir Ve Aktar", as a delivery note: back to the list, which shows it sent.
-                     Bas(kabul, "menuItem4")
+                     Tikla(kabul, "menuItem4")
                      Assert.True(MesajGeldi("Alım İrsaliye Kayıt Edildi."))
                      Dim liste As Frm_UrunKabul_filtre = Acik(Of Frm_UrunKabul_filtre)()
                      Assert.NotSame(filtre, liste)
@@ -48,7 +48,7 @@ Public Class KabulBorcTestleri
 
                      ' Chosen in the list, it opens again with its own values and its line.
                      Dokun(Ogesi(Of ListView)(liste, "listViewFisler"), oge)
-                     Bas(liste, "buttonAc")
+                     Tikla(liste, "buttonAc")
                      Dim acilan As Frm_UrunKabul = Acik(Of Frm_UrunKabul)()
                      Assert.NotSame(kabul, acilan)
                      Assert.Equal({no, "1-Mal Alım", aciklama}, {Ogesi(Of TextBox)(acilan, "text_bilgino").Text, Ogesi(Of TextBox)(acilan, "textBox_bilgitur").Text, Ogesi(Of TextBox)(acilan, "textBox_bilgiaciklama").Text})
@@ -64,15 +64,15 @@ Public Class KabulBorcTestleri
         Calistir(Sub()
                      Mesajlar.Clear()
                      MenudenAc("10")
-                     Bas(Acik(Of Frm_BorcListe)(), "buttonEkle")
+                     Tikla(Acik(Of Frm_BorcListe)(), "buttonEkle")
                      Dim fis As Frm_BorclanmaFis = Acik(Of Frm_BorclanmaFis)()
                      Ogesi(Of TextBox)(fis, "textBoxCariAra").Text = "Deniz"
-                     Bas(fis, "buttonCariBul")
+                     Tikla(fis, "buttonCariBul")
                      Ogesi(Of TextBox)(fis, "textBoxUrun").Text = "IC002"
                      Ogesi(Of TextBox)(fis, "textBoxMiktar").Text = "6"
-                     Bas(fis, "buttonEkle")
+                     Tikla(fis, "buttonEkle")
                      Ogesi(Of TextBox)(fis, "textBoxAciklama").Text = aciklama
-                     Bas(fis, "buttonKaydet")
+                     Tikla(fis, "buttonKaydet")
                      Dim oge As ListViewItem = Borc(aciklama)
                      Assert.Equal("Açık", oge.SubItems(2).Text)
                      Dim takip As String = oge.Text
@@ -85,7 +85,7 @@ Public Class KabulBorcTestleri
                      Assert.Equal({"IC002", "Meyve Suyu 1 lt", "ADET"}, {satir.Text, satir.SubItems(1).Text, satir.SubItems(3).Text})
                      Assert.Equal(6D, Convert.ToDecimal(satir.SubItems(2).Text))
                      Ogesi(Of TextBox)(sonuc, "textBoxAciklama").Text = "İade faturası kesildi"
-                     Bas(sonuc, "buttonIadeFatura")
+                     Tikla(sonuc, "buttonIadeFatura")
                      oge = Borc(aciklama)
                      Assert.Equal({takip, "İade Faturası İle Kapandı", "İade faturası kesildi", "depo1"},
                                   {oge.Text, oge.SubItems(2).Text, oge.SubItems(6).Text, oge.SubItems(8).Text})
@@ -95,10 +95,10 @@ Public Class KabulBorcTestleri
                      Mesajlar.Clear()
                      sonuc = Sonucla(aciklama)
                      Ogesi(Of TextBox)(sonuc, "textBoxAciklama").Text = "Teslim edildi"
-                     Bas(sonuc, "buttonTeslim")
+                     Tikla(sonuc, "buttonTeslim")
                      Assert.True(MesajGeldi("Borç Fişi Sonuçlandırılamadı!"))
                      Assert.Same(sonuc, Acik(Of Form)())
-                     Bas(sonuc, "menuItem1")
+                     Tikla(sonuc, "menuItem1")
                      Assert.Equal({"İade Faturası İle Kapandı", "İade faturası kesildi"}, {Borc(aciklama).SubItems(2).Text, Borc(aciklama).SubItems(6).Text})
                  End Sub)
     End Sub
@@ -112,10 +112,10 @@ Public Class KabulBorcTestleri
                      MenudenAc("3")
                      Dim filtre As Frm_UrunKabul_filtre = Acik(Of Frm_UrunKabul_filtre)()
                      Ogesi(Of TextBox)(filtre, "textBoxAciklama").Text = "Ambarsız"
-                     Reddedilir("Dikkat Ambar Seçiniz!", Sub() Bas(filtre, "buttonYeni"))
+                     Reddedilir("Dikkat Ambar Seçiniz!", Sub() Tikla(filtre, "buttonYeni"))
                      Ogesi(Of ComboBox)(filtre, "comboBoxAmbar").SelectedIndex = 0
                      Ogesi(Of TextBox)(filtre, "textBoxAciklama").Text = "  "
-                     Reddedilir("Dikkat Açıklama Giriniz!", Sub() Bas(filtre, "buttonYeni"))
+                     Reddedilir("Dikkat Açıklama Giriniz!", Sub() Tikla(filtre, "buttonYeni"))
                      Assert.Same(filtre, Acik(Of Form)())
                      Assert.Equal(fisler, Sorgu("SELECT DISTINCT FISNO FROM TBL_URUNKABUL").Rows.Count)
 
@@ -123,22 +123,22 @@ Public Class KabulBorcTestleri
                      Frm_Menu.depo_webservis.OturumAc()
                      Dim borclar As Integer = Frm_Menu.depo_webservis.pda_BorcfislisteGetir().Rows.Count
                      MenudenAc("10")
-                     Bas(Acik(Of Frm_BorcListe)(), "buttonEkle")
+                     Tikla(Acik(Of Frm_BorcListe)(), "buttonEkle")
                      Dim fis As Frm_BorclanmaFis = Acik(Of Frm_BorclanmaFis)()
-                     Reddedilir("Dikkat Cari Hesap Seçiniz!", Sub() Bas(fis, "buttonKaydet"))
+                     Reddedilir("Dikkat Cari Hesap Seçiniz!", Sub() Tikla(fis, "buttonKaydet"))
                      Ogesi(Of TextBox)(fis, "textBoxCariAra").Text = "Yıldız"
-                     Bas(fis, "buttonCariBul")
-                     Reddedilir("Dikkat Ürün Ekleyiniz!", Sub() Bas(fis, "buttonKaydet"))
+                     Tikla(fis, "buttonCariBul")
+                     Reddedilir("Dikkat Ürün Ekleyiniz!", Sub() Tikla(fis, "buttonKaydet"))
                      Ogesi(Of TextBox)(fis, "textBoxUrun").Text = "GD099"
                      Ogesi(Of TextBox)(fis, "textBoxMiktar").Text = "2"
-                     Reddedilir("Ürün Bulunamadı!", Sub() Bas(fis, "buttonEkle"))
+                     Reddedilir("Ürün Bulunamadı!", Sub() Tikla(fis, "buttonEkle"))
                      Ogesi(Of TextBox)(fis, "textBoxUrun").Text = "GD001"
                      Ogesi(Of TextBox)(fis, "textBoxMiktar").Text = "iki"
-                     Reddedilir("Girilen Miktar Bir Sayı Olmalıdır!", Sub() Bas(fis, "buttonEkle"))
+                     Reddedilir("Girilen Miktar Bir Sayı Olmalıdır!", Sub() Tikla(fis, "buttonEkle"))
                      Assert.Equal(0, Ogesi(Of ListView)(fis, "listViewSatir").Items.Count)
                      Ogesi(Of TextBox)(fis, "textBoxMiktar").Text = "2"
-                     Bas(fis, "buttonEkle")
-                     Reddedilir("Dikkat Açıklama Giriniz!", Sub() Bas(fis, "buttonKaydet"))
+                     Tikla(fis, "buttonEkle")
+                     Reddedilir("Dikkat Açıklama Giriniz!", Sub() Tikla(fis, "buttonKaydet"))
                      Assert.Same(fis, Acik(Of Form)())
                      Assert.Equal(borclar, Frm_Menu.depo_webservis.pda_BorcfislisteGetir().Rows.Count)
                  End Sub)
@@ -161,28 +161,7 @@ Public Class KabulBorcTestleri
     Private Function Sonucla(ByVal aciklama As String) As Frm_BorclanmaFis
         Dim liste As Frm_BorcListe = Acik(Of Frm_BorcListe)()
         Dokun(Ogesi(Of ListView)(liste, "listv_liste"), Borc(aciklama))
-        Bas(liste, "buttonSonucla")
+        Tikla(liste, "buttonSonucla")
         Return Acik(Of Frm_BorclanmaFis)()
     End Function
-
-    ' A tap on a list row: it takes the focus and the selection.
-    Private Sub Dokun(ByVal liste As ListView, ByVal oge As ListViewItem)
-        oge.Focused = True
-        oge.Selected = True
-        Sec(liste, oge)
-    End Sub
-
-    ' A control or menu item of a form, whether declared WithEvents (field "_name") or not.
-    Private Function Ogesi(Of T)(ByVal form As Object, ByVal ad As String) As T
-        Try
-            Return CType(Alan(form, ad), T)
-        Catch ex As MissingFieldException
-            Return CType(Alan(form, "_" & ad), T)
-        End Try
-    End Function
-
-    Private Sub Bas(ByVal form As Object, ByVal ad As String)
-        Dim o As Object = Ogesi(Of Object)(form, ad)
-        If TypeOf o Is MenuItem Then CType(o, MenuItem).PerformClick() Else CType(o, Button).PerformClick()
-    End Sub
 End Class

@@ -24,14 +24,14 @@ Public Class LotTestleri
                      Kutu(f, "textBox_adet").Text = "100"
                      Assert.Equal(2, Sayi(Kutu(f, "textBox_koli").Text))
                      Tarih(f, "dateTimePicker1").Value = Date.Today.AddDays(365)
-                     Bas(f, "button_Kaydet")
+                     Tikla(f, "button_Kaydet")
                      Gelmeli("1 Adet Lot Eklendi.")
 
                      ' The correction tab's detailed search by product shows the new, unplaced lot.
                      Sekme(f, 1)
                      Isaretle(f, "checkBoxDetaylilotara", True)
                      Kutu(f, "textBoxLotBarkod").Text = "PK001"
-                     Bas(f, "button1")
+                     Tikla(f, "button1")
                      Dim yeni As ListViewItem = Liste(f, "listViewLotListesi").Items.Cast(Of ListViewItem)().Single(Function(o) Not onceki.Contains(o.Text))
                      Dim lotNo As String = yeni.Text
                      Assert.Matches("^LT\d{6}$", lotNo)
@@ -52,25 +52,25 @@ Public Class LotTestleri
                      Dim hucreler As ListView = Liste(f, "listViewAdresler")
                      Assert.Equal({"108"}, hucreler.Items.Cast(Of ListViewItem)().Select(Function(o) o.Text).ToArray())
                      Sec(hucreler, hucreler.Items(0))
-                     Bas(f, "buttonkaydetLotyerlestir")
+                     Tikla(f, "buttonkaydetLotyerlestir")
                      Gelmeli("Ürün Adrese Yerleştirildi.")
 
                      ' The address search lists it there.
                      Sekme(f, 1)
                      Kutu(f, "textBoxLotBarkod").Text = "B-02-R2-K2"
-                     Bas(f, "button1")
+                     Tikla(f, "button1")
                      Assert.Contains(lotNo, Liste(f, "listViewLotListesi").Items.Cast(Of ListViewItem)().Select(Function(o) o.Text))
                      Assert.Equal("B-02-R2-K2", LotBul(f, lotNo).SubItems(3).Text)
 
                      ' Miktar Değiştir: 20 more, then 30 less.
                      Kutu(f, "textBoxLotFazlaMiktar").Text = "20"
                      Mesajlar.Clear()
-                     Bas(f, "buttonLotCikar")
+                     Tikla(f, "buttonLotCikar")
                      Gelmeli("Miktar Değiştirildi. Arttırma.")
                      Assert.Equal(120, Sayi(LotBul(f, lotNo).SubItems(2).Text))
                      Kutu(f, "textBoxLotEksikMiktar").Text = "30"
                      Mesajlar.Clear()
-                     Bas(f, "buttonLotCikar")
+                     Tikla(f, "buttonLotCikar")
                      Gelmeli("Miktar Değiştirildi. Eksiltme.")
                      Dim alinmis As ListViewItem = LotBul(f, lotNo)
                      Assert.Equal(90, Sayi(alinmis.SubItems(2).Text))
@@ -78,13 +78,13 @@ Public Class LotTestleri
 
                      ' Yerleşmemişe Al: off its address.
                      Isaretle(f, "radioButtonYerCikar", True)
-                     Bas(f, "buttonLotCikar")
+                     Tikla(f, "buttonLotCikar")
                      Gelmeli("Yerleştirmemişe Alındı.")
                      Assert.Equal("---", LotBul(f, lotNo).SubItems(3).Text)
 
                      ' İptal Et: the lot leaves the lists.
                      Isaretle(f, "radioButtonLotİptal", True)
-                     Bas(f, "buttonLotCikar")
+                     Tikla(f, "buttonLotCikar")
                      Gelmeli("İptal Edildi.")
                      Assert.Null(LotBul(f, lotNo))
                      Assert.Empty(SunucuLotlari(lotNo, False).Rows)
@@ -103,12 +103,12 @@ Public Class LotTestleri
                      Dim f As Frm_UretimLotIslemleriSiparisten = Acik(Of Frm_UretimLotIslemleriSiparisten)()
                      Dim emirler As ListView = Liste(f, "listViewUrun")
                      Kutu(f, "textBoxaranan").Text = "UE-000072"
-                     Bas(f, "buttonBul")
+                     Tikla(f, "buttonBul")
                      Dim satir As ListViewItem = EmirSatiri(emirler, "7103")
                      Dim kalan As Double = Sayi(satir.SubItems(3).Text)
                      Assert.Equal(600, kalan)
                      Sec(emirler, satir)
-                     Bas(f, "buttonUretimLotla")
+                     Tikla(f, "buttonUretimLotla")
                      Assert.Equal(1, CType(Alan(f, "tabControl1"), TabControl).SelectedIndex)
                      Assert.Equal("Meyve Suyu 1 lt", CType(Alan(f, "label1LotlanacakUrun"), Label).Text)
 
@@ -118,7 +118,7 @@ Public Class LotTestleri
                      Kutu(f, "textBox_adet").Text = "120"
                      Kutu(f, "textBoxPartiNo").Text = "T5-SIPARIS"
                      Tarih(f, "dateTimePickerSkt").Value = Date.Today.AddDays(700)
-                     Bas(f, "button_Kaydet")
+                     Tikla(f, "button_Kaydet")
                      Gelmeli("1 Adet Lot Eklendi.")
 
                      ' The order list is reloaded: the line now has 480 to produce.
@@ -149,13 +149,13 @@ Public Class LotTestleri
                      Tarih(f, "dateTimePickerSkt").Value = Date.Today.AddDays(400)
                      Tarih(f, "dateTimePickerUretimTarihi").Value = Date.Today.AddDays(-2)
                      Kutu(f, "textBoxPartiNo").Text = "T5-PARTI-20"
-                     Bas(f, "button_Kaydet")
+                     Tikla(f, "button_Kaydet")
                      Gelmeli("1 Adet Lot Eklendi.")
 
                      Sekme(f, 1)
                      Isaretle(f, "checkBoxDetaylilotara", True)
                      Kutu(f, "textBoxLotBarkod").Text = "T5-PARTI-20"
-                     Bas(f, "button1")
+                     Tikla(f, "button1")
                      Dim lotlar As ListView = Liste(f, "listViewLotListesi")
                      Assert.Equal(1, lotlar.Items.Count)
                      Assert.Equal("PK001", lotlar.Items(0).SubItems(7).Text)
@@ -185,7 +185,7 @@ Public Class LotTestleri
 
                      Kutu(f, "text_s_koli1").Text = "9"
                      Kutu(f, "text_s_adet1").Text = "7"
-                     Bas(f, "btn_guncelle")
+                     Tikla(f, "btn_guncelle")
                      Dim kayit As DataTable = Sorgu("SELECT URUNKOD, ADRES, SAYIM_KOLI, SAYIM_ADET, SAYIM_ANABRM_TOP, DEPO FROM TBL_DSONUSAYIMDETAY WHERE LOTNO = 'LT000101' AND SAYIMNO = 1")
                      Assert.Equal(1, kayit.Rows.Count)
                      Assert.Equal("GD001", kayit.Rows(0)(0).ToString())
@@ -200,7 +200,7 @@ Public Class LotTestleri
                      Assert.Equal("", Kutu(f, "textBoxLotno").Text)
 
                      Sec(sayimlar, satir)
-                     Bas(f, "buttonSil")
+                     Tikla(f, "buttonSil")
                      Assert.Empty(Sorgu("SELECT ID FROM TBL_DSONUSAYIMDETAY WHERE LOTNO = 'LT000101' AND SAYIMNO = 1").Rows)
                      Assert.DoesNotContain("LT000101", sayimlar.Items.Cast(Of ListViewItem)().Select(Function(o) o.SubItems(1).Text))
                      f.Close()
@@ -216,21 +216,21 @@ Public Class LotTestleri
                      Mesajlar.Clear()
                      MenudenAc("16")
                      Dim f As Frm_LotIslemleri = Acik(Of Frm_LotIslemleri)()
-                     Bas(f, "buttonkaydetLotyerlestir")
+                     Tikla(f, "buttonkaydetLotyerlestir")
                      Gelmeli("Lot Kaydedilecek Hücreyi Listeden Seçiniz!")
                      Sekme(f, 2)
-                     Bas(f, "button_Kaydet")
+                     Tikla(f, "button_Kaydet")
                      Gelmeli("Lütfen Yerleştirilecek Ürün Okutunuz Veya Listeden Bulunuz!")
-                     Bas(f, "buttonbul")
+                     Tikla(f, "buttonbul")
                      Gelmeli("Aranacak Bilgi Girilmemiş!")
                      Sekme(f, 1)
-                     Bas(f, "buttonLotCikar")
+                     Tikla(f, "buttonLotCikar")
                      Gelmeli("Lütfen Lotu Okutunuz Veya Listeden Bulunuz!")
 
                      ' LT000104 holds 48: taking 100 is refused.
                      Assert.Equal(48, Sayi(LotBul(f, "LT000104").SubItems(2).Text))
                      Kutu(f, "textBoxLotEksikMiktar").Text = "100"
-                     Bas(f, "buttonLotCikar")
+                     Tikla(f, "buttonLotCikar")
                      Assert.Equal(48, Sayi(LotBul(f, "LT000104").SubItems(2).Text))
                      Assert.Equal(48, Convert.ToDouble(SunucuLotlari("LT000104", False).Rows(0)(4)))
 
@@ -238,12 +238,12 @@ Public Class LotTestleri
                      Dim onceki As Integer = SunucuLotlari("PK001", True).Rows.Count
                      Sekme(f, 2)
                      Kutu(f, "textBox_barkodu").Text = "PK001"
-                     Bas(f, "buttonbul")
+                     Tikla(f, "buttonbul")
                      Dim urunler As ListView = Liste(f, "listViewUrun")
                      Sec(urunler, urunler.Items(0))
                      Kutu(f, "textBox_adet").Text = ""
                      Tarih(f, "dateTimePicker1").Value = Date.Today.AddDays(365)
-                     Bas(f, "button_Kaydet")
+                     Tikla(f, "button_Kaydet")
                      Gelmeli("1 Adet Lot Eklendi.")
                      Assert.Equal(onceki, SunucuLotlari("PK001", True).Rows.Count)
                      f.Close()
@@ -261,28 +261,28 @@ Public Class LotTestleri
                      Dim f As Frm_UretimLotIslemleriSiparisten = Acik(Of Frm_UretimLotIslemleriSiparisten)()
                      Dim emirler As ListView = Liste(f, "listViewUrun")
                      Dim kalan As Double = Sayi(EmirSatiri(emirler, "7101").SubItems(3).Text)
-                     Bas(f, "buttonUretimLotla")
+                     Tikla(f, "buttonUretimLotla")
                      Gelmeli("Üretim Yapılacak Emir Listeden Seçiniz!")
                      Sekme(f, 1)
                      Mesajlar.Clear()
-                     Bas(f, "button_Kaydet")
+                     Tikla(f, "button_Kaydet")
                      Gelmeli("Üretim Yapılacak Emir Listeden Seçiniz!")
                      Sekme(f, 0)
                      Sec(emirler, EmirSatiri(emirler, "7101"))
-                     Bas(f, "buttonUretimLotla")
+                     Tikla(f, "buttonUretimLotla")
                      Kutu(f, "textBox_adet").Text = "40"
                      Tarih(f, "dateTimePickerSkt").Value = Date.Today.AddDays(300)
-                     Bas(f, "button_Kaydet")
+                     Tikla(f, "button_Kaydet")
                      Gelmeli("Personel Seçilmemiş!")
                      Secim(f, "comboBoxPersonel").SelectedIndex = 0
-                     Bas(f, "button_Kaydet")
+                     Tikla(f, "button_Kaydet")
                      Gelmeli("Makine Seçilmemiş!")
                      Secim(f, "comboBoxMakina").SelectedIndex = 0
-                     Bas(f, "button_Kaydet")
+                     Tikla(f, "button_Kaydet")
                      Gelmeli("Vardiya Seçilmemiş!")
                      Assert.DoesNotContain(Mesajlar, Function(m) m IsNot Nothing AndAlso m.Contains("Lot Eklendi"))
                      Kutu(f, "textBoxaranan").Text = ""
-                     Bas(f, "buttonBul")
+                     Tikla(f, "buttonBul")
                      Assert.Equal(kalan, Sayi(EmirSatiri(emirler, "7101").SubItems(3).Text))
                      f.Close()
                  End Sub)
@@ -298,18 +298,18 @@ Public Class LotTestleri
                      Dim f As Frm_DonemsayimLotlu = LotluSayimAc(False)
                      Sekme(f, 1)
                      Kutu(f, "textBoxLotno").Text = "LT00010"
-                     Bas(f, "buttonLotBul")
+                     Tikla(f, "buttonLotBul")
                      Gelmeli("Aynı Numaralı Birden Fazla Kayıt Var!")
                      Assert.Equal("", CStr(Alan(f, "LotNo")))
 
                      Tara("LT000103")
                      Assert.True(Bekle(Function() CStr(Alan(f, "LotNo")) = "LT000103" AndAlso Kutu(f, "textBox_urunkod").Text = "GD002"))
                      Kutu(f, "text_s_koli1").Text = "1"
-                     Bas(f, "btn_guncelle")
+                     Tikla(f, "btn_guncelle")
                      Tara("LT000103")
                      Assert.True(Bekle(Function() CStr(Alan(f, "LotNo")) = "LT000103"))
                      Kutu(f, "text_s_koli1").Text = "2"
-                     Bas(f, "btn_guncelle")
+                     Tikla(f, "btn_guncelle")
                      Gelmeli("Sayılmış")
                      Dim kayit As DataTable = Sorgu("SELECT SAYIM_KOLI FROM TBL_DSONUSAYIMDETAY WHERE LOTNO = 'LT000103' AND SAYIMNO = 1")
                      Assert.Equal(1, kayit.Rows.Count)
@@ -317,7 +317,7 @@ Public Class LotTestleri
 
                      Dim sayimlar As ListView = Liste(f, "listViewLotlistesiSayimlar")
                      Sec(sayimlar, sayimlar.Items.Cast(Of ListViewItem)().Single(Function(o) o.SubItems(1).Text = "LT000103"))
-                     Bas(f, "buttonSil")
+                     Tikla(f, "buttonSil")
                      Assert.Empty(Sorgu("SELECT ID FROM TBL_DSONUSAYIMDETAY WHERE LOTNO = 'LT000103' AND SAYIMNO = 1").Rows)
                      f.Close()
                  End Sub)
@@ -337,7 +337,7 @@ Public Class LotTestleri
         Assert.Equal("1", Kutu(fis, "textBoxAmbar").Text)
         Isaretle(fis, "checkBoxSAyimLotlu", True)
         Isaretle(fis, "checkBoxLotsayimMiktar", miktarGelsin)
-        Bas(fis, "buttonSayimaBasla")
+        Tikla(fis, "buttonSayimaBasla")
         Return Acik(Of Frm_DonemsayimLotlu)()
     End Function
 
@@ -345,7 +345,7 @@ Public Class LotTestleri
     ' when the list does not have it.
     Private Shared Function LotBul(ByVal f As Form, ByVal lotNo As String) As ListViewItem
         Kutu(f, "textBoxLotBarkod").Text = lotNo
-        Bas(f, "button1")
+        Tikla(f, "button1")
         Dim lotlar As ListView = Liste(f, "listViewLotListesi")
         Dim oge As ListViewItem = lotlar.Items.Cast(Of ListViewItem)().FirstOrDefault(Function(o) o.Text = lotNo)
         If oge IsNot Nothing Then Sec(lotlar, oge)
@@ -366,42 +366,25 @@ Public Class LotTestleri
         Return t.Rows.Cast(Of DataRow)().Select(Function(r) r(1).ToString()).ToList()
     End Function
 
-    ' A control field; WithEvents controls are stored as "_name".
-    Private Shared Function Denetim(ByVal f As Object, ByVal ad As String) As Object
-        Try
-            Return Alan(f, ad)
-        Catch ex As MissingFieldException
-            Return Alan(f, "_" & ad)
-        End Try
-    End Function
-
-    Private Shared Sub Bas(ByVal f As Object, ByVal ad As String)
-        CType(Denetim(f, ad), Button).PerformClick()
-    End Sub
-
     Private Shared Sub Sekme(ByVal f As Object, ByVal sira As Integer)
-        CType(Denetim(f, "tabControl1"), TabControl).SelectedIndex = sira
+        Ogesi(Of TabControl)(f, "tabControl1").SelectedIndex = sira
     End Sub
 
     Private Shared Sub Isaretle(ByVal f As Object, ByVal ad As String, ByVal deger As Boolean)
-        Dim o As Object = Denetim(f, ad)
+        Dim o As Object = Alan(f, ad)
         If TypeOf o Is CheckBox Then CType(o, CheckBox).Checked = deger Else CType(o, RadioButton).Checked = deger
     End Sub
 
     Private Shared Function Liste(ByVal f As Object, ByVal ad As String) As ListView
-        Return CType(Denetim(f, ad), ListView)
-    End Function
-
-    Private Shared Function Kutu(ByVal f As Object, ByVal ad As String) As TextBox
-        Return CType(Denetim(f, ad), TextBox)
+        Return Ogesi(Of ListView)(f, ad)
     End Function
 
     Private Shared Function Secim(ByVal f As Object, ByVal ad As String) As ComboBox
-        Return CType(Denetim(f, ad), ComboBox)
+        Return Ogesi(Of ComboBox)(f, ad)
     End Function
 
     Private Shared Function Tarih(ByVal f As Object, ByVal ad As String) As DateTimePicker
-        Return CType(Denetim(f, ad), DateTimePicker)
+        Return Ogesi(Of DateTimePicker)(f, ad)
     End Function
 
     ' Waits for a message box with this text; the failure lists the messages that came.

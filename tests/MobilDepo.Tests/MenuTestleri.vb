@@ -105,44 +105,13 @@ Public Class MenuTestleri
                      MenudenAc("19")
                      Dim faturalar As Frm_Faturalar = Acik(Of Frm_Faturalar)()
                      Bas(faturalar, "buttonBul")
-                     Dim liste As ListView = CType(Al(faturalar, "listViewFislistesi"), ListView)
+                     Dim liste As ListView = CType(Alan(faturalar, "listViewFislistesi"), ListView)
                      Dim oge As ListViewItem = liste.Items.Cast(Of ListViewItem)().First(Function(o) o.Text.StartsWith("2"))
                      oge.Selected = True
                      oge.Focused = True
-                     DialogdaYap(Of Frm_AracaYukleme_KontYeniOnline)(Sub() Bas(faturalar, "buttonYukle"), AddressOf YapilmamislarListelenir)
+                     Dialogda(Of Frm_AracaYukleme_KontYeniOnline)(Sub() Bas(faturalar, "buttonYukle"), AddressOf YapilmamislarListelenir)
                      faturalar.Close()
                  End Sub)
-    End Sub
-
-    ' Taps the item with this tag on the menu that is shown.
-    Private Shared Sub Dokun(ByVal menu As Frm_Menu, ByVal etiket As String)
-        Dim liste As ListView = CType(Alan(menu, "listView1"), ListView)
-        Sec(liste, liste.Items.Cast(Of ListViewItem)().First(Function(o) o.Tag.ToString() = etiket))
-    End Sub
-
-    ' A control of a form; designer fields declared WithEvents keep it in "_name".
-    Private Shared Function Al(ByVal form As Object, ByVal ad As String) As Object
-        Try
-            Return Alan(form, ad)
-        Catch ex As MissingFieldException
-            Return Alan(form, "_" & ad)
-        End Try
-    End Function
-
-    ' Clicks a menu item, or a button after bringing up the tab page it is on, as the user does.
-    Private Shared Sub Bas(ByVal form As Object, ByVal ad As String)
-        Dim o As Object = Al(form, ad)
-        If TypeOf o Is MenuItem Then
-            CType(o, MenuItem).PerformClick()
-            Return
-        End If
-        Dim dugme As Button = CType(o, Button)
-        Dim sayfa As Control = dugme.Parent
-        Do Until sayfa Is Nothing OrElse TypeOf sayfa Is TabPage
-            sayfa = sayfa.Parent
-        Loop
-        If sayfa IsNot Nothing Then CType(sayfa.Parent, TabControl).SelectedTab = CType(sayfa, TabPage)
-        dugme.PerformClick()
     End Sub
 
     ' Opens the loading screen with this tag, chooses the first loading order of the loading seed
@@ -151,8 +120,8 @@ Public Class MenuTestleri
     Private Shared Sub BelgeyiAc(Of TOturum As Form, TDetay As Form)(ByVal etiket As String)
         MenudenAc(etiket)
         Dim oturum As TOturum = Acik(Of TOturum)()
-        Dim emirler As ComboBox = CType(Al(oturum, "comboBoxBolgeveoturumlar"), ComboBox)
-        Dim liste As ListView = CType(Al(oturum, "listv_Yuklenmemisler"), ListView)
+        Dim emirler As ComboBox = CType(Alan(oturum, "comboBoxBolgeveoturumlar"), ComboBox)
+        Dim liste As ListView = CType(Alan(oturum, "listv_Yuklenmemisler"), ListView)
         For i As Integer = 0 To emirler.Items.Count - 1
             If Not emirler.Items(i).ToString().StartsWith("YE2") Then Continue For
             emirler.SelectedIndex = i
@@ -160,17 +129,17 @@ Public Class MenuTestleri
         Next
         Assert.True(liste.Items.Count > 0, GetType(TOturum).Name & ": no document to do")
         For Each secim As String In {"comboArac", "comboBoxSofor"}
-            Dim kutu As ComboBox = CType(Al(oturum, secim), ComboBox)
+            Dim kutu As ComboBox = CType(Alan(oturum, secim), ComboBox)
             If kutu.Text = "" Then kutu.SelectedIndex = 0
         Next
         liste.Items(0).Selected = True
         liste.Items(0).Focused = True
-        DialogdaYap(Of TDetay)(Sub() Bas(oturum, "buttonEkle"), AddressOf YapilmamislarListelenir)
+        Dialogda(Of TDetay)(Sub() Bas(oturum, "buttonEkle"), AddressOf YapilmamislarListelenir)
         oturum.Close()
     End Sub
 
     ' The detail form lists exactly its document's lines with DURUM 0, and all of them once the box
-    ' is cleared.
+    ' is cleared; then it is closed.
     Private Shared Sub YapilmamislarListelenir(ByVal detay As Form)
         Dim fis As String = Alan(detay, "gelen_fislogref").ToString()
         Dim izgara As DataGrid = CType(Alan(detay, "dataGrid_URUN"), DataGrid)
@@ -180,31 +149,6 @@ Public Class MenuTestleri
         Assert.Equal(yapilmamis, CType(izgara.DataSource, DataTable).Rows.Count)
         CType(Alan(detay, "checkBoxToplnmamislar"), CheckBox).Checked = False
         Assert.Equal(tumu, CType(izgara.DataSource, DataTable).Rows.Count)
-    End Sub
-
-    ' ShowDialog holds the caller until the dialog closes: what the test does on it runs from a
-    ' timer inside the dialog's loop, then the dialog is closed.
-    Private Shared Sub DialogdaYap(Of T As Form)(ByVal ac As Action, ByVal ne As Action(Of T))
-        Dim yapildi As Boolean = False
-        Dim hata As Exception = Nothing
-        Dim zamanlayici As New Timer With {.Interval = 100}
-        AddHandler zamanlayici.Tick, Sub()
-                                         Dim f As T = Acik(Of T)()
-                                         ' Not while its Load is still running (a message box it shows runs this loop too).
-                                         If f Is Nothing OrElse Not f.Visible OrElse New StackTrace().GetFrames().Any(Function(k) k.GetMethod() IsNot Nothing AndAlso k.GetMethod().Name = "OnLoad") Then Return
-                                         zamanlayici.Stop()
-                                         Try
-                                             ne(f)
-                                         Catch ex As Exception
-                                             hata = ex
-                                         End Try
-                                         yapildi = True
-                                         f.Close()
-                                     End Sub
-        zamanlayici.Start()
-        ac()
-        zamanlayici.Dispose()
-        If hata IsNot Nothing Then Throw New Exception(hata.ToString(), hata)
-        Assert.True(yapildi, GetType(T).Name & " did not open: " & String.Join(" | ", Mesajlar))
+        detay.Close()
     End Sub
 End Class

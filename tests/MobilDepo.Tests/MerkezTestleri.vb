@@ -34,7 +34,7 @@ Public Class MerkezTestleri
                      Mesajlar.Clear()
                      kutuphanem.SqlceKomutCalistir("INSERT INTO TBL_URUN (LOGICALREF,KODU,ADI,KOLIICI) VALUES ('999','ESKI','Eski Ürün',1)", False)
                      MenudenAc("6")
-                     Bas(Acik(Of Frm_Bilgi_Al)(), "btn_bilgial")
+                     Tikla(Acik(Of Frm_Bilgi_Al)(), "btn_bilgial")
                      Assert.True(MesajGeldi("Aktarım Tamamlandı"))
 
                      Frm_Menu.depo_webservis.OturumAc()
@@ -70,17 +70,17 @@ Public Class MerkezTestleri
                          Dim filtre As Frm_sayim_filtre = Acik(Of Frm_sayim_filtre)()
                          Ogesi(Of ComboBox)(filtre, "comboBox_ambar").SelectedIndex = 0
                          SecKutu(Ogesi(Of ComboBox)(filtre, "comboBox1"), "İÇECEK")
-                         Bas(filtre, "button1")
+                         Tikla(filtre, "button1")
                          Dim sayim As Frm_sayim = Acik(Of Frm_sayim)()
                          Ogesi(Of TextBox)(sayim, "textBox_aranan").Text = "IC002"
-                         Bas(sayim, "button1")
+                         Tikla(sayim, "button1")
                          Dim grid As DataGrid = Ogesi(Of DataGrid)(sayim, "dataGrid_URUN")
                          grid.CurrentCell = New DataGridCell(0, 1)
                          Assert.Equal("IC002", Ogesi(Of TextBox)(sayim, "textBox_urunkod").Text)
-                         Bas(sayim, "buttonSayim")
+                         Tikla(sayim, "buttonSayim")
                          Ogesi(Of TextBox)(sayim, "text_s_koli1").Text = "2"
                          Ogesi(Of TextBox)(sayim, "text_s_adet1").Text = "3"
-                         Bas(sayim, "btn_guncelle")
+                         Tikla(sayim, "btn_guncelle")
                          Dim sayilan As DataRow = Sorgu("SELECT SAYIM_ANABRM_TOP,AKTARIM FROM TBL_SAYIM WHERE URUN_LOGREF='5' AND DEPO='1'").Rows(0)
                          Assert.Equal(27D, Convert.ToDecimal(sayilan(0)))
                          Assert.Equal("0", sayilan(1).ToString())
@@ -90,13 +90,13 @@ Public Class MerkezTestleri
                          Dim fis As Frm_DonemSayimFis = Acik(Of Frm_DonemSayimFis)()
                          Dim oturumlar As ListView = Ogesi(Of ListView)(fis, "listv_liste")
                          Dokun(oturumlar, oturumlar.Items.Cast(Of ListViewItem).First(Function(o) o.Text = "2"))
-                         Bas(fis, "buttonSayimaBasla")
+                         Tikla(fis, "buttonSayimaBasla")
                          Dim donem As Frm_Donemsayim = Acik(Of Frm_Donemsayim)()
                          Tara("8691111000038")
                          Assert.True(Bekle(Function() Ogesi(Of TextBox)(donem, "textBox_urunkod").Text = "IC002"))
                          Ogesi(Of TextBox)(donem, "text_s_koli1").Text = "1"
                          Ogesi(Of TextBox)(donem, "text_s_adet1").Text = "5"
-                         Bas(donem, "btn_guncelle")
+                         Tikla(donem, "btn_guncelle")
                          Dim donemde As DataRow = Sorgu("SELECT SAYIM_ANABRM_TOP,DEPO FROM TBL_DSONUSAYIM WHERE SAYIMNO=2 AND URUN_LOGREF='5'").Rows(0)
                          Assert.Equal(17D, Convert.ToDecimal(donemde(0)))
                          Assert.Equal("2", donemde(1).ToString())
@@ -108,13 +108,13 @@ Public Class MerkezTestleri
                          Assert.True(Bekle(Function() Ogesi(Of TextBox)(urun, "textBox_urunkod").Text = "PK001"))
                          Ogesi(Of TabControl)(urun, "tabControl1").SelectedIndex = 1
                          Ogesi(Of TextBox)(urun, "textBox_yeniad").Text = yeniAd
-                         Bas(urun, "btn_guncelle")
+                         Tikla(urun, "btn_guncelle")
                          Assert.True(MesajGeldi("Kayıt Edildi."))
                          Assert.Equal(yeniAd & ",0", Satirlar("SELECT YENIAD,AKTARIM FROM TBL_URUNGUNCELBILGI WHERE URUN_LOGREF='8'"))
 
                          ' "Bilgi Gönderme": all three go to head office and are marked sent or removed.
                          MenudenAc("7")
-                         Bas(Acik(Of Frm_Bilgi_Gonder)(), "btn_bilgial")
+                         Tikla(Acik(Of Frm_Bilgi_Gonder)(), "btn_bilgial")
                          Assert.True(MesajGeldi("Aktarım Tamamlandı."))
                          Assert.Equal("1", Satirlar("SELECT AKTARIM FROM TBL_SAYIM WHERE URUN_LOGREF='5' AND DEPO='1'"))
                          Assert.Equal(0, Sorgu("SELECT * FROM TBL_DSONUSAYIM WHERE SAYIMNO=2").Rows.Count)
@@ -151,7 +151,7 @@ Public Class MerkezTestleri
                      Assert.Equal({"5", "2", "1"}, {satir(0).ToString(), satir(1).ToString(), satir(2).ToString()})
                      Assert.Equal(14D, Convert.ToDecimal(satir(3)))
 
-                     Bas(kabul, "menuItem4")
+                     Tikla(kabul, "menuItem4")
                      Assert.True(MesajGeldi("İrsaliye Kayıt Edildi."))
                      Assert.Equal("1", Sorgu("SELECT AKTARIM FROM TBL_URUNKABUL WHERE FISNO=" & no).Rows(0)(0).ToString())
                      ' Head office: a new wholesale-sales return note and 14 more units of IC002 in warehouse 1.
@@ -171,12 +171,12 @@ Public Class MerkezTestleri
                      Dim bekleyen As Double = Frm_Menu.depo_webservis.pda_alim_bekleyen_siparis_anabrmmiktar_getir("1", "1", 30, "GD003", False)
                      Dim kabul As Frm_UrunKabul = YeniKabul(0, "Fazla gelen yağ")
                      Ogesi(Of TextBox)(kabul, "textBox_barkodu_alim").Text = "GD003"
-                     Bas(kabul, "button3")
+                     Tikla(kabul, "button3")
                      Assert.Equal((bekleyen \ 12).ToString(), Ogesi(Of TextBox)(kabul, "textBox_bekleyen_koli").Text)
                      ' 12 units over what is pending.
                      Ogesi(Of TextBox)(kabul, "textBox_koli_alim").Text = ((bekleyen \ 12) + 1).ToString()
                      Ogesi(Of TextBox)(kabul, "textBox_adet_alim").Text = (bekleyen Mod 12).ToString()
-                     Bas(kabul, "button2")
+                     Tikla(kabul, "button2")
                      Assert.True(MesajGeldi("Muhasebeye Bildirildi"))
                      Assert.Equal(bekleyen + 12, Convert.ToDouble(Sorgu("SELECT ANABRM FROM TBL_URUNKABUL WHERE FISNO=" & Frm_UrunKabul.gelen_no).Rows(0)(0)))
 
@@ -208,19 +208,19 @@ Public Class MerkezTestleri
         Calistir(Sub()
                      Mesajlar.Clear()
                      MenudenAc("10")
-                     Bas(Acik(Of Frm_BorcListe)(), "buttonEkle")
+                     Tikla(Acik(Of Frm_BorcListe)(), "buttonEkle")
                      Dim fis As Frm_BorclanmaFis = Acik(Of Frm_BorclanmaFis)()
                      Ogesi(Of TextBox)(fis, "textBoxCariAra").Text = "Güneş"
-                     Bas(fis, "buttonCariBul")
+                     Tikla(fis, "buttonCariBul")
                      Assert.Equal("120.01.002 - Güneş Bakkaliye", Ogesi(Of ComboBox)(fis, "comboBoxCari").Text)
                      ' One line by barcode, one by product code.
                      For Each satir As String() In {New String() {"8690000000017", "5"}, New String() {"TM002", "3"}}
                          Ogesi(Of TextBox)(fis, "textBoxUrun").Text = satir(0)
                          Ogesi(Of TextBox)(fis, "textBoxMiktar").Text = satir(1)
-                         Bas(fis, "buttonEkle")
+                         Tikla(fis, "buttonEkle")
                      Next
                      Ogesi(Of TextBox)(fis, "textBoxAciklama").Text = aciklama
-                     Bas(fis, "buttonKaydet")
+                     Tikla(fis, "buttonKaydet")
 
                      Dim liste As Frm_BorcListe = Acik(Of Frm_BorcListe)()
                      Assert.NotNull(liste)
@@ -245,15 +245,16 @@ Public Class MerkezTestleri
                      MenudenAc("18")
                      Dim liste As Frm_Irsaliyeler = Acik(Of Frm_Irsaliyeler)()
                      ' "Yeni" opens the note as a dialog; it is filled in while it is shown.
-                     DiyalogdaYap(Of FormAlimIrsaliyeYeni)(Sub(yeni)
-                                                               Ogesi(Of TextBox)(yeni, "textBox_barkodu").Text = "8691111000014"
-                                                               Bas(yeni, "buttonbul")
-                                                               Assert.Equal("IC001", Ogesi(Of ListView)(yeni, "listViewUrun").Items(0).Text)
-                                                               Ogesi(Of TextBox)(yeni, "textBoxMiktar").Text = "48"
-                                                               Bas(yeni, "buttonEkle")
-                                                               Ogesi(Of TextBox)(yeni, "textBoxfisno").Text = "TD-2024-117"
-                                                               Bas(yeni, "menuItem1")
-                                                           End Sub, Sub() Bas(liste, "buttonYeni"))
+                     Dialogda(Of FormAlimIrsaliyeYeni)(Sub() Tikla(liste, "buttonYeni"),
+                         Sub(yeni)
+                             Ogesi(Of TextBox)(yeni, "textBox_barkodu").Text = "8691111000014"
+                             Tikla(yeni, "buttonbul")
+                             Assert.Equal("IC001", Ogesi(Of ListView)(yeni, "listViewUrun").Items(0).Text)
+                             Ogesi(Of TextBox)(yeni, "textBoxMiktar").Text = "48"
+                             Tikla(yeni, "buttonEkle")
+                             Ogesi(Of TextBox)(yeni, "textBoxfisno").Text = "TD-2024-117"
+                             Tikla(yeni, "menuItem1")
+                         End Sub)
                      Dim kayit As String = Mesajlar.Single(Function(m) m.EndsWith(" Nolu Fiş Kayıt Edildi."))
                      Dim no As String = kayit.Substring(0, kayit.IndexOf(" "))
                      ' The list opened after saving shows the new purchase note.
@@ -274,7 +275,7 @@ Public Class MerkezTestleri
             Calistir(Sub()
                          Mesajlar.Clear()
                          Dim onceki As String = Satirlar("SELECT ADI,TERMINAL,PAROLA,FIRMNR,DONEMNO FROM TBL_KULLANICI") & Satirlar("SELECT KOD,ADI FROM TBL_AMBAR ORDER BY KOD")
-                         Bas(menu, "menuItem5")
+                         Tikla(menu, "menuItem5")
                          Assert.True(MesajGeldi("Terminaliniz Merkeze Tanımlanmamış!"))
                          Assert.DoesNotContain(Mesajlar, Function(m) m.Contains("Aktarımları Tamamlandı"))
                          Assert.Equal(onceki, Satirlar("SELECT ADI,TERMINAL,PAROLA,FIRMNR,DONEMNO FROM TBL_KULLANICI") & Satirlar("SELECT KOD,ADI FROM TBL_AMBAR ORDER BY KOD"))
@@ -289,20 +290,6 @@ Public Class MerkezTestleri
         Return String.Join("|", Sorgu(sql).Rows.Cast(Of DataRow).Select(Function(r) String.Join(",", r.ItemArray)))
     End Function
 
-    ' A control or menu item of a form, whether declared WithEvents (field "_name") or not.
-    Private Function Ogesi(Of T)(ByVal form As Object, ByVal ad As String) As T
-        Try
-            Return CType(Alan(form, ad), T)
-        Catch ex As MissingFieldException
-            Return CType(Alan(form, "_" & ad), T)
-        End Try
-    End Function
-
-    Private Sub Bas(ByVal form As Object, ByVal ad As String)
-        Dim o As Object = Ogesi(Of Object)(form, ad)
-        If TypeOf o Is MenuItem Then CType(o, MenuItem).PerformClick() Else CType(o, Button).PerformClick()
-    End Sub
-
     ' A new receipt begun from "Mal Kabul Fişleri": type index (0 Alım, 1 İade), warehouse 1, note.
     Private Function YeniKabul(ByVal tur As Integer, ByVal aciklama As String) As Frm_UrunKabul
         MenudenAc("3")
@@ -310,69 +297,8 @@ Public Class MerkezTestleri
         Ogesi(Of ComboBox)(filtre, "comboBoxTur").SelectedIndex = tur
         Ogesi(Of ComboBox)(filtre, "comboBoxAmbar").SelectedIndex = 0
         Ogesi(Of TextBox)(filtre, "textBoxAciklama").Text = aciklama
-        Bas(filtre, "buttonYeni")
+        Tikla(filtre, "buttonYeni")
         Return Acik(Of Frm_UrunKabul)()
-    End Function
-
-    ' Runs the steps on the dialog of type T once it is shown by ac (which returns when it closes).
-    Private Sub DiyalogdaYap(Of T As Form)(ByVal adimlar As Action(Of T), ByVal ac As Action)
-        Dim hata As Exception = Nothing
-        Dim yapildi As Boolean = False
-        Dim zamanlayici As New Timer With {.Interval = 50}
-        AddHandler zamanlayici.Tick, Sub()
-                                         Dim f As T = Acik(Of T)()
-                                         If f Is Nothing OrElse Not f.Visible Then Return
-                                         zamanlayici.Stop()
-                                         yapildi = True
-                                         Try
-                                             adimlar(f)
-                                         Catch ex As Exception
-                                             hata = ex
-                                             f.Close()
-                                         End Try
-                                     End Sub
-        zamanlayici.Start()
-        ac()
-        zamanlayici.Dispose()
-        If hata IsNot Nothing Then Throw New Exception(hata.Message, hata)
-        Assert.True(yapildi)
-    End Sub
-
-    Private Sub SecKutu(ByVal kutu As ComboBox, ByVal metin As String)
-        kutu.SelectedIndex = kutu.Items.IndexOf(metin)
-    End Sub
-
-    ' A tap on a list row: it takes the focus and the selection.
-    Private Sub Dokun(ByVal liste As ListView, ByVal oge As ListViewItem)
-        oge.Focused = True
-        oge.Selected = True
-        Arayuz.Sec(liste, oge)
-    End Sub
-
-    ' The server's store, as a head-office administrator sees it.
-    Private Function DepoBaglantisi() As SqliteConnection
-        Dim bag As New SqliteConnection("Data Source=" & Environment.GetEnvironmentVariable("MOBILDEPO_STORE"))
-        bag.Open()
-        Using k As SqliteCommand = bag.CreateCommand()
-            k.CommandText = "PRAGMA busy_timeout = 5000"
-            k.ExecuteNonQuery()
-        End Using
-        Return bag
-    End Function
-
-    Private Function DepoKomutu(ByVal bag As SqliteConnection, ByVal sql As String, ByVal degerler() As Object) As SqliteCommand
-        Dim k As SqliteCommand = bag.CreateCommand()
-        k.CommandText = sql
-        For i As Integer = 0 To degerler.Length - 1
-            k.Parameters.AddWithValue("@P" & (i + 1), degerler(i))
-        Next
-        Return k
-    End Function
-
-    Private Function DepoYaz(ByVal sql As String, ByVal ParamArray degerler() As Object) As Integer
-        Using bag As SqliteConnection = DepoBaglantisi(), k As SqliteCommand = DepoKomutu(bag, sql, degerler)
-            Return k.ExecuteNonQuery()
-        End Using
     End Function
 
     Private Function DepoOku(ByVal sql As String, ByVal ParamArray degerler() As Object) As DataTable

@@ -1,7 +1,5 @@
 ' Picking, returned invoices and online loading against the central service (issue 5), picking
 ' from the document list (issue 9 item 2) and the part-picked lot line (issue 9 item 5).
-Imports Mono.Data.Sqlite
-
 Public Class ToplamaTestleri
 
     ' Menu "4": the documents of loading order YE1001; SF-1001 is picked by barcode and finished,
@@ -10,9 +8,7 @@ Public Class ToplamaTestleri
     Public Sub OturumdaBelgeBarkodlaToplanirVeMerkezdeToplandiGorunur()
         Dim menu As Frm_Menu = Kurulum.Menu()
         Calistir(Sub()
-                     Cevap = DialogResult.Yes
-                     Mesajlar.Clear()
-                     Dokun(menu, "4")
+                     EkranAc(menu, "4")
                      Dim oturum As Frm_ToplamaOturumagoreYeni = Acik(Of Frm_ToplamaOturumagoreYeni)()
                      EmriSec(oturum, "YE1001")
                      Dim bekleyen As ListView = Ogesi(Of ListView)(oturum, "listv_Yuklenmemisler")
@@ -54,9 +50,7 @@ Public Class ToplamaTestleri
     Public Sub SevkiyattanDonenFaturaTeslimAlinirVeMerkezeKaydedilir()
         Dim menu As Frm_Menu = Kurulum.Menu()
         Calistir(Sub()
-                     Cevap = DialogResult.Yes
-                     Mesajlar.Clear()
-                     Dokun(menu, "12")
+                     EkranAc(menu, "12")
                      Dim filtre As Frm_SevkiyattanDonen_Filtre = DonenBul("1006")
                      Dim liste As ListView = Ogesi(Of ListView)(filtre, "listv_liste")
                      Dim fatura As ListViewItem = Satir(liste, 0, "SF-1006")
@@ -89,9 +83,7 @@ Public Class ToplamaTestleri
     Public Sub FaturaOnlineAracaYuklenirVeListedenCikar()
         Dim menu As Frm_Menu = Kurulum.Menu()
         Calistir(Sub()
-                     Cevap = DialogResult.Yes
-                     Mesajlar.Clear()
-                     Dokun(menu, "19")
+                     EkranAc(menu, "19")
                      Dim faturalar As Frm_Faturalar = Acik(Of Frm_Faturalar)()
                      Ogesi(Of TextBox)(faturalar, "textBoxFisno").Text = "SF-1008"
                      Bas(faturalar, "buttonBul")
@@ -123,9 +115,7 @@ Public Class ToplamaTestleri
     Public Sub FiltredenAcilanToplamaIptalVeBitirSonrasiListeyeDoner()
         Dim menu As Frm_Menu = Kurulum.Menu()
         Calistir(Sub()
-                     Cevap = DialogResult.Yes
-                     Mesajlar.Clear()
-                     Dokun(menu, "25")
+                     EkranAc(menu, "25")
                      Dim filtre As Frm_Toplama_Filtre = Acik(Of Frm_Toplama_Filtre)()
                      Bas(filtre, "buttonGuncelle")
                      Dim liste As ListView = Ogesi(Of ListView)(filtre, "listv_liste")
@@ -169,9 +159,7 @@ Public Class ToplamaTestleri
     Public Sub LotluToplamadaEksikToplananSatirAcikKalir()
         Dim menu As Frm_Menu = Kurulum.Menu()
         Calistir(Sub()
-                     Cevap = DialogResult.Yes
-                     Mesajlar.Clear()
-                     Dokun(menu, "4")
+                     EkranAc(menu, "4")
                      Dim oturum As Frm_ToplamaOturumagoreYeni = Acik(Of Frm_ToplamaOturumagoreYeni)()
                      EmriSec(oturum, "YE1002")
                      Dim bekleyen As ListView = Ogesi(Of ListView)(oturum, "listv_Yuklenmemisler")
@@ -202,9 +190,7 @@ Public Class ToplamaTestleri
     Public Sub ToplamaSecimsizAcilmazListedeOlmayaniKaydetmezEksigiBildirir()
         Dim menu As Frm_Menu = Kurulum.Menu()
         Calistir(Sub()
-                     Cevap = DialogResult.Yes
-                     Mesajlar.Clear()
-                     Dokun(menu, "25")
+                     EkranAc(menu, "25")
                      Dim filtre As Frm_Toplama_Filtre = Acik(Of Frm_Toplama_Filtre)()
                      Bas(filtre, "buttonGuncelle")
                      Mesajlar.Clear()
@@ -239,9 +225,7 @@ Public Class ToplamaTestleri
     Public Sub DonenFaturadaOlmayanUrunKaydedilmezIptalFaturayiListedeBirakir()
         Dim menu As Frm_Menu = Kurulum.Menu()
         Calistir(Sub()
-                     Cevap = DialogResult.Yes
-                     Mesajlar.Clear()
-                     Dokun(menu, "12")
+                     EkranAc(menu, "12")
                      Dim filtre As Frm_SevkiyattanDonen_Filtre = DonenBul("1007")
                      Mesajlar.Clear()
                      Bas(filtre, "btnYukle")
@@ -262,42 +246,11 @@ Public Class ToplamaTestleri
                  End Sub)
     End Sub
 
-    ' Taps the item with this tag on the menu that is shown.
-    Private Shared Sub Dokun(ByVal menu As Frm_Menu, ByVal etiket As String)
-        Dim liste As ListView = Ogesi(Of ListView)(menu, "listView1")
-        Sec(liste, liste.Items.Cast(Of ListViewItem)().First(Function(o) o.Tag.ToString() = etiket))
-    End Sub
-
-    ' A tap on a list row: it takes the focus and the selection.
-    Private Shared Sub Dokun(ByVal liste As ListView, ByVal oge As ListViewItem)
-        oge.Focused = True
-        oge.Selected = True
-        Sec(liste, oge)
-    End Sub
-
-    ' A control or menu item of a form, whether declared WithEvents (field "_name") or not.
-    Private Shared Function Ogesi(Of T)(ByVal form As Object, ByVal ad As String) As T
-        Try
-            Return CType(Alan(form, ad), T)
-        Catch ex As MissingFieldException
-            Return CType(Alan(form, "_" & ad), T)
-        End Try
-    End Function
-
-    ' Clicks a menu item, or a button after bringing up the tab page it is on, as the user does.
-    Private Shared Sub Bas(ByVal form As Object, ByVal ad As String)
-        Dim o As Object = Ogesi(Of Object)(form, ad)
-        If TypeOf o Is MenuItem Then
-            CType(o, MenuItem).PerformClick()
-            Return
-        End If
-        Dim dugme As Button = CType(o, Button)
-        Dim sayfa As Control = dugme.Parent
-        Do Until sayfa Is Nothing OrElse TypeOf sayfa Is TabPage
-            sayfa = sayfa.Parent
-        Loop
-        If sayfa IsNot Nothing Then CType(sayfa.Parent, TabControl).SelectedTab = CType(sayfa, TabPage)
-        dugme.PerformClick()
+    ' Questions answered Yes and no messages yet; the item with this tag tapped on the menu.
+    Private Shared Sub EkranAc(ByVal menu As Frm_Menu, ByVal etiket As String)
+        Cevap = DialogResult.Yes
+        Mesajlar.Clear()
+        Dokun(menu, etiket)
     End Sub
 
     ' The row of the list whose column (0 = text) shows this value; fails when there is none.
@@ -306,13 +259,6 @@ Public Class ToplamaTestleri
         Assert.True(oge IsNot Nothing, deger & " is not listed")
         Return oge
     End Function
-
-    ' Chooses the loading order on the picking session screen; its documents are listed.
-    Private Shared Sub EmriSec(ByVal oturum As Frm_ToplamaOturumagoreYeni, ByVal no As String)
-        Dim emirler As ComboBox = Ogesi(Of ComboBox)(oturum, "comboBoxBolgeveoturumlar")
-        emirler.SelectedIndex = emirler.Items.Cast(Of Object).ToList().FindIndex(Function(o) o.ToString().StartsWith(no & "-"))
-        Assert.Equal(no & "-", emirler.Text.Substring(0, no.Length + 1))
-    End Sub
 
     ' The returned-invoice search for this number, on the open list form.
     Private Shared Function DonenBul(ByVal no As String) As Frm_SevkiyattanDonen_Filtre
@@ -326,10 +272,7 @@ Public Class ToplamaTestleri
     ' in cases and units; the given cases and units (if any) are typed over it and saved.
     Private Shared Sub Okut(ByVal form As Form, ByVal barkod As String, ByVal kod As String, ByVal koli As String, ByVal adet As String,
                             Optional ByVal yeniKoli As String = Nothing, Optional ByVal yeniAdet As String = Nothing)
-        Dim kutuKod As TextBox = Ogesi(Of TextBox)(form, "textBox_Kodu")
-        kutuKod.Text = ""
-        Tara(barkod)
-        Assert.True(Bekle(Function() kutuKod.Text = kod), kod & " not found by " & barkod)
+        Arayuz.Okut(form, barkod, kod)
         Assert.Equal({koli, adet}, {Ogesi(Of TextBox)(form, "textBox_koli").Text, Ogesi(Of TextBox)(form, "textBox_adet").Text})
         If yeniKoli IsNot Nothing Then Ogesi(Of TextBox)(form, "textBox_koli").Text = yeniKoli
         If yeniAdet IsNot Nothing Then Ogesi(Of TextBox)(form, "textBox_adet").Text = yeniAdet
@@ -345,54 +288,4 @@ Public Class ToplamaTestleri
     Private Shared Function Fisler(ByVal tablo As DataTable) As String()
         Return tablo.Rows.Cast(Of DataRow).Select(Function(r) r(0).ToString()).ToArray()
     End Function
-
-    ' Rows of the server's store, as a head-office administrator sees them, joined with "|".
-    Private Shared Function Merkezde(ByVal sql As String) As String()
-        Dim sonuc As New List(Of String)
-        Using bag As New SqliteConnection("Data Source=" & Environment.GetEnvironmentVariable("MOBILDEPO_STORE") & ";Read Only=True")
-            bag.Open()
-            Using k As SqliteCommand = bag.CreateCommand()
-                k.CommandText = sql
-                Using okuyucu As SqliteDataReader = k.ExecuteReader()
-                    While okuyucu.Read()
-                        sonuc.Add(String.Join("|", Enumerable.Range(0, okuyucu.FieldCount).Select(Function(i) Convert.ToString(okuyucu.GetValue(i), System.Globalization.CultureInfo.InvariantCulture))))
-                    End While
-                End Using
-            End Using
-        End Using
-        Return sonuc.ToArray()
-    End Function
-
-    ' ShowDialog holds the caller until the dialog closes: the steps on the dialog run from a timer
-    ' inside its loop. The steps must end by closing it through the form (finish or cancel);
-    ' otherwise the test closes it and fails.
-    Private Shared Sub Dialogda(Of T As Form)(ByVal ac As Action, ByVal adimlar As Action(Of T))
-        Dim acildi As Boolean = False
-        Dim kapandi As Boolean = False
-        Dim hata As Exception = Nothing
-        Dim zamanlayici As New Timer With {.Interval = 100}
-        AddHandler zamanlayici.Tick, Sub()
-                                         Dim f As T = Acik(Of T)()
-                                         ' Not while its Load is still running (a message box it shows runs this loop too).
-                                         If f Is Nothing OrElse Not f.Visible OrElse New StackTrace().GetFrames().Any(Function(k) k.GetMethod() IsNot Nothing AndAlso k.GetMethod().Name = "OnLoad") Then Return
-                                         zamanlayici.Stop()
-                                         acildi = True
-                                         AddHandler f.FormClosed, Sub() kapandi = True
-                                         Try
-                                             adimlar(f)
-                                         Catch ex As Exception
-                                             hata = ex
-                                         End Try
-                                         If Not kapandi Then
-                                             f.Close()
-                                             kapandi = False
-                                         End If
-                                     End Sub
-        zamanlayici.Start()
-        ac()
-        zamanlayici.Dispose()
-        If hata IsNot Nothing Then Throw New Exception(hata.ToString(), hata)
-        Assert.True(acildi, GetType(T).Name & " did not open: " & String.Join(" | ", Mesajlar))
-        Assert.True(kapandi, GetType(T).Name & " stayed open: " & String.Join(" | ", Mesajlar))
-    End Sub
 End Class

@@ -1,8 +1,6 @@
 ' Truck loading and its check against the central service stand-in (issue 6) and the loading items
 ' of issue 9 (3: the loading order number reaches the server; 4: the bulk upload; 5: a part-loaded
 ' lot line stays open). Loading seed: orders YE2001-YE2004, documents 2001-2011.
-Imports Mono.Data.Sqlite
-
 Public Class YuklemeTestleri
 
     ' The list screen gives a loading order with none its vehicle and driver; head office then
@@ -13,9 +11,7 @@ Public Class YuklemeTestleri
         Calistir(Sub()
                      menu.Close()
                      Mesajlar.Clear()
-                     MenudenAc("13")
-                     Dim oturum As Frm_AracaYuklemeOturumagore = Acik(Of Frm_AracaYuklemeOturumagore)()
-                     EmriSec(oturum, "YE2002")
+                     Dim oturum As Frm_AracaYuklemeOturumagore = EmirEkrani(Of Frm_AracaYuklemeOturumagore)("13", "YE2002")
                      Frm_Menu.depo_webservis.OturumAc()
                      Bas(oturum, "btnAracaYukle")
                      Assert.True(MesajGeldi("Dikkat Şöför Seçilmemiş."))
@@ -30,9 +26,7 @@ Public Class YuklemeTestleri
                      Assert.Equal("S03", Frm_Menu.depo_webservis.pda_YuklemeEmirSoforugetir("YE2002"))
 
                      ' A new list screen shows them as soon as the order is chosen.
-                     MenudenAc("13")
-                     oturum = Acik(Of Frm_AracaYuklemeOturumagore)()
-                     EmriSec(oturum, "YE2002")
+                     oturum = EmirEkrani(Of Frm_AracaYuklemeOturumagore)("13", "YE2002")
                      Assert.Equal("34DEF002", Ogesi(Of ComboBox)(oturum, "comboArac").Text)
                      Assert.Equal("Kemal Şahin", Ogesi(Of ComboBox)(oturum, "comboBoxSofor").Text)
                      Assert.Equal("S03", Ogesi(Of TextBox)(oturum, "textBoxSoforKod").Text)
@@ -48,13 +42,10 @@ Public Class YuklemeTestleri
         Calistir(Sub()
                      menu.Close()
                      Mesajlar.Clear()
-                     MenudenAc("13")
-                     Dim oturum As Frm_AracaYuklemeOturumagore = Acik(Of Frm_AracaYuklemeOturumagore)()
-                     EmriSec(oturum, "YE2001")
+                     Dim oturum As Frm_AracaYuklemeOturumagore = EmirEkrani(Of Frm_AracaYuklemeOturumagore)("13", "YE2001")
                      Assert.Equal("34ABC001", Ogesi(Of ComboBox)(oturum, "comboArac").Text)
                      Assert.Equal("Hasan Yıldırım", Ogesi(Of ComboBox)(oturum, "comboBoxSofor").Text)
-                     BelgeSec(Ogesi(Of ListView)(oturum, "listv_Yuklenmemisler"), 1, "YF-2001")
-                     Dialogda(Of Frm_AracaYukleme_KontYeni)(Sub() Bas(oturum, "buttonEkle"),
+                     BelgeyiYukle(Of Frm_AracaYukleme_KontYeni)(oturum, "YF-2001",
                          Sub(yukleme)
                              Assert.Equal(3, Sorgu("SELECT ID FROM TBL_YUKLEMEDETAY WHERE FISLOGREF = '2001' AND DURUM = 0").Rows.Count)
                              ' The whole line is proposed in cases and units: 40 = 2 cases of 20.
@@ -88,11 +79,8 @@ Public Class YuklemeTestleri
         Calistir(Sub()
                      menu.Close()
                      Mesajlar.Clear()
-                     MenudenAc("13")
-                     Dim oturum As Frm_AracaYuklemeOturumagore = Acik(Of Frm_AracaYuklemeOturumagore)()
-                     EmriSec(oturum, "YE2001")
-                     BelgeSec(Ogesi(Of ListView)(oturum, "listv_Yuklenmemisler"), 1, "YI-2002")
-                     Dialogda(Of Frm_AracaYukleme_KontYeni)(Sub() Bas(oturum, "buttonEkle"),
+                     Dim oturum As Frm_AracaYuklemeOturumagore = EmirEkrani(Of Frm_AracaYuklemeOturumagore)("13", "YE2001")
+                     BelgeyiYukle(Of Frm_AracaYukleme_KontYeni)(oturum, "YI-2002",
                          Sub(yukleme)
                              DepoYaz("UPDATE BELGE SET YUKLEMEEMRI_NO = NULL WHERE FISLOGREF = 2002")
                              Okut(yukleme, "8690000000031", "GD002")
@@ -115,16 +103,13 @@ Public Class YuklemeTestleri
         Calistir(Sub()
                      menu.Close()
                      Mesajlar.Clear()
-                     MenudenAc("13")
-                     Dim oturum As Frm_AracaYuklemeOturumagore = Acik(Of Frm_AracaYuklemeOturumagore)()
-                     EmriSec(oturum, "YE2002")
+                     Dim oturum As Frm_AracaYuklemeOturumagore = EmirEkrani(Of Frm_AracaYuklemeOturumagore)("13", "YE2002")
                      Bas(oturum, "buttonEkle")
                      Assert.True(MesajGeldi("Dikkat Yüklenecek Kaydı Listeden Seçiniz!.."))
                      For Each secim As String In {"comboArac", "comboBoxSofor"}
                          If Ogesi(Of ComboBox)(oturum, secim).Text = "" Then Ogesi(Of ComboBox)(oturum, secim).SelectedIndex = 1
                      Next
-                     BelgeSec(Ogesi(Of ListView)(oturum, "listv_Yuklenmemisler"), 1, "YF-2005")
-                     Dialogda(Of Frm_AracaYukleme_KontYeni)(Sub() Bas(oturum, "buttonEkle"),
+                     BelgeyiYukle(Of Frm_AracaYukleme_KontYeni)(oturum, "YF-2005",
                          Sub(yukleme)
                              Dim ad As TextBox = Ogesi(Of TextBox)(yukleme, "textBox_adi")
                              Tara("8692222000011")
@@ -151,9 +136,7 @@ Public Class YuklemeTestleri
         Calistir(Sub()
                      menu.Close()
                      Mesajlar.Clear()
-                     MenudenAc("14")
-                     Dim toplu As Frm_AracaYuklemeOturumagoreToplu = Acik(Of Frm_AracaYuklemeOturumagoreToplu)()
-                     EmriSec(toplu, "YE2003")
+                     Dim toplu As Frm_AracaYuklemeOturumagoreToplu = EmirEkrani(Of Frm_AracaYuklemeOturumagoreToplu)("14", "YE2003")
                      Dim yuklenmemis As ListView = Ogesi(Of ListView)(toplu, "listv_Yuklenmemisler")
                      Dim secilen As ListView = Ogesi(Of ListView)(toplu, "listViewYuklenmisler")
                      For Each no As String In {"YF-2007", "YF-2008", "YI-2009"}
@@ -173,7 +156,7 @@ Public Class YuklemeTestleri
                                  Bas(kontrol, "buttonKaydet")
                              Next
                              Bas(kontrol, "menuItem4")
-                         End Sub)
+                         End Sub, DialogResult.No)
                      toplu.Close()
                      Assert.Equal(0, Sorgu("SELECT ID FROM TBL_YUKLEMEDETAY WHERE FISLOGREF = 'TYE2003'").Rows.Count)
                      Assert.Equal({"2007", "2008"}, Yuklenenler("YE2003"))
@@ -190,11 +173,8 @@ Public Class YuklemeTestleri
         Calistir(Sub()
                      menu.Close()
                      Mesajlar.Clear()
-                     MenudenAc("24")
-                     Dim oturum As Frm_YuklemeKontrolOturumagore = Acik(Of Frm_YuklemeKontrolOturumagore)()
-                     EmriSec(oturum, "YE2001")
-                     BelgeSec(Ogesi(Of ListView)(oturum, "listv_Yuklenmemisler"), 1, "YF-2011")
-                     Dialogda(Of Frm_YuklemeKontrol_KontYeni)(Sub() Bas(oturum, "buttonEkle"),
+                     Dim oturum As Frm_YuklemeKontrolOturumagore = EmirEkrani(Of Frm_YuklemeKontrolOturumagore)("24", "YE2001")
+                     BelgeyiYukle(Of Frm_YuklemeKontrol_KontYeni)(oturum, "YF-2011",
                          Sub(kontrol)
                              Okut(kontrol, "8691111000014", "IC001")
                              Bas(kontrol, "buttonKaydet")
@@ -220,11 +200,8 @@ Public Class YuklemeTestleri
         Calistir(Sub()
                      menu.Close()
                      Mesajlar.Clear()
-                     MenudenAc("21")
-                     Dim oturum As Frm_AracaYuklemeOturumagoreLotlu = Acik(Of Frm_AracaYuklemeOturumagoreLotlu)()
-                     EmriSec(oturum, "YE2004")
-                     BelgeSec(Ogesi(Of ListView)(oturum, "listv_Yuklenmemisler"), 1, "YF-2010")
-                     Dialogda(Of Frm_AracaYukleme_KontYeniLotlu)(Sub() Bas(oturum, "buttonEkle"),
+                     Dim oturum As Frm_AracaYuklemeOturumagoreLotlu = EmirEkrani(Of Frm_AracaYuklemeOturumagoreLotlu)("21", "YE2004")
+                     BelgeyiYukle(Of Frm_AracaYukleme_KontYeniLotlu)(oturum, "YF-2010",
                          Sub(lotlu)
                              Tara("LT000101")
                              Assert.True(Bekle(Function() Yerelde("2010").StartsWith("20017:20:")), Yerelde("2010"))
@@ -241,39 +218,19 @@ Public Class YuklemeTestleri
 
     ' ----- helpers -----
 
-    ' A control of a form; designer fields declared WithEvents keep it in "_name".
-    Private Shared Function Ogesi(Of T)(ByVal form As Object, ByVal ad As String) As T
-        Try
-            Return CType(Alan(form, ad), T)
-        Catch ex As MissingFieldException
-            Return CType(Alan(form, "_" & ad), T)
-        End Try
+    ' Opens the session screen with this menu tag and chooses the loading order.
+    Private Shared Function EmirEkrani(Of T As Form)(ByVal etiket As String, ByVal emir As String) As T
+        MenudenAc(etiket)
+        Dim ekran As T = Acik(Of T)()
+        EmriSec(ekran, emir)
+        Return ekran
     End Function
 
-    ' Clicks a menu item, or a button after bringing up the tab page it is on, as the user does.
-    Private Shared Sub Bas(ByVal form As Object, ByVal ad As String)
-        Dim o As Object = Ogesi(Of Object)(form, ad)
-        If TypeOf o Is MenuItem Then
-            CType(o, MenuItem).PerformClick()
-            Return
-        End If
-        Dim dugme As Button = CType(o, Button)
-        Dim sayfa As Control = dugme.Parent
-        Do Until sayfa Is Nothing OrElse TypeOf sayfa Is TabPage
-            sayfa = sayfa.Parent
-        Loop
-        If sayfa IsNot Nothing Then CType(sayfa.Parent, TabControl).SelectedTab = CType(sayfa, TabPage)
-        dugme.PerformClick()
-    End Sub
-
-    Private Shared Sub SecKutu(ByVal kutu As ComboBox, ByVal metin As String)
-        kutu.SelectedIndex = kutu.Items.IndexOf(metin)
-    End Sub
-
-    ' Chooses the loading order in the list screen's first combo ("NO-label").
-    Private Shared Sub EmriSec(ByVal oturum As Form, ByVal no As String)
-        Dim emirler As ComboBox = Ogesi(Of ComboBox)(oturum, "comboBoxBolgeveoturumlar")
-        emirler.SelectedIndex = emirler.Items.Cast(Of Object)().ToList().FindIndex(Function(o) o.ToString().StartsWith(no & "-"))
+    ' Taps the document on the session screen and "Ekle"; the steps run on its loading form T. A local
+    ' copy left by an earlier opening is discarded ("No" to continuing it).
+    Private Shared Sub BelgeyiYukle(Of T As Form)(ByVal oturum As Form, ByVal no As String, ByVal adimlar As Action(Of T))
+        BelgeSec(Ogesi(Of ListView)(oturum, "listv_Yuklenmemisler"), 1, no)
+        Dialogda(Of T)(Sub() Bas(oturum, "buttonEkle"), adimlar, DialogResult.No)
     End Sub
 
     ' Taps the document whose number is in this column of the list.
@@ -281,14 +238,6 @@ Public Class YuklemeTestleri
         Dim oge As ListViewItem = liste.Items.Cast(Of ListViewItem)().First(Function(o) o.SubItems(sutun).Text = no)
         oge.Selected = True
         oge.Focused = True
-    End Sub
-
-    ' Scans a barcode into the detail form and waits until it shows the product.
-    Private Shared Sub Okut(ByVal form As Form, ByVal barkod As String, ByVal kod As String)
-        Dim kodu As TextBox = Ogesi(Of TextBox)(form, "textBox_Kodu")
-        kodu.Text = ""
-        Tara(barkod)
-        Assert.True(Bekle(Function() kodu.Text = kod), barkod & " → " & kodu.Text)
     End Sub
 
     ' The local lines of a document: LINE_LOGREF:YUKLENENMIKTAR:DURUM in line order.
@@ -302,77 +251,5 @@ Public Class YuklemeTestleri
         Frm_Menu.depo_webservis.OturumAc()
         Return Frm_Menu.depo_webservis.pda_AracYuklemeFisListeGetirYeni(Frm_Menu.FirmaNo, Frm_Menu.DonemNo, True, "", "", "", emir, Frm_Menu.KullaniciAdi).
             Rows.Cast(Of DataRow)().Select(Function(r) r(0).ToString()).ToArray()
-    End Function
-
-    ' ShowDialog holds the caller until the dialog closes: the steps on the dialog run from a timer
-    ' inside its loop. A local copy of the document left by an earlier opening is discarded ("No"
-    ' to continuing it); every later question is answered Yes. The steps must end by closing the
-    ' dialog through the form (upload or cancel); otherwise the test closes it and fails.
-    Private Shared Sub Dialogda(Of T As Form)(ByVal ac As Action, ByVal adimlar As Action(Of T))
-        Dim acildi As Boolean = False
-        Dim kapandi As Boolean = False
-        Dim hata As Exception = Nothing
-        Dim zamanlayici As New Timer With {.Interval = 100}
-        AddHandler zamanlayici.Tick, Sub()
-                                         Dim f As T = Acik(Of T)()
-                                         ' Not while its Load is still running (a message box it shows runs this loop too).
-                                         If f Is Nothing OrElse Not f.Visible OrElse New StackTrace().GetFrames().Any(Function(k) k.GetMethod() IsNot Nothing AndAlso k.GetMethod().Name = "OnLoad") Then Return
-                                         zamanlayici.Stop()
-                                         acildi = True
-                                         Cevap = DialogResult.Yes
-                                         AddHandler f.FormClosed, Sub() kapandi = True
-                                         Try
-                                             adimlar(f)
-                                         Catch ex As Exception
-                                             hata = ex
-                                         End Try
-                                         If Not kapandi Then
-                                             f.Close()
-                                             kapandi = False
-                                         End If
-                                     End Sub
-        Cevap = DialogResult.No
-        zamanlayici.Start()
-        Try
-            ac()
-        Finally
-            zamanlayici.Dispose()
-            Cevap = DialogResult.Yes
-        End Try
-        If hata IsNot Nothing Then Throw New Exception(hata.ToString(), hata)
-        Assert.True(acildi, GetType(T).Name & " did not open: " & String.Join(" | ", Mesajlar))
-        Assert.True(kapandi, GetType(T).Name & " stayed open: " & String.Join(" | ", Mesajlar))
-    End Sub
-
-    ' The server's store, as a head-office administrator sees it.
-    Private Shared Function DepoBaglantisi() As SqliteConnection
-        Dim bag As New SqliteConnection("Data Source=" & Environment.GetEnvironmentVariable("MOBILDEPO_STORE"))
-        bag.Open()
-        Using k As SqliteCommand = bag.CreateCommand()
-            k.CommandText = "PRAGMA busy_timeout = 5000"
-            k.ExecuteNonQuery()
-        End Using
-        Return bag
-    End Function
-
-    Private Shared Sub DepoYaz(ByVal sql As String)
-        Using bag As SqliteConnection = DepoBaglantisi(), k As SqliteCommand = bag.CreateCommand()
-            k.CommandText = sql
-            k.ExecuteNonQuery()
-        End Using
-    End Sub
-
-    ' A one-column query on the store, as text.
-    Private Shared Function Merkezde(ByVal sql As String) As String()
-        Dim sonuc As New List(Of String)
-        Using bag As SqliteConnection = DepoBaglantisi(), k As SqliteCommand = bag.CreateCommand()
-            k.CommandText = sql
-            Using okuyucu As SqliteDataReader = k.ExecuteReader()
-                Do While okuyucu.Read()
-                    sonuc.Add(Convert.ToString(okuyucu.GetValue(0)))
-                Loop
-            End Using
-        End Using
-        Return sonuc.ToArray()
     End Function
 End Class
