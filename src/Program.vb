@@ -18,8 +18,9 @@ Public Class Program
     End Sub
 
     Public Shared Function IlkFormuAc() As Form
-        Dim klasor As String = Path.GetDirectoryName(Assembly.GetExecutingAssembly().GetName().CodeBase)
-        If Not File.Exists(Path.Combine(Path.GetDirectoryName(New Uri(Assembly.GetExecutingAssembly().GetName().CodeBase).LocalPath), "Veritabani.sdf")) Then Return New Frm_sql_yapilandir
+        Dim kod As String = Assembly.GetExecutingAssembly().GetName().CodeBase
+        If Not File.Exists(Path.Combine(Path.GetDirectoryName(New Uri(kod).LocalPath), "Veritabani.sdf")) Then Return New Frm_sql_yapilandir
+        Dim klasor As String = Path.GetDirectoryName(kod)
         Frm_Menu.baglantim = New SqlCeConnection("Data Source =" & klasor & "\Veritabani.sdf")
         Frm_Menu.baglantim.Open()
         Dim merkez As DataTable = kutuphanem.SqlceDatatableDoldur("SELECT IP,PORT,AMBAR1KULL,AMBAR2KULL,AMBAR3KULL,AMBAR4KULL,AMBAR5KULL,TICARIPRGTURU FROM TBL_MERKEZ", True)

@@ -18,7 +18,7 @@ Namespace MCSSLibNet
         Private ReadOnly tuslar As New List(Of Integer)
 
         Public Function ScanInit() As Integer
-            Tarama.Dinle(Me, Sub(veri) RaiseEvent ScannerDataEvent(Me, New ScannerDataArgs With {.ScanData = veri}))
+            ScanRead()
             Return 0
         End Function
 

@@ -96,10 +96,6 @@ Namespace System.Data.SqlServerCe
         Public Function ExecuteNonQuery() As Integer
             Dim toplam As Integer = 0
             For Each cumle As String In SqlCeCevirici.Cevir(CommandText)
-                If cumle.StartsWith("--ALTER COLUMN ") Then
-                    Dim parca As String() = cumle.Substring(15).Split(" "c)
-                    cumle = "SELECT " & parca(1) & " FROM " & parca(0) & " LIMIT 0"
-                End If
                 Using komut As SqliteCommand = SqliteKomutu(cumle)
                     toplam += komut.ExecuteNonQuery()
                 End Using
@@ -193,7 +189,7 @@ Namespace System.Data.SqlServerCe
             Dim m As Match = alterColumn.Match(sql)
             If m.Success Then
                 ' SQLite keeps any numeric precision in a numeric column: only the column must exist.
-                sonuc.Add("--ALTER COLUMN " & m.Groups(1).Value & " " & m.Groups(2).Value)
+                sonuc.Add("SELECT " & m.Groups(2).Value & " FROM " & m.Groups(1).Value & " LIMIT 0")
                 Return sonuc
             End If
             sql = DisaridaCevir(sql)
