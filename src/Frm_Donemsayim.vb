@@ -754,18 +754,6 @@ Partial Public Class Frm_Donemsayim
         If Frm_Menu.baglantim.State.ToString = "Closed" Then
             Frm_Menu.baglantim.Open()
         End If
-        Dim sayimsil As New SqlCeCommand()
-
-        sayimsil.Connection = Frm_Menu.baglantim
-        sayimsil.CommandText = "DELETE FROM TBL_DSONUSAYIM " & _
-                  "WHERE SAYIMNO=@P1 AND URUN_LOGREF=@P2 "
-
-        sayimsil.Parameters.Add("@P1", SqlDbType.Int).Value = gelen_sayimno
-        sayimsil.Parameters.Add("@P2", SqlDbType.NVarChar).Value = urun_logref
-        ' This runs outside the Try below, so a failure here reaches btn_guncelle_Click, which has
-        ' no catch.
-        sayimsil.ExecuteNonQuery()
-
         Try
             Dim cod As SqlCeCommand
             cod = New SqlCeCommand()
@@ -961,6 +949,17 @@ Partial Public Class Frm_Donemsayim
             cod.Parameters.Add("@P20", SqlDbType.NVarChar).Value = text_urunad.Text
             cod.Parameters.Add("@P21", SqlDbType.Decimal).Value = koliici
 
+            Dim sayimsil As New SqlCeCommand()
+
+            sayimsil.Connection = Frm_Menu.baglantim
+            sayimsil.CommandText = "DELETE FROM TBL_DSONUSAYIM " & _
+                      "WHERE SAYIMNO=@P1 AND URUN_LOGREF=@P2 "
+
+            sayimsil.Parameters.Add("@P1", SqlDbType.Int).Value = gelen_sayimno
+            sayimsil.Parameters.Add("@P2", SqlDbType.NVarChar).Value = urun_logref
+            ' This runs only once every box check above has passed, just before the insert, so a
+            ' refused save keeps the stored count.
+            sayimsil.ExecuteNonQuery()
             cod.ExecuteNonQuery()
             ' This is set only after the insert succeeds, so a failed save leaves the
             ' unsaved-count guard in place.

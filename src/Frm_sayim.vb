@@ -347,7 +347,7 @@ Public Class Frm_sayim
                 If checkBoxSecimotobarkod.Checked = True Then
                     Try
                         If DtUrunListe.Rows.Count = 1 Then
-                            dataGrid_URUN.CurrentCell = dataGrid_URUN.Item(1, 1)
+                            dataGrid_URUN.CurrentCell = New DataGridCell(0, 1)
                             tabControl1.SelectedIndex = 1
                         End If
                     Catch
@@ -738,17 +738,6 @@ Public Class Frm_sayim
             Frm_Menu.baglantim.Open()
         End If
 
-        Dim commanddelet As New SqlServerCe.SqlCeCommand
-        commanddelet.Connection = Frm_Menu.baglantim
-
-        ' The delete is outside the Try below and has already run when a field check further down
-        ' exits early or the insert fails. DEPO is matched as the string form of gelen_ambar_no,
-        ' the same form used when reading and inserting.
-        commanddelet.CommandText = "DELETE FROM TBL_SAYIM WHERE DEPO=@P1 AND URUN_LOGREF=@P2 "
-        commanddelet.Parameters.Add("@P1", SqlDbType.NVarChar).Value = gelen_ambar_no.ToString
-        commanddelet.Parameters.Add("@P2", SqlDbType.NVarChar).Value = urun_logref
-        commanddelet.ExecuteNonQuery()
-
         Try '''''''''''''''''''sayim kayıt alanı
 
             Dim command As New SqlServerCe.SqlCeCommand
@@ -924,6 +913,17 @@ Public Class Frm_sayim
             command.Parameters.Add("@P15", SqlDbType.Decimal).Value = ad_adet_5
             command.Parameters.Add("@P16", SqlDbType.Bit).Value = 0
             command.Parameters.Add("@P17", SqlDbType.NVarChar).Value = gelen_kategori
+
+            Dim commanddelet As New SqlServerCe.SqlCeCommand
+            commanddelet.Connection = Frm_Menu.baglantim
+
+            ' The delete runs only once every field check above has passed, just before the
+            ' insert, so a refused save keeps the stored count. DEPO is matched as the string form
+            ' of gelen_ambar_no, the same form used when reading and inserting.
+            commanddelet.CommandText = "DELETE FROM TBL_SAYIM WHERE DEPO=@P1 AND URUN_LOGREF=@P2 "
+            commanddelet.Parameters.Add("@P1", SqlDbType.NVarChar).Value = gelen_ambar_no.ToString
+            commanddelet.Parameters.Add("@P2", SqlDbType.NVarChar).Value = urun_logref
+            commanddelet.ExecuteNonQuery()
             command.ExecuteNonQuery()
 
             ' These writes use the grid column indexes from the style list, so the row shows the
