@@ -438,6 +438,7 @@ Public Class Frm_AracaYuklemeOturumagoreUrun_KontrolYok
             Frm_AracaYukleme_KontYeni.gelenPlaka = comboArac.Text
             Frm_AracaYukleme_KontYeni.gelenSoforKod = textBoxSoforKod.Text
             Frm_AracaYukleme_KontYeni.gelenYuklemeNo = YuklemeEmirno.ToString
+            Frm_AracaYukleme_KontYeni.gelenaracyuklemeoturum = Me
 
 
             Dim yene As New Frm_AracaYukleme_KontYeni
@@ -505,11 +506,13 @@ Public Class Frm_AracaYuklemeOturumagoreUrun_KontrolYok
     Private Sub comboBolge_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
 
 
-        ' Mode 0 lists unloaded documents by region. Mode 1 lists by the invoice number box.
+        ' Mode 0 lists unloaded documents by region. Mode 1 lists the chosen loading order's
+        ' unloaded documents and the loaded ones by the invoice number box.
         If aracyuklemesekli = 0 Then
 
             YuklenmemisleriListeleBolge(comboBoxoturumNo.Text)
         ElseIf aracyuklemesekli = 1 Then
+            YuklenmemisleriListeleBolge("", tabloyuklemeEmirleri.Rows(comboBoxoturumNo.SelectedIndex).Item(1).ToString)
             YuklenmisleriListeleFaturaNumarasinaGore(textBoxArananFaturano.Text)
         End If
 
@@ -549,15 +552,16 @@ Public Class Frm_AracaYuklemeOturumagoreUrun_KontrolYok
 
     End Sub
 
-    Private Sub YuklenmemisleriListeleBolge(ByVal bolgeno As String)
+    Private Sub YuklenmemisleriListeleBolge(ByVal bolgeno As String, Optional ByVal yuklemeemirno As String = "")
         Dim Tablo As Data.DataTable
         Dim KG As Double = 0
         Dim Hacim As Double = 0
         Try
             Frm_Menu.depo_webservis.OturumAc()
             ' In region mode bolgeno is the displayed text of comboBoxoturumNo, taken from column
-            ' 1 of the region table.
-            Tablo = Frm_Menu.depo_webservis.pda_AracYuklemeFisListeGetir(Frm_Menu.FirmaNo, Frm_Menu.DonemNo, False, "", 0, bolgeno, "", "", Frm_Menu.KullaniciAdi)
+            ' 1 of the region table. In loading order mode it is empty and yuklemeemirno narrows
+            ' the list to that order.
+            Tablo = Frm_Menu.depo_webservis.pda_AracYuklemeFisListeGetir(Frm_Menu.FirmaNo, Frm_Menu.DonemNo, False, "", 0, bolgeno, "", yuklemeemirno, Frm_Menu.KullaniciAdi)
             listv_Yuklenmemisler.Items.Clear()
             Dim k As Integer = 0
             While k < Tablo.Rows.Count
@@ -829,10 +833,13 @@ Public Class Frm_AracaYuklemeOturumagoreUrun_KontrolYok
 
     End Sub
     ''' <summary>
-    ''' Both calls fill listViewYuklenmisler and the loaded weight and volume boxes. The second
+    ''' In loading order mode the order's unloaded documents are listed again first. Both calls
+    ''' after it fill listViewYuklenmisler and the loaded weight and volume boxes. The second
     ''' call, by loading order number, runs last, so its result is what stays on screen.
+    ''' Frm_AracaYukleme_KontYeni calls it after an upload.
     ''' </summary>
     Public Sub yenile()
+        If aracyuklemesekli = 1 Then YuklenmemisleriListeleBolge("", YuklemeEmirno)
         YuklenmisleriListeleFaturaNumarasinaGore(textBoxArananFaturano.Text)
         YuklenmisleriListele(YuklemeEmirno)
     End Sub

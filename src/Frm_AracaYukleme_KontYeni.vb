@@ -27,7 +27,11 @@ Public Class Frm_AracaYukleme_KontYeni
         Public Shared gelenPlaka As String
         Public Shared gelenSoforKod As String
 
-        Public Shared gelenaracyuklemeoturum As Frm_AracaYuklemeOturumagore
+        ''' <summary>
+        ''' The session form that opened this one (Frm_AracaYuklemeOturumagore or
+        ''' Frm_AracaYuklemeOturumagoreUrun_KontrolYok, both with a public yenile).
+        ''' </summary>
+        Public Shared gelenaracyuklemeoturum As Object
 
         Private yuklenecekkalemsayisi As Int32
         Private kontrolEdilenId As String

@@ -216,6 +216,45 @@ Public Class YuklemeTestleri
                  End Sub)
     End Sub
 
+    ' Issue 13: loading without product check (tag 15) in order mode lists the chosen order's
+    ' documents still to load; one loaded there leaves the list and head office has it loaded on the
+    ' order's vehicle and driver. Documents 2001 and 2002 are set back to not loaded around it.
+    <Fact>
+    Public Sub KontrolsuzYuklemedeEmrinBelgeleriListelenipYuklenir()
+        Dim menu As Frm_Menu = Kurulum.Menu()
+        Try
+            YuklenmemisYap()
+            Calistir(Sub()
+                         menu.Close()
+                         Mesajlar.Clear()
+                         MenudenAc("15")
+                         Dim oturum As Frm_AracaYuklemeOturumagoreUrun_KontrolYok = Acik(Of Frm_AracaYuklemeOturumagoreUrun_KontrolYok)()
+                         Dim emirler As ComboBox = Ogesi(Of ComboBox)(oturum, "comboBoxoturumNo")
+                         emirler.SelectedIndex = emirler.Items.Cast(Of Object)().ToList().FindIndex(Function(o) o.ToString().StartsWith("YE2001-"))
+                         Dim yuklenmemis As ListView = Ogesi(Of ListView)(oturum, "listv_Yuklenmemisler")
+                         Assert.Equal({"YF-2001", "YI-2002"}, yuklenmemis.Items.Cast(Of ListViewItem)().Select(Function(o) o.Text).ToArray())
+                         Ogesi(Of ComboBox)(oturum, "comboBoxBolgeler").SelectedIndex = 0
+                         Bas(oturum, "btnAracaYukle")
+                         Assert.Equal(1, Ogesi(Of TabControl)(oturum, "tabControl1").SelectedIndex)
+                         BelgeSec(yuklenmemis, 0, "YF-2001")
+                         Dialogda(Of Frm_AracaYukleme_KontYeni)(Sub() Bas(oturum, "buttonEkle"),
+                             Sub(yukleme)
+                                 For Each urun As String() In {({"8690000000017", "GD001"}), ({"8691111000014", "IC001"}), ({"8692222000011", "TM001"})}
+                                     Okut(yukleme, urun(0), urun(1))
+                                     Bas(yukleme, "buttonKaydet")
+                                 Next
+                                 Bas(yukleme, "menuItem4")
+                             End Sub, DialogResult.No)
+                         Assert.Equal({"YI-2002"}, yuklenmemis.Items.Cast(Of ListViewItem)().Select(Function(o) o.Text).ToArray())
+                         Assert.DoesNotContain(Mesajlar, Function(m) m.Contains("Bağlantı"))
+                         oturum.Close()
+                     End Sub)
+            Assert.Equal({"1:34ABC001:S01:YE2001"}, Merkezde("SELECT YUKLEMEDURUM || ':' || PLAKA || ':' || SOFOR || ':' || YUKLEMEEMRI_NO FROM BELGE WHERE FISLOGREF = 2001"))
+        Finally
+            YuklenmemisYap()
+        End Try
+    End Sub
+
     ' ----- helpers -----
 
     ' Opens the session screen with this menu tag and chooses the loading order.
@@ -238,6 +277,12 @@ Public Class YuklemeTestleri
         Dim oge As ListViewItem = liste.Items.Cast(Of ListViewItem)().First(Function(o) o.SubItems(sutun).Text = no)
         oge.Selected = True
         oge.Focused = True
+    End Sub
+
+    ' Documents 2001 and 2002 of YE2001 as the seed has them: not loaded.
+    Private Shared Sub YuklenmemisYap()
+        DepoYaz("UPDATE BELGE SET YUKLEMEDURUM = 0, YUKLEMEEMRI_NO = 'YE2001', PLAKA = NULL, SOFOR = NULL, TERMINAL = NULL, KULLANICI = NULL, ISLEMTARIH = NULL WHERE FISLOGREF IN (2001, 2002)")
+        DepoYaz("UPDATE BELGE_SATIR SET YUKLENEN = NULL, YUKLEMEDURUM = '0' WHERE FISLOGREF IN (2001, 2002)")
     End Sub
 
     ' The local lines of a document: LINE_LOGREF:YUKLENENMIKTAR:DURUM in line order.
