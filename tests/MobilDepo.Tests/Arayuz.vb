@@ -160,9 +160,9 @@ Public Module Arayuz
         kutu.SelectedIndex = kutu.Items.IndexOf(metin)
     End Sub
 
-    ' Chooses the loading order in the session screen's first combo ("NO-label").
-    Public Sub EmriSec(ByVal oturum As Form, ByVal no As String)
-        Dim emirler As ComboBox = Ogesi(Of ComboBox)(oturum, "comboBoxBolgeveoturumlar")
+    ' Chooses the loading order in the session screen's order combo ("NO-label"; by default the first one).
+    Public Sub EmriSec(ByVal oturum As Form, ByVal no As String, Optional ByVal kutu As String = "comboBoxBolgeveoturumlar")
+        Dim emirler As ComboBox = Ogesi(Of ComboBox)(oturum, kutu)
         emirler.SelectedIndex = emirler.Items.Cast(Of Object)().ToList().FindIndex(Function(o) o.ToString().StartsWith(no & "-"))
         Assert.Equal(no & "-", emirler.Text.Substring(0, no.Length + 1))
     End Sub

@@ -71,7 +71,7 @@ Public Class BaslangicTestleri
                      Dim satir As String = "SELECT SAYIM_ANABRM_TOP, SAYIM_KL1, SAYIM_AD1, AKTARIM, KATEGORI FROM TBL_SAYIM WHERE DEPO = '1' AND URUN_LOGREF = '" & logref & "'"
                      Cevap = DialogResult.Yes
                      Dokun(menu, "2")
-                     Dim filtre As Frm_sayim_filtre = SayimFiltresi()
+                     Dim filtre As Frm_sayim_filtre = SayimFiltresi("TEMİZLİK")
                      Tikla(filtre, "menuItem5")
                      Assert.Equal("0 Kalem Ürün Sayımı Girilmiş.", Kutu(filtre, "textBox1").Text)
                      Tikla(filtre, "button1")
@@ -99,7 +99,7 @@ Public Class BaslangicTestleri
                      gonder.Close()
 
                      MenudenAc("2")
-                     filtre = SayimFiltresi()
+                     filtre = SayimFiltresi("TEMİZLİK")
                      Assert.Equal("1 Kalem Ürün Sayımı Girilmiş.", Kutu(filtre, "textBox1").Text)
                      Cevap = DialogResult.Yes
                      Tikla(filtre, "menuItem3")
@@ -214,14 +214,6 @@ Public Class BaslangicTestleri
                      Assert.Equal({"a", "", "c"}, kutuphanem.ConvertToStringArray(satir))
                  End Sub)
     End Sub
-
-    ' The count filter with the group TEMİZLİK and the first warehouse chosen.
-    Private Shared Function SayimFiltresi() As Frm_sayim_filtre
-        Dim filtre As Frm_sayim_filtre = Acik(Of Frm_sayim_filtre)()
-        CType(Alan(filtre, "comboBox_ambar"), ComboBox).SelectedIndex = 0
-        CType(Alan(filtre, "comboBox1"), ComboBox).SelectedItem = "TEMİZLİK"
-        Return filtre
-    End Function
 
     ' Taps the product's row, opens the count tab, types cases and units in the first pair and saves.
     Private Shared Sub Say(ByVal sayim As Frm_sayim, ByVal kod As String, ByVal koli As String, ByVal adet As String)

@@ -73,6 +73,24 @@ Public Module Kurulum
         Sec(liste, liste.Items.Cast(Of ListViewItem)().First(Function(o) o.Tag.ToString() = etiket))
     End Sub
 
+    ' "Sayım İçin Seçim Yapınız", opened: the first warehouse and this product group chosen.
+    Public Function SayimFiltresi(ByVal grup As String) As Frm_sayim_filtre
+        Dim filtre As Frm_sayim_filtre = Acik(Of Frm_sayim_filtre)()
+        Ogesi(Of ComboBox)(filtre, "comboBox_ambar").SelectedIndex = 0
+        SecKutu(Ogesi(Of ComboBox)(filtre, "comboBox1"), grup)
+        Return filtre
+    End Function
+
+    ' "Sayım (Dönem Sonu Stoksuz)" (tag 11): this session tapped, then "Sayıma Başla".
+    Public Function DonemSayiminiAc(ByVal no As String) As Frm_Donemsayim
+        MenudenAc("11")
+        Dim fis As Frm_DonemSayimFis = Acik(Of Frm_DonemSayimFis)()
+        Dim oturumlar As ListView = Ogesi(Of ListView)(fis, "listv_liste")
+        Dokun(oturumlar, oturumlar.Items.Cast(Of ListViewItem).First(Function(o) o.Text = no))
+        Tikla(fis, "buttonSayimaBasla")
+        Return Acik(Of Frm_Donemsayim)()
+    End Function
+
     Public Function Sorgu(ByVal sql As String) As DataTable
         Return kutuphanem.SqlceDatatableDoldur(sql, False)
     End Function

@@ -67,9 +67,7 @@ Public Class MerkezTestleri
                          Mesajlar.Clear()
                          ' Shelf count: warehouse 1 (first in the list), group İÇECEK, IC002 2 koli 3 adet.
                          MenudenAc("2")
-                         Dim filtre As Frm_sayim_filtre = Acik(Of Frm_sayim_filtre)()
-                         Ogesi(Of ComboBox)(filtre, "comboBox_ambar").SelectedIndex = 0
-                         SecKutu(Ogesi(Of ComboBox)(filtre, "comboBox1"), "İÇECEK")
+                         Dim filtre As Frm_sayim_filtre = SayimFiltresi("İÇECEK")
                          Tikla(filtre, "button1")
                          Dim sayim As Frm_sayim = Acik(Of Frm_sayim)()
                          Ogesi(Of TextBox)(sayim, "textBox_aranan").Text = "IC002"
@@ -86,12 +84,7 @@ Public Class MerkezTestleri
                          Assert.Equal("0", sayilan(1).ToString())
 
                          ' Period-end count: session 2 (warehouse 2), IC002 scanned, 1 koli 5 adet.
-                         MenudenAc("11")
-                         Dim fis As Frm_DonemSayimFis = Acik(Of Frm_DonemSayimFis)()
-                         Dim oturumlar As ListView = Ogesi(Of ListView)(fis, "listv_liste")
-                         Dokun(oturumlar, oturumlar.Items.Cast(Of ListViewItem).First(Function(o) o.Text = "2"))
-                         Tikla(fis, "buttonSayimaBasla")
-                         Dim donem As Frm_Donemsayim = Acik(Of Frm_Donemsayim)()
+                         Dim donem As Frm_Donemsayim = DonemSayiminiAc("2")
                          Tara("8691111000038")
                          Assert.True(Bekle(Function() Ogesi(Of TextBox)(donem, "textBox_urunkod").Text = "IC002"))
                          Ogesi(Of TextBox)(donem, "text_s_koli1").Text = "1"

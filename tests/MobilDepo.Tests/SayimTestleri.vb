@@ -32,12 +32,7 @@ Public Class SayimTestleri
                      sayim.Close()
 
                      ' Period-end count 1: GD002 scanned, counted, then refused the same way.
-                     MenudenAc("11")
-                     Dim fis As Frm_DonemSayimFis = Acik(Of Frm_DonemSayimFis)()
-                     Dim oturumlar As ListView = Ogesi(Of ListView)(fis, "listv_liste")
-                     Dokun(oturumlar, oturumlar.Items.Cast(Of ListViewItem).First(Function(o) o.Text = "1"))
-                     Tikla(fis, "buttonSayimaBasla")
-                     Dim donem As Frm_Donemsayim = Acik(Of Frm_Donemsayim)()
+                     Dim donem As Frm_Donemsayim = DonemSayiminiAc("1")
                      Tara("8690000000031")
                      Assert.True(Bekle(Function() Kutu(donem, "textBox_urunkod").Text = "GD002"))
                      Reddedilir(donem, "TBL_DSONUSAYIM", "SAYIMNO = 1")
@@ -50,10 +45,7 @@ Public Class SayimTestleri
     ' "Sayım İçin Seçim Yapınız" with the first warehouse and the group GIDA, then "Sayıma Başla".
     Private Shared Function RafSayimi(ByVal menu As Frm_Menu) As Frm_sayim
         Dokun(menu, "2")
-        Dim filtre As Frm_sayim_filtre = Acik(Of Frm_sayim_filtre)()
-        Ogesi(Of ComboBox)(filtre, "comboBox_ambar").SelectedIndex = 0
-        SecKutu(Ogesi(Of ComboBox)(filtre, "comboBox1"), "GIDA")
-        Tikla(filtre, "button1")
+        Tikla(SayimFiltresi("GIDA"), "button1")
         Return Acik(Of Frm_sayim)()
     End Function
 

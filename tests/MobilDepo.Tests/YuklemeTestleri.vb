@@ -229,8 +229,7 @@ Public Class YuklemeTestleri
                          Mesajlar.Clear()
                          MenudenAc("15")
                          Dim oturum As Frm_AracaYuklemeOturumagoreUrun_KontrolYok = Acik(Of Frm_AracaYuklemeOturumagoreUrun_KontrolYok)()
-                         Dim emirler As ComboBox = Ogesi(Of ComboBox)(oturum, "comboBoxoturumNo")
-                         emirler.SelectedIndex = emirler.Items.Cast(Of Object)().ToList().FindIndex(Function(o) o.ToString().StartsWith("YE2001-"))
+                         EmriSec(oturum, "YE2001", "comboBoxoturumNo")
                          Dim yuklenmemis As ListView = Ogesi(Of ListView)(oturum, "listv_Yuklenmemisler")
                          Assert.Equal({"YF-2001", "YI-2002"}, yuklenmemis.Items.Cast(Of ListViewItem)().Select(Function(o) o.Text).ToArray())
                          Ogesi(Of ComboBox)(oturum, "comboBoxBolgeler").SelectedIndex = 0
