@@ -21,7 +21,7 @@ Public Class Exe
         End If
 
         '' cleanup
-        Dim handleCount As Integer = 1
+        Dim handleCount As Integer = 0
         ' Closing both handles does not stop the new process, but the handles in pi are invalid
         ' after this.
         CloseHandle(pi.hThread)
