@@ -15,10 +15,20 @@ Public Class FormAlimIrsaliyeYeni
 
                 AddHandler brc.BarcodeRead, AddressOf brc_BarcodeReadEvent
                 brc.ThreadedRead(True)
+                AddHandler Me.Closed, AddressOf okuyucuKapat
             End If
         Catch
         End Try
         
+    End Sub
+
+    Private Sub okuyucuKapat(ByVal sender As Object, ByVal e As System.EventArgs)
+        If brc IsNot Nothing Then
+            RemoveHandler brc.BarcodeRead, AddressOf brc_BarcodeReadEvent
+            brc.ThreadedRead(False)
+            brc.Dispose()
+            brc = Nothing
+        End If
     End Sub
 
     Private Sub FormUretimFisiYeni_Load(ByVal sender As Object, ByVal e As System.EventArgs)
@@ -216,7 +226,7 @@ Public Class FormAlimIrsaliyeYeni
         If listViewUrun.Items.Count = 1 Then
             sat = 0
         Else
-            If listViewUrun.FocusedItem Is Nothing Then
+            If listViewUrun.SelectedIndices.Count = 0 Then
                 MessageBox.Show("Lütfen Ürünü Seçiniz!")
                 Exit Sub
             End If
