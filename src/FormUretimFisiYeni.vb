@@ -219,7 +219,7 @@ Partial Public Class FormUretimFisiYeni
 
 
     Private Sub buttonEkle_Click(ByVal sender As Object, e As System.EventArgs)
-        If Me.listViewUrun.FocusedItem Is Nothing Then
+        If Me.listViewUrun.SelectedIndices.Count = 0 Then
             MessageBox.Show("Lütfen Ürünü Seçiniz!")
             Exit Sub
         End If
