@@ -245,6 +245,7 @@ Public Class Frm_AracaYuklemeOturumagore
 
         Catch ex As Exception
             MessageBox.Show(" Bağlantı Hatası : " & ex.Message)
+            Exit Sub
         End Try
 
         ' Araçları araç için combo box a ekle
@@ -299,7 +300,9 @@ Public Class Frm_AracaYuklemeOturumagore
         ' The combo index is used as a row index into tabloyuklemeEmirleri. The combo must
         ' therefore hold one entry per table row, in the same order, as filled in the Load
         ' handler.
-        YuklemeEmirno = tabloyuklemeEmirleri.Rows(comboBoxBolgeveoturumlar.SelectedIndex).Item(1).ToString
+        If aracyuklemesekli = 1 Then
+            YuklemeEmirno = tabloyuklemeEmirleri.Rows(comboBoxBolgeveoturumlar.SelectedIndex).Item(1).ToString
+        End If
         ' Yüklemeye başla denilince 
         ' Aracı bölgeye bağla
         Try
@@ -410,28 +413,31 @@ Public Class Frm_AracaYuklemeOturumagore
             Exit Sub
         End If
 
-        If comboArac.Text = "" Then
+        If comboBoxSofor.Text = "" Then
             MessageBox.Show("Yükleme Araç Şöförü Seçilmemiş!", "Dikkat!")
             tabControl1.SelectedIndex = 0
             Exit Sub
         End If
 
-        ' Index 8 is the hidden Fislogref column in the layout built by
-        ' YuklenmemisleriListeleEmiregore, where a leading sequence column comes before No.
-        Dim gelenfislo As String = listv_Yuklenmemisler.FocusedItem.SubItems(8).Text
+        ' YuklenmemisleriListeleEmiregore puts a leading sequence column before No, while
+        ' YuklenmemisleriListeleBolge does not, so the indexes below are shifted by the mode.
+        Dim kaydir As Integer = 0
+        If aracyuklemesekli = 1 Then kaydir = 1
+        ' Index 7 + kaydir is the hidden Fislogref column.
+        Dim gelenfislo As String = listv_Yuklenmemisler.FocusedItem.SubItems(7 + kaydir).Text
 
 
         Dim geltur As String = "1"
 
-        If listv_Yuklenmemisler.FocusedItem.SubItems(3).Text = "Fatura" Then
+        If listv_Yuklenmemisler.FocusedItem.SubItems(2 + kaydir).Text = "Fatura" Then
             geltur = "1"
-        ElseIf listv_Yuklenmemisler.FocusedItem.SubItems(3).Text = "Sipariş" Then
+        ElseIf listv_Yuklenmemisler.FocusedItem.SubItems(2 + kaydir).Text = "Sipariş" Then
             geltur = "2"
-        ElseIf listv_Yuklenmemisler.FocusedItem.SubItems(3).Text = "Alım İade" Then
+        ElseIf listv_Yuklenmemisler.FocusedItem.SubItems(2 + kaydir).Text = "Alım İade" Then
             geltur = "3"
-        ElseIf listv_Yuklenmemisler.FocusedItem.SubItems(3).Text = "İrsaliye" Then
+        ElseIf listv_Yuklenmemisler.FocusedItem.SubItems(2 + kaydir).Text = "İrsaliye" Then
             geltur = "4"
-        ElseIf listv_Yuklenmemisler.FocusedItem.SubItems(3).Text = "Emanet Sevkiyatı" Then
+        ElseIf listv_Yuklenmemisler.FocusedItem.SubItems(2 + kaydir).Text = "Emanet Sevkiyatı" Then
             geltur = "7"
         End If
 
@@ -441,14 +447,14 @@ Public Class Frm_AracaYuklemeOturumagore
             ' The detail form receives its input through members of Frm_AracaYukleme_KontYeni set
             ' here, all before the instance is created. gelenaracyuklemeoturum passes this form,
             ' whose public yenile refreshes both lists.
-            Frm_AracaYukleme_KontYeni.gelen_no = listv_Yuklenmemisler.FocusedItem.SubItems(1).Text
+            Frm_AracaYukleme_KontYeni.gelen_no = listv_Yuklenmemisler.FocusedItem.SubItems(0 + kaydir).Text
             ' The date is parsed back from the displayed text with the current culture. A parse
             ' failure also lands in the Catch below.
-            Frm_AracaYukleme_KontYeni.gelen_tarih = Convert.ToDateTime(listv_Yuklenmemisler.FocusedItem.SubItems(2).Text)
-            Frm_AracaYukleme_KontYeni.gelen_cari = listv_Yuklenmemisler.FocusedItem.SubItems(4).Text
-            Frm_AracaYukleme_KontYeni.gelen_adres = listv_Yuklenmemisler.FocusedItem.SubItems(5).Text
-            Frm_AracaYukleme_KontYeni.gelen_ililce = listv_Yuklenmemisler.FocusedItem.SubItems(6).Text
-            Frm_AracaYukleme_KontYeni.gelen_aciklama = listv_Yuklenmemisler.FocusedItem.SubItems(7).Text
+            Frm_AracaYukleme_KontYeni.gelen_tarih = Convert.ToDateTime(listv_Yuklenmemisler.FocusedItem.SubItems(1 + kaydir).Text)
+            Frm_AracaYukleme_KontYeni.gelen_cari = listv_Yuklenmemisler.FocusedItem.SubItems(3 + kaydir).Text
+            Frm_AracaYukleme_KontYeni.gelen_adres = listv_Yuklenmemisler.FocusedItem.SubItems(4 + kaydir).Text
+            Frm_AracaYukleme_KontYeni.gelen_ililce = listv_Yuklenmemisler.FocusedItem.SubItems(5 + kaydir).Text
+            Frm_AracaYukleme_KontYeni.gelen_aciklama = listv_Yuklenmemisler.FocusedItem.SubItems(6 + kaydir).Text
             Frm_AracaYukleme_KontYeni.gelen_tur = geltur
 
             Frm_AracaYukleme_KontYeni.gelenPlaka = comboArac.Text
@@ -531,7 +537,9 @@ Public Class Frm_AracaYuklemeOturumagore
             YuklenmemisleriListeleEmiregore(tabloyuklemeEmirleri.Rows(comboBoxBolgeveoturumlar.SelectedIndex).Item(1).ToString)
         End If
 
-        YuklemeEmirno = tabloyuklemeEmirleri.Rows(comboBoxBolgeveoturumlar.SelectedIndex).Item(1).ToString
+        If aracyuklemesekli = 1 Then
+            YuklemeEmirno = tabloyuklemeEmirleri.Rows(comboBoxBolgeveoturumlar.SelectedIndex).Item(1).ToString
+        End If
 
         ' The server returns the plate stored for this order. The loop copies the code from the
         ' first tabloarac row whose column 0 equals it; with no match, textBoxArackod keeps its
@@ -913,6 +921,7 @@ Public Class Frm_AracaYuklemeOturumagore
         If aracyuklemesekli = 0 Then
             YuklenmemisleriListeleBolge(comboBoxBolgeveoturumlar.Text)
         ElseIf aracyuklemesekli = 1 Then
+            If comboBoxBolgeveoturumlar.SelectedIndex < 0 Then Exit Sub
             YuklenmemisleriListeleEmiregore(tabloyuklemeEmirleri.Rows(comboBoxBolgeveoturumlar.SelectedIndex).Item(1).ToString)
         End If
         YuklenmisleriListele(YuklemeEmirno)
@@ -944,13 +953,13 @@ Public Class Frm_AracaYuklemeOturumagore
             End If
         Next
 
-        ' Walks backwards so RemoveAt does not shift indexes not yet visited. Only rows still
-        ' marked Focused after the loop above stay; the rest are dropped from the view only, not
+        ' Walks backwards so RemoveAt does not shift indexes not yet visited. Only rows whose No
+        ' contains the search text stay; the rest are dropped from the view only, not
         ' from the server.
         For i As Int32 = listv_Yuklenmemisler.Items.Count - 1 To 0 Step -1
 
             Try
-                If Not listv_Yuklenmemisler.Items(i).Focused Then
+                If Not listv_Yuklenmemisler.Items(i).SubItems(1).Text.Contains(aranan) Then
                     listv_Yuklenmemisler.Items.RemoveAt(i)
 
                 End If
