@@ -278,7 +278,7 @@ Public Class Frm_AracaYuklemeOturumagoreLotlu
 
         ' Vehicle combo shows field 0 and driver combo shows field 1. The change handlers map
         ' SelectedIndex straight back to these rows, so items must stay in row order.
-        While sayac < tabloarac.Rows.Count
+        While tabloarac IsNot Nothing AndAlso sayac < tabloarac.Rows.Count
 
             Try
                 comboArac.Items.Add(tabloarac.Rows(sayac).Item(0).ToString)
@@ -293,7 +293,7 @@ Public Class Frm_AracaYuklemeOturumagoreLotlu
 
         sayac = 0
 
-        While sayac < tablosofor.Rows.Count
+        While tablosofor IsNot Nothing AndAlso sayac < tablosofor.Rows.Count
 
             Try
                 comboBoxSofor.Items.Add(tablosofor.Rows(sayac).Item(1).ToString)
@@ -615,7 +615,7 @@ Public Class Frm_AracaYuklemeOturumagoreLotlu
 
         End If
 
-        YuklemeEmirno = tabloyuklemeEmirleri.Rows(comboBoxBolgeveoturumlar.SelectedIndex).Item(1).ToString
+        If aracyuklemesekli = 1 Then YuklemeEmirno = tabloyuklemeEmirleri.Rows(comboBoxBolgeveoturumlar.SelectedIndex).Item(1).ToString
 
         Try
 
@@ -985,8 +985,8 @@ Public Class Frm_AracaYuklemeOturumagoreLotlu
     End Sub
 
     ''' <summary>
-    ''' Search keeps matching rows and drops the rest. It matches against column 15 (field 18 in the
-    ''' order layout) and column 1. An empty search box reloads both lists through yenile, which
+    ''' Search keeps matching rows and drops the rest. It matches against the last column (field 18
+    ''' in both layouts) and column 1. An empty search box reloads both lists through yenile, which
     ''' brings back rows removed by an earlier search.
     ''' </summary>
     Private Sub buttonBul_Click(ByVal sender As Object, ByVal e As EventArgs)
@@ -999,7 +999,7 @@ Public Class Frm_AracaYuklemeOturumagoreLotlu
         End If
         sayac = 0
         While sayac < listv_Yuklenmemisler.Items.Count
-            If listv_Yuklenmemisler.Items(sayac).SubItems(15).Text.Contains(sirano) = True Then
+            If listv_Yuklenmemisler.Items(sayac).SubItems(listv_Yuklenmemisler.Items(sayac).SubItems.Count - 1).Text.Contains(sirano) = True Then
                 listv_Yuklenmemisler.Items(sayac).Selected = True
                 listv_Yuklenmemisler.Items(sayac).Focused = True
             End If
@@ -1012,13 +1012,12 @@ Public Class Frm_AracaYuklemeOturumagoreLotlu
             sayac = sayac + 1
         End While
 
-        ' Walks backwards so RemoveAt does not shift the rows still to be checked. Only focused
-        ' rows survive, and a list view keeps focus on one item at a time, so the last match found
-        ' in the first pass is the one left.
+        ' Walks backwards so RemoveAt does not shift the rows still to be checked. Rows that
+        ' match in neither searched column are removed.
         sayac = listv_Yuklenmemisler.Items.Count - 1
         While sayac >= 0
             Try
-                If listv_Yuklenmemisler.Items(sayac).Focused = False Then
+                If Not (listv_Yuklenmemisler.Items(sayac).SubItems(listv_Yuklenmemisler.Items(sayac).SubItems.Count - 1).Text.Contains(sirano) OrElse listv_Yuklenmemisler.Items(sayac).SubItems(1).Text.Contains(sirano)) Then
                     listv_Yuklenmemisler.Items.RemoveAt(sayac)
                 End If
             Catch
