@@ -73,22 +73,26 @@ Public Class Frm_AracaYuklemeOturumagoreToplu
         Dim i As Integer
         ' The vehicle combo shows column 0, and that text is later passed on as the plate. Column
         ' 1 is the code, column 2 the volume capacity, and column 3 the gross-kg capacity.
-        For i = 0 To tabloarac.Rows.Count - 1
-            Try
-                comboArac.Items.Add(tabloarac.Rows(i).Item(0).ToString)
-            Catch
+        If tabloarac IsNot Nothing Then
+            For i = 0 To tabloarac.Rows.Count - 1
+                Try
+                    comboArac.Items.Add(tabloarac.Rows(i).Item(0).ToString)
+                Catch
 
-            End Try
-        Next
-        For i = 0 To tablosofor.Rows.Count - 1
-            Try
-                ' The driver combo shows column 1. Column 0 is the driver code copied into
-                ' textBoxSoforKod.
-                comboBoxSofor.Items.Add(tablosofor.Rows(i).Item(1).ToString)
-            Catch
+                End Try
+            Next
+        End If
+        If tablosofor IsNot Nothing Then
+            For i = 0 To tablosofor.Rows.Count - 1
+                Try
+                    ' The driver combo shows column 1. Column 0 is the driver code copied into
+                    ' textBoxSoforKod.
+                    comboBoxSofor.Items.Add(tablosofor.Rows(i).Item(1).ToString)
+                Catch
 
-            End Try
-        Next
+                End Try
+            Next
+        End If
 
     End Sub
     Private Sub btnYukle_Click(ByVal sender As System.Object, _
@@ -113,6 +117,10 @@ Public Class Frm_AracaYuklemeOturumagoreToplu
         End If
         ' Assumes the order combo was filled from tabloyuklemeEmirleri, so its index is a row
         ' index of that table.
+        If tabloyuklemeEmirleri Is Nothing OrElse comboBoxBolgeveoturumlar.SelectedIndex < 0 Then
+            MessageBox.Show("Dikkat Yükleme Emri Seçilmemiş.")
+            Exit Sub
+        End If
         YuklemeEmirno = tabloyuklemeEmirleri.Rows(comboBoxBolgeveoturumlar.SelectedIndex).Item(1).ToString
         Try
             ' The driver is sent as its code from textBoxSoforKod, not as the name shown in the
@@ -284,6 +292,7 @@ Public Class Frm_AracaYuklemeOturumagoreToplu
     End Sub
 
     Private Sub comboBolge_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        If tabloyuklemeEmirleri Is Nothing Then Exit Sub
         ' The unloaded list is loaded before YuklemeEmirno is updated, because the order number is
         ' passed in directly.
         YuklenmemisleriListeleEmiregore(tabloyuklemeEmirleri.Rows(comboBoxBolgeveoturumlar.SelectedIndex).Item(1).ToString)
@@ -508,6 +517,7 @@ Public Class Frm_AracaYuklemeOturumagoreToplu
         Return
     End Sub
     Public Sub yenile()
+        If tabloyuklemeEmirleri Is Nothing OrElse comboBoxBolgeveoturumlar.SelectedIndex < 0 Then Exit Sub
         ' The unloaded list uses the order number read again from the combo, while the loaded list
         ' uses the stored YuklemeEmirno.
         YuklenmemisleriListeleEmiregore(tabloyuklemeEmirleri.Rows(comboBoxBolgeveoturumlar.SelectedIndex).Item(1).ToString)
@@ -523,7 +533,7 @@ Public Class Frm_AracaYuklemeOturumagoreToplu
             ' These shared fields are assigned before the check form is created. ShowDialog blocks
             ' until that form closes.
             Frm_AracaYukleme_Kont_Toplu.gelenPlaka = comboArac.Text
-            Frm_AracaYukleme_Kont_Toplu.gelenSoforKod = comboBoxSofor.Text
+            Frm_AracaYukleme_Kont_Toplu.gelenSoforKod = textBoxSoforKod.Text
             Frm_AracaYukleme_Kont_Toplu.gelenYuklemeEmirNo = YuklemeEmirno.ToString
             Frm_AracaYukleme_Kont_Toplu.gelenaracyuklemeoturum = Me
             Dim frm As New Frm_AracaYukleme_Kont_Toplu
