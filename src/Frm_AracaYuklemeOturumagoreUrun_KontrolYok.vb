@@ -42,7 +42,7 @@ Public Class Frm_AracaYuklemeOturumagoreUrun_KontrolYok
             KomutSil = Nothing
             MessageBox.Show("Hata Oluştu! Sistem Yöneticisine Bilgi Veriniz!.Hata Yeri Eski Yükleme Sil.", "Hata!.")
         Finally
-            KomutSil.Dispose()
+            If Not KomutSil Is Nothing Then KomutSil.Dispose()
             KomutSil = Nothing
         End Try
 
@@ -397,7 +397,7 @@ Public Class Frm_AracaYuklemeOturumagoreUrun_KontrolYok
             tabControl1.SelectedIndex = 0
             Exit Sub
         End If
-        If comboArac.Text = "" Then
+        If comboBoxSofor.Text = "" Then
             MessageBox.Show("Yükleme Araç Şöförü Seçilmemiş!", "Dikkat!")
             tabControl1.SelectedIndex = 0
             Exit Sub
@@ -512,12 +512,17 @@ Public Class Frm_AracaYuklemeOturumagoreUrun_KontrolYok
 
             YuklenmemisleriListeleBolge(comboBoxoturumNo.Text)
         ElseIf aracyuklemesekli = 1 Then
+            If comboBoxoturumNo.SelectedIndex < 0 Then Exit Sub
             YuklenmemisleriListeleBolge("", tabloyuklemeEmirleri.Rows(comboBoxoturumNo.SelectedIndex).Item(1).ToString)
             YuklenmisleriListeleFaturaNumarasinaGore(textBoxArananFaturano.Text)
         End If
 
 
-        YuklemeEmirno = tabloyuklemeEmirleri.Rows(comboBoxoturumNo.SelectedIndex).Item(1).ToString
+        Try
+            YuklemeEmirno = tabloyuklemeEmirleri.Rows(comboBoxoturumNo.SelectedIndex).Item(1).ToString
+        Catch
+            Exit Sub
+        End Try
         Try
             comboArac.Text = Frm_Menu.depo_webservis.pda_YuklemeEmirAracigetir(YuklemeEmirno)
             Dim sira As Integer = 0
