@@ -124,7 +124,7 @@ Public Class Frm_AracaYukleme_KontYeni
 
                 Dim eksikler As Int32 = 0
 
-                For x As Int32 = 0 To Me.yuklenecekkalemsayisi - 1
+                For x As Int32 = 0 To Math.Min(Me.yuklenecekkalemsayisi, CType(dataGrid_URUN.DataSource, DataTable).Rows.Count) - 1
                     ' Grid column 0 is DURUM. listele rewrites loaded lines from "1" to
                     ' "Yüklendi.", so only lines still at "0" are counted as missing here.
                     If Me.dataGrid_URUN(x, 0).ToString() = "0" Then
@@ -308,6 +308,7 @@ Public Class Frm_AracaYukleme_KontYeni
                         Dim bilgikoliadedi As Double = 1
                         Dim bilgibrm1 As String = ""
                         Dim bilgibrm2 As String = ""
+                        Dim bilgibarkod3 As String = ""
 
                         Try
                             bilgilinelogref = dt.Rows(s).Item(0).ToString()
@@ -359,10 +360,14 @@ Public Class Frm_AracaYukleme_KontYeni
                         Catch
 
                         End Try
+                        Try
+                            bilgibarkod3 = dt.Rows(s).Item(11).ToString()
+                        Catch
+                        End Try
 
                         Dim komutekle2 As New SqlCeCommand
                         komutekle2.Connection = Frm_Menu.baglantim
-                        komutekle2.CommandText = "INSERT INTO TBL_YUKLEMEDETAY (FISLOGREF,MIKTAR,URUNKOD,URUNAD,BARKOD1,BARKOD2,DURUM,CARPAN,LINE_LOGREF,TUR,BRM1,BRM2,KOLICARPAN) VALUES (@P1,@P2,@P3,@P4,@P5,@P6,@P7,@P8,@P9,@P10,@P11,@P12,@P13)"
+                        komutekle2.CommandText = "INSERT INTO TBL_YUKLEMEDETAY (FISLOGREF,MIKTAR,URUNKOD,URUNAD,BARKOD1,BARKOD2,DURUM,CARPAN,LINE_LOGREF,TUR,BRM1,BRM2,KOLICARPAN,BARKOD3) VALUES (@P1,@P2,@P3,@P4,@P5,@P6,@P7,@P8,@P9,@P10,@P11,@P12,@P13,@P14)"
 
 
                         komutekle2.Parameters.Add("@P1", SqlDbType.NVarChar).Value = gelen_fislogref
@@ -380,6 +385,7 @@ Public Class Frm_AracaYukleme_KontYeni
                         komutekle2.Parameters.Add("@P11", SqlDbType.NVarChar).Value = bilgibrm1
                         komutekle2.Parameters.Add("@P12", SqlDbType.NVarChar).Value = bilgibrm2
                         komutekle2.Parameters.Add("@P13", SqlDbType.Decimal).Value = bilgikoliadedi
+                        komutekle2.Parameters.Add("@P14", SqlDbType.NVarChar).Value = bilgibarkod3
                         Try
                             ' A failed insert is skipped silently. The row-count comparison on the
                             ' next opening is where the gap shows.
@@ -877,7 +883,7 @@ Public Class Frm_AracaYukleme_KontYeni
 
 
             Finally
-                komutEkle.Dispose()
+                If komutEkle IsNot Nothing Then komutEkle.Dispose()
                 komutEkle = Nothing
                 ' The list is reloaded with the current filter, so a just-saved line drops out
                 ' when only unloaded lines are shown. The view moves to the Ürünler tab while any
@@ -996,7 +1002,7 @@ Public Class Frm_AracaYukleme_KontYeni
             Catch
                 komutEkle = Nothing
             Finally
-                komutEkle.Dispose()
+                If komutEkle IsNot Nothing Then komutEkle.Dispose()
             End Try
             Me.listele(False)
         End Sub
