@@ -109,9 +109,8 @@ Public Class Frm_AracaYukleme_KontYeniOnline
 
         Dim yuklenmeyensayisi As Integer = 0
         Dim sayac As Integer = 0
-        ' yuklenecekkalemsayisi is the server row count from the last fetch. It stays 0 if that
-        ' fetch failed, and then no line is checked.
-        While sayac < yuklenecekkalemsayisi
+        ' The loop runs over the rows bound to the grid, which are this slip's local lines.
+        While sayac < CType(dataGrid_URUN.DataSource, DataTable).Rows.Count
             ' Column 0 of the grid is DURUM. After listele a loaded line reads "Yüklendi." rather
             ' than "1", so only the text "0" counts as not loaded.
             If (dataGrid_URUN.Item(sayac, 0).ToString = "0") Then yuklenmeyensayisi += 1
@@ -295,9 +294,15 @@ Public Class Frm_AracaYukleme_KontYeniOnline
                     Catch
 
                     End Try
+                    Dim urunbarkod3 As String = ""
+                    Try
+                        urunbarkod3 = gelen_YuklemeDetay.Rows.Item(sayac).Item(11).ToString
+                    Catch
+
+                    End Try
                     Dim veriDetayCommand As New SqlCeCommand
                     veriDetayCommand.Connection = Frm_Menu.baglantim
-                    veriDetayCommand.CommandText = "INSERT INTO TBL_YUKLEMEDETAY (FISLOGREF,MIKTAR,URUNKOD,URUNAD,BARKOD1,BARKOD2,DURUM,CARPAN,LINE_LOGREF,TUR,BRM1,BRM2,KOLICARPAN) VALUES (@P1,@P2,@P3,@P4,@P5,@P6,@P7,@P8,@P9,@P10,@P11,@P12,@P13)"
+                    veriDetayCommand.CommandText = "INSERT INTO TBL_YUKLEMEDETAY (FISLOGREF,MIKTAR,URUNKOD,URUNAD,BARKOD1,BARKOD2,DURUM,CARPAN,LINE_LOGREF,TUR,BRM1,BRM2,KOLICARPAN,BARKOD3) VALUES (@P1,@P2,@P3,@P4,@P5,@P6,@P7,@P8,@P9,@P10,@P11,@P12,@P13,@P14)"
                     veriDetayCommand.Parameters.Add("@P1", SqlDbType.NVarChar).Value = gelen_fislogref
                     veriDetayCommand.Parameters.Add("@P2", SqlDbType.Float).Value = miktar
                     veriDetayCommand.Parameters.Add("@P3", SqlDbType.NVarChar).Value = urunkod
@@ -312,12 +317,13 @@ Public Class Frm_AracaYukleme_KontYeniOnline
                     veriDetayCommand.Parameters.Add("@P11", SqlDbType.NVarChar).Value = brm1
                     veriDetayCommand.Parameters.Add("@P12", SqlDbType.NVarChar).Value = brm2
                     veriDetayCommand.Parameters.Add("@P13", SqlDbType.Float).Value = kolicarpan
-                    ' A failing insert is skipped silently and the loop moves on, so the local
+                    veriDetayCommand.Parameters.Add("@P14", SqlDbType.NVarChar).Value = urunbarkod3
+                    ' A failing insert is reported and the loop moves on, so the local
                     ' line count can end up below the server count.
                     Try
                         veriDetayCommand.ExecuteNonQuery()
-                    Catch
-
+                    Catch ex As Exception
+                        MessageBox.Show(ex.Message)
                     Finally
                         veriDetayCommand.Dispose()
                         veriDetayCommand = Nothing
@@ -386,7 +392,7 @@ Public Class Frm_AracaYukleme_KontYeniOnline
                 End Try
                 Try
                     ' Column 11 is stored as BARKOD3, which urun_bul also searches. The reload
-                    ' branch above does not write BARKOD3.
+                    ' branch above writes BARKOD3 as well.
                     line_tur = gelen_YuklemeDetay.Rows.Item(sayac).Item(11).ToString
                 Catch
 
@@ -631,7 +637,11 @@ Public Class Frm_AracaYukleme_KontYeniOnline
             End Try
             textBoxKoliIci.Text = koli_carpan.ToString("N0")
             ' Shows MIKTAR / KOLICARPAN, e.g. 50 / 24 = 2.08.
-            textBoxKolimiktar.Text = (qrcodecarpan / koli_carpan).ToString("N2")
+            If koli_carpan <> 0 Then
+                textBoxKolimiktar.Text = (qrcodecarpan / koli_carpan).ToString("N2")
+            Else
+                textBoxKolimiktar.Text = "0"
+            End If
             ' A CARPAN of 0 throws in the division, and the empty catch leaves textBox_koli and
             ' textBox_adet as they were.
             Try
@@ -717,9 +727,10 @@ Public Class Frm_AracaYukleme_KontYeniOnline
             veriDetayCommand.ExecuteNonQuery()
         Catch
 
+            veriDetayCommand.Dispose()
             veriDetayCommand = Nothing
         Finally
-            veriDetayCommand.Dispose()
+            If Not veriDetayCommand Is Nothing Then veriDetayCommand.Dispose()
             veriDetayCommand = Nothing
             listele(False)
             buttonKaydet.Enabled = False
@@ -820,9 +831,10 @@ Public Class Frm_AracaYukleme_KontYeniOnline
         Try
             veriDetayCommand.ExecuteNonQuery()
         Catch
+            veriDetayCommand.Dispose()
             veriDetayCommand = Nothing
         Finally
-            veriDetayCommand.Dispose()
+            If Not veriDetayCommand Is Nothing Then veriDetayCommand.Dispose()
 
         End Try
         listele(False)
