@@ -23,10 +23,11 @@ Public Partial Class Frm_Ayar
         If bgl.State.ToString() = "Closed" Then
             bgl.Open()
         End If
+        Dim tr As SqlCeTransaction = bgl.BeginTransaction()
 
         ' All rows are removed before the single insert below, so the table holds at most one row,
         ' which the load step reads as Rows(0).
-        Dim cmd As New SqlCeCommand("DELETE  FROM TBL_MERKEZ ", bgl)
+        Dim cmd As New SqlCeCommand("DELETE  FROM TBL_MERKEZ ", bgl, tr)
         Try
             cmd.ExecuteNonQuery()
         Catch ex As Exception
@@ -37,7 +38,7 @@ Public Partial Class Frm_Ayar
 
 
         ' The address and both ports are stored as entered text, without checking their format.
-        Dim sorgu As New SqlCeCommand("INSERT INTO TBL_MERKEZ (IP,UPDATEPORT,PORT,AMBAR1KULL,AMBAR2KULL,AMBAR3KULL,AMBAR4KULL,AMBAR5KULL,TICARIPRGTURU) VALUES(@P1,@P2,@P3,@P4,@P5,@P6,@P7,@P8,@P9) ", bgl)
+        Dim sorgu As New SqlCeCommand("INSERT INTO TBL_MERKEZ (IP,UPDATEPORT,PORT,AMBAR1KULL,AMBAR2KULL,AMBAR3KULL,AMBAR4KULL,AMBAR5KULL,TICARIPRGTURU) VALUES(@P1,@P2,@P3,@P4,@P5,@P6,@P7,@P8,@P9) ", bgl, tr)
         sorgu.Parameters.Add("@P1", SqlDbType.NVarChar).Value = textBox_ipno.Text
         sorgu.Parameters.Add("@P2", SqlDbType.NVarChar).Value = textBox_yeniversiyonport.Text
         sorgu.Parameters.Add("@P3", SqlDbType.NVarChar).Value = textBox_webservisportu.Text
@@ -76,17 +77,21 @@ Public Partial Class Frm_Ayar
         End If
         Try
             sorgu.ExecuteNonQuery()
-        Catch ex As Exception
-            label2.Text = "Hata Oluştu : " + ex.Message
-
-        Finally
-            ' These steps run whether or not the insert succeeded, and the program exits so the
+            tr.Commit()
+            ' These steps run only after the insert succeeded, and the program exits so the
             ' new settings are read at the next start.
-            sorgu.Dispose()
             Me.Close()
             MessageBox.Show("Kayıt Edildi.Ayarların Etkin Olması İçin Programı Yeniden Başlatın.")
             Application.Exit()
             Me.Close()
+        Catch ex As Exception
+            tr.Rollback()
+            label2.Text = "Hata Oluştu : " + ex.Message
+
+        Finally
+            sorgu.Dispose()
+            tr.Dispose()
+            bgl.Dispose()
 
         End Try
 

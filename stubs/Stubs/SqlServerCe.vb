@@ -37,8 +37,33 @@ Namespace System.Data.SqlServerCe
             Baglanti.Close()
         End Sub
 
+        Public Function BeginTransaction() As SqlCeTransaction
+            Return New SqlCeTransaction(Baglanti.BeginTransaction())
+        End Function
+
         Public Sub Dispose() Implements IDisposable.Dispose
             Baglanti.Dispose()
+        End Sub
+    End Class
+
+    Public Class SqlCeTransaction
+        Implements IDisposable
+        Friend ReadOnly Islem As SqliteTransaction
+
+        Friend Sub New(ByVal islem As SqliteTransaction)
+            Me.Islem = islem
+        End Sub
+
+        Public Sub Commit()
+            Islem.Commit()
+        End Sub
+
+        Public Sub Rollback()
+            Islem.Rollback()
+        End Sub
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+            Islem.Dispose()
         End Sub
     End Class
 
@@ -80,6 +105,7 @@ Namespace System.Data.SqlServerCe
         Public Property Connection As SqlCeConnection
         Public Property CommandText As String
         Public Property CommandType As CommandType = CommandType.Text
+        Public Property Transaction As SqlCeTransaction
         Public ReadOnly Property Parameters As New SqlCeParameterCollection
 
         Public Sub New()
@@ -88,6 +114,11 @@ Namespace System.Data.SqlServerCe
         Public Sub New(ByVal commandText As String, Optional ByVal connection As SqlCeConnection = Nothing)
             Me.CommandText = commandText
             Me.Connection = connection
+        End Sub
+
+        Public Sub New(ByVal commandText As String, ByVal connection As SqlCeConnection, ByVal transaction As SqlCeTransaction)
+            Me.New(commandText, connection)
+            Me.Transaction = transaction
         End Sub
 
         Public Sub Prepare()
@@ -108,6 +139,7 @@ Namespace System.Data.SqlServerCe
                 Throw New InvalidOperationException("ExecuteNonQuery requires an open and available Connection.")
             End If
             Dim komut As New SqliteCommand(cumle, Connection.Baglanti)
+            If Transaction IsNot Nothing Then komut.Transaction = Transaction.Islem
             For Each p As SqlCeParameter In Parameters
                 Dim deger As Object = If(p.Value, DBNull.Value)
                 If TypeOf deger Is Decimal Then deger = CDbl(deger)
