@@ -84,7 +84,7 @@ Public Class Frm_Bilgi_Gonder
         Me.progressBar1.Value = 45
         Me.listBox1.Items.Add(SayimDetayTablosu.Rows.Count.ToString + " Adet Kalem Sayımı Hazırlandı.")
 
-        ' Only this step is inside Try. Its error is written to the list and the run goes on to
+        ' Each send step is inside its own Try. Its error is written to the list and the run goes on to
         ' product updates.
         Try
             'Sayımı webservise ataktar
@@ -128,6 +128,7 @@ Public Class Frm_Bilgi_Gonder
         Me.listBox1.Items.Add("Ürün Bilgi Güncellemeleri Merkeze Aktarılıyor...")
 
 
+        Try
         Frm_Menu.depo_webservis.OturumAc()
 
         ' This step identifies the device by its DNS host name. The counts step passes
@@ -141,6 +142,10 @@ Public Class Frm_Bilgi_Gonder
             urun_guncellemelerini_aktarildiyap()
 
         End If
+        Catch ex As Exception
+            Me.listBox1.Items.Add("Merkeze Aktarılamadı!!!...")
+            Me.listBox1.Items.Add(ex.Message)
+        End Try
 
 
         Dim DonemSonuSayimTablosu As New DataTable("dsonusayim")
@@ -163,6 +168,7 @@ Public Class Frm_Bilgi_Gonder
         Me.listBox1.Items.Add("Dönem Sonu Sayim Bilgileri Merkeze Aktarılıyor...")
 
 
+        Try
         Frm_Menu.depo_webservis.OturumAc()
 
         ' This call passes the user name and no date, unlike the two sends before it.
@@ -173,6 +179,10 @@ Public Class Frm_Bilgi_Gonder
             DonemSonuSayimSil()
 
         End If
+        Catch ex As Exception
+            Me.listBox1.Items.Add("Merkeze Aktarılamadı!!!...")
+            Me.listBox1.Items.Add(ex.Message)
+        End Try
 
         '---------------------- Lotlu ürünler icin
         Dim DonemSonuSayimDetayTablosu As New DataTable("dsonusayim")
@@ -195,6 +205,7 @@ Public Class Frm_Bilgi_Gonder
         Me.listBox1.Items.Add("Dönem Sonu Sayim Lotlu Bilgileri Merkeze Aktarılıyor...")
 
 
+        Try
         Frm_Menu.depo_webservis.OturumAc()
 
         If Frm_Menu.depo_webservis.pda_DonemSonusayim_bilgisi_alLotlu(DonemSonuSayimDetayTablosu, Frm_Menu.KullaniciAdi, Frm_Menu.FirmaNo) = True Then
@@ -206,6 +217,10 @@ Public Class Frm_Bilgi_Gonder
             DonemSonuSayimSilLotlu()
 
         End If
+        Catch ex As Exception
+            Me.listBox1.Items.Add("Merkeze Aktarılamadı!!!...")
+            Me.listBox1.Items.Add(ex.Message)
+        End Try
 
 
 
