@@ -119,13 +119,13 @@ Public Partial Class Frm_DonemSayimFis
         End Try
         Try
             ' The warehouse is the text before the first comma of the third column, so "12,Merkez"
-            ' gives "12". With no comma, IndexOf returns -1, Substring throws, and the box keeps
-            ' its old value.
+            ' gives "12". With no comma, IndexOf returns -1, Substring throws, and the box is
+            ' cleared.
             Dim ambar As String = listv_liste.FocusedItem.SubItems(2).Text.Substring(0, listv_liste.FocusedItem.SubItems(2).Text.IndexOf(Convert.ToChar(",")))
             textBoxAmbar.Text = ambar
 
         Catch ex As Exception
-
+            If listv_liste.FocusedItem IsNot Nothing Then textBoxAmbar.Text = ""
         End Try
     End Sub
 End Class
