@@ -133,9 +133,9 @@ Public Class Frm_DonemsayimLotlu
             End Try
 
 
-            If Not mytable3.Rows.Count <= 0 Then
+            If Not mytable3.Rows.Count <= 0 AndAlso Not mytable3.Rows(0).IsNull(0) Then
                 Try
-                    ' Convert.ToInt32 throws on a DBNull sum, so the catch stores the raw value
+                    ' If Convert.ToInt32 throws, the catch stores the raw value
                     ' instead. A decimal sum is rounded to an integer for display.
                     mytable.Rows(x)(9) = (Convert.ToInt32(mytable3.Rows(0)(0))).ToString("N0")
                 Catch
@@ -229,7 +229,7 @@ Public Class Frm_DonemsayimLotlu
                 Try
                     ' Setting CurrentCell raises CurrentCellChanged, which loads the product
                     ' fields and its lot counts. Any failure here is ignored.
-                    dataGrid_URUN.CurrentCell = dataGrid_URUN(1, 1)
+                    dataGrid_URUN.CurrentCell = New DataGridCell(0, 1)
                 Catch
 
                 End Try
@@ -321,6 +321,8 @@ Public Class Frm_DonemsayimLotlu
             dr2.Dispose()
         End Try
         Dim y As Integer = 0
+        ' The category handler may already have filled the subcategories.
+        If comboBox_altkategori.Items.Count > 0 Then y = mytable2.Rows.Count
         While y < mytable2.Rows.Count
             Try
                 comboBox_altkategori.Items.Add(CType(mytable2.Rows(y)(0), Object).ToString)
@@ -493,8 +495,8 @@ Public Class Frm_DonemsayimLotlu
             End If
         End If
 
+        Dim command As New SqlCeCommand
         Try
-            Dim command As New SqlCeCommand
             command.CommandText = "INSERT INTO TBL_DSONUSAYIMDETAY (SAYIM_ANABRM_TOP,SAYIM_ADET,SAYIM_KOLI,URUN_LOGREF,"
             command.CommandText += "DEPO,LOTNO,AKTARIM,ADRES,SAYIMNO,URUNKOD,URUNAD,CARPAN )"
             command.CommandText += " VALUES(@P1,@P2,@P3,@P4,@P5,@P6,@P7,@P8,@P9,@P10,@P11,@P12)"
@@ -561,6 +563,8 @@ Public Class Frm_DonemsayimLotlu
          
         Catch ex As Exception
             MessageBox.Show("Hata Oluştu : " & ex.Message)
+        Finally
+            command.Dispose()
         End Try
 
         ' Runs even when the insert failed, since the Catch does not leave the method.
@@ -756,6 +760,14 @@ Public Class Frm_DonemsayimLotlu
                 ' Satirsec and sets koliici. The lot fields set above survive only because lot is
                 ' True.
                 urunlistele("", "", (CType(tablom.Rows(0)(2), Object).ToString), False, True)
+                Dim lotUrunleri As DataTable = TryCast(dataGrid_URUN.DataSource, DataTable)
+                If lotUrunleri Is Nothing OrElse lotUrunleri.Rows.Count = 0 Then
+                    LotAdres = ""
+                    LotId = "0"
+                    LotNo = ""
+                    MessageBox.Show("Lotun Ürünü Bulunamadı!")
+                    Exit Sub
+                End If
 
                 Dim koli_miktarihe As Decimal = 0
                 Try
@@ -766,9 +778,9 @@ Public Class Frm_DonemsayimLotlu
 
                 End Try
                 If MiktarOtoGelsin = True Then
-                    ' N0 rounds to whole boxes, so 125 / 12 = 10.42 shows as 10. Setting the text
+                    ' F0 rounds to whole boxes, so 125 / 12 = 10.42 shows as 10. Setting the text
                     ' also raises TextChanged, which recalculates the preview.
-                    text_s_koli1.Text = koli_miktarihe.ToString("N0")
+                    text_s_koli1.Text = koli_miktarihe.ToString("F0")
                 End If
 
 
