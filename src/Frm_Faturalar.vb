@@ -45,6 +45,7 @@ Public Class Frm_Faturalar
             ' A row is selected only when exactly one invoice came back.
             If TS1.Rows.Count = 1 Then
                 Me.listViewFislistesi.Items(0).Selected = True
+                Me.listViewFislistesi.Items(0).Focused = True
             End If
         Catch Ex As Exception
             MessageBox.Show("Bağlantı Hatası : " + Ex.Message)
@@ -74,6 +75,7 @@ Public Class Frm_Faturalar
         '----------------
         Frm2.gelen_fislogref = Me.listViewFislistesi.FocusedItem.Text
         Frm2.ShowDialog()
+        Frm2.Dispose()
 
     End Sub
 
