@@ -63,6 +63,7 @@ Public Class Frm_Irsaliyeler
             frmYeni.gelentur = 3
         End If
         frmYeni.ShowDialog()
+        frmYeni.Dispose()
     End Sub
 
     Private Sub menuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
