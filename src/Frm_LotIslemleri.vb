@@ -4,6 +4,7 @@ Imports System.Data.SqlServerCe
 Public Class Frm_LotIslemleri
     Inherits System.Windows.Forms.Form
     Private brc As Intermec.DataCollection.BarcodeReader
+    Private hesaplaniyor As Boolean = False
     Public Sub New()
 
         MyBase.New()
@@ -243,7 +244,7 @@ Public Class Frm_LotIslemleri
             MessageBox.Show("Lütfen Lotu Okutunuz Veya Listeden Bulunuz!")
             Exit Sub
         End If
-        If listViewLotListesi.FocusedItem Is Nothing Then
+        If listViewLotListesi.SelectedIndices.Count = 0 Then
             MessageBox.Show("Lütfen Lotu Listeden Seçiniz!")
             Exit Sub
         End If
@@ -260,6 +261,7 @@ Public Class Frm_LotIslemleri
         End Try
         AdresID = Me.listViewLotListesi.Items.Item(Me.listViewLotListesi.SelectedIndices(0)).SubItems(7).Text
 
+        Try
         Frm_Menu.depo_webservis.OturumAc()
 
         If Me.radioButtonmiktardegistir.Checked = True Then 'Miktar Düzeltme 
@@ -304,6 +306,9 @@ Public Class Frm_LotIslemleri
             Frm_Menu.depo_webservis.pda_UrunLotIptalEt(UrunID, False, KalanMiktar, AdresID, LotNo)
             MessageBox.Show("İptal Edildi.")
         End If
+        Catch ex As Exception
+            MessageBox.Show("Bağlantı Hatası : " & ex.Message)
+        End Try
     End Sub
 
     Private Sub buttonLotCikarIptali_Click(ByVal sender As Object, ByVal e As System.EventArgs)
@@ -318,6 +323,7 @@ Public Class Frm_LotIslemleri
     ''' Double division give Infinity or NaN instead of throwing.
     ''' </summary>
     Private Sub Hesapla(ByVal adettenkoliye As Boolean)
+        If hesaplaniyor Then Exit Sub
         Dim miktar2 As Double = 1
         Try
             miktar2 = Convert.ToDouble(Me.listViewUrun.Items.Item(Me.listViewUrun.SelectedIndices(0)).SubItems(3).Text)
@@ -341,16 +347,20 @@ Public Class Frm_LotIslemleri
             Catch
             End Try
             MusteriHerhalKolileri = adet / miktar2
-            ' Writing textBox_koli raises its TextChanged, which calls Hesapla(False) and rewrites
-            ' textBox_adet from this value.
+            ' Writing textBox_koli raises its TextChanged; the flag keeps that call from
+            ' rewriting textBox_adet from this value.
+            hesaplaniyor = True
             Me.textBox_koli.Text = MusteriHerhalKolileri.ToString
+            hesaplaniyor = False
         Else
             Try
                 MusteriHerhalKolileri = Convert.ToDouble(Me.textBox_koli.Text)
             Catch
             End Try
             adet = MusteriHerhalKolileri * miktar2
+            hesaplaniyor = True
             Me.textBox_adet.Text = adet.ToString
+            hesaplaniyor = False
         End If
 
     End Sub
@@ -449,7 +459,7 @@ Public Class Frm_LotIslemleri
             MessageBox.Show("Lütfen Yerleştirilecek Ürün Okutunuz Veya Listeden Bulunuz!")
             Exit Sub
         End If
-        If Me.listViewUrun.FocusedItem Is Nothing Then
+        If Me.listViewUrun.SelectedIndices.Count = 0 Then
             MessageBox.Show("Yerleştirilecek Ürünü Listeden Seçiniz!")
             Exit Sub
         End If
@@ -505,11 +515,11 @@ Public Class Frm_LotIslemleri
     End Sub
 
     Private Sub buttonkaydetLotyerlestir_Click(ByVal sender As Object, ByVal e As System.EventArgs)
-        If Me.listViewAdresler.FocusedItem Is Nothing = True Then
+        If Me.listViewAdresler.SelectedIndices.Count = 0 Then
             MessageBox.Show("Lot Kaydedilecek Hücreyi Listeden Seçiniz!")
             Exit Sub
         End If
-        If Me.listViewLotlistesiLotyerlestirme.FocusedItem Is Nothing = True Then
+        If Me.listViewLotlistesiLotyerlestirme.SelectedIndices.Count = 0 Then
             MessageBox.Show("Yerleştirilecek Lotu Listeden Seçiniz!")
             Exit Sub
         End If
