@@ -170,7 +170,7 @@ Partial Public Class Frm_PaletSayim
             dataGrid_URUN.TableStyles.Add(tablostilim)
             If tablo.Rows.Count > 0 Then
                 Try
-                    dataGrid_URUN.CurrentCell = dataGrid_URUN.Item(1, 1)
+                    dataGrid_URUN.CurrentCell = New DataGridCell(0, 1)
                 Catch
                 End Try
             End If
@@ -259,6 +259,7 @@ Partial Public Class Frm_PaletSayim
         End Try
 
 
+        comboBox_altkategori.Items.Clear()
         i = 0
         While (i < tablo2.Rows.Count)
 
@@ -351,7 +352,9 @@ Partial Public Class Frm_PaletSayim
 
             Catch
             End Try
-            toplamKOli = toplamKOli + (toplamadet / Me.koliici)
+            If Me.koliici <> 0 Then
+                toplamKOli = toplamKOli + (toplamadet / Me.koliici)
+            End If
             i = i + 1
         End While
 
