@@ -179,10 +179,11 @@ Partial Public Class Frm_PaletSayimFis
         End Try
         Dim palet_numara As Integer = 0
         Try
-            ' A non-numeric box leaves the number at 0.
+            ' A non-numeric box ends the click here with a message.
             palet_numara = Convert.ToInt32(textBoxPaletNo.Text)
         Catch
-
+            MessageBox.Show("Palet Numarası Hatalı")
+            Exit Sub
         End Try
         Dim kategorizm As String
         kategorizm = ""
@@ -191,8 +192,8 @@ Partial Public Class Frm_PaletSayimFis
             Exit Sub
         End If
         kategorizm = comboBoxKategori.Text
+        Dim KAYITCUM As New SqlServerCe.SqlCeCommand
         Try
-            Dim KAYITCUM As New SqlServerCe.SqlCeCommand
             KAYITCUM.CommandText = "INSERT INTO TBL_PALETSAYIMFIS (PALETNO,DEPO,AKTARIM,KATEGORI,"
             KAYITCUM.CommandText = KAYITCUM.CommandText & "ACIKLAMA,TARIH)"
             KAYITCUM.CommandText = KAYITCUM.CommandText & " VALUES(@P1,@P2,@P3,@P4,@P5,@P6)"
@@ -215,8 +216,10 @@ Partial Public Class Frm_PaletSayimFis
             frmo.Show()
             Nogetir()
             Me.Close()
-        Catch
-
+        Catch ex As Exception
+            MessageBox.Show(ex.Message)
+        Finally
+            KAYITCUM.Dispose()
         End Try
 
     End Sub
