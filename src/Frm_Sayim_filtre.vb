@@ -113,6 +113,8 @@ Public Class Frm_sayim_filtre
     Private Sub sayimbilgioku()
 
 
+        If comboBox1.SelectedItem Is Nothing Then Exit Sub
+
         ' No wildcards are added, so LIKE matches the chosen group name itself. The count shown is
         ' the number of joined rows.
         Dim adapter_sayim_bilgi As New SqlCeDataAdapter( _
@@ -145,6 +147,7 @@ Public Class Frm_sayim_filtre
     Private Sub menuItem3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
 
 
+        If comboBox_ambar.SelectedItem Is Nothing Then Exit Sub
         If Not MessageBox.Show("Dikkat " & comboBox_ambar.SelectedItem.ToString() + "  Deposuna Ait Merkeze Gönderilmiş Sayımları Silmek İstiyormusunuz?", "Dikkat!", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = Windows.Forms.DialogResult.Yes Then
             Exit Sub
         End If
@@ -178,6 +181,7 @@ Public Class Frm_sayim_filtre
     Private Sub menuItem4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
 
 
+        If comboBox_ambar.SelectedItem Is Nothing Then Exit Sub
         If Not MessageBox.Show("Dikkat " & comboBox_ambar.SelectedItem.ToString() + "  Deposuna Ait Merkeze Gönderilmemiş Sayımları Silmek İstiyormusunuz?", "Dikkat!", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = Windows.Forms.DialogResult.Yes Then
             Exit Sub
         End If
@@ -205,6 +209,7 @@ Public Class Frm_sayim_filtre
     Private Sub menuItem5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
 
 
+        If comboBox_ambar.SelectedItem Is Nothing Then Exit Sub
         If Not MessageBox.Show("Dikkat " & comboBox_ambar.SelectedItem.ToString() + "  Deposuna Ait Sayımların Tümünü Silmek İstiyormusunuz?", "Dikkat!", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = Windows.Forms.DialogResult.Yes Then
             Exit Sub
         End If
