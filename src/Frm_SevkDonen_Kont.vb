@@ -286,16 +286,22 @@ Partial Public Class Frm_SevkDonen_Kont
         bulunanindex2 = -1
         Dim tabloSayi As Integer = 0
         While (tabloSayi < tabloyeni.Rows.Count)
-            ' BARKOD1 is tried before BARKOD2. The first matching row goes to bulunanindex1; any
-            ' later match overwrites bulunanindex2, so it holds the last duplicate.
+            ' BARKOD1 is tried before BARKOD2. The first matching row not yet received goes to
+            ' bulunanindex1 (else the first match); bulunanindex2 holds another duplicate.
             If tabloyeni.Rows(tabloSayi).Item(10).ToString = textBox_barkod.Text Then
                 If bulunanindex1 = -1 Then
+                    bulunanindex1 = tabloSayi
+                ElseIf tabloyeni.Rows(bulunanindex1).Item(16).ToString = "Alındı." AndAlso tabloyeni.Rows(tabloSayi).Item(16).ToString <> "Alındı." Then
+                    bulunanindex2 = bulunanindex1
                     bulunanindex1 = tabloSayi
                 Else
                     bulunanindex2 = tabloSayi
                 End If
             ElseIf tabloyeni.Rows(tabloSayi).Item(11).ToString = textBox_barkod.Text Then
                 If bulunanindex1 = -1 Then
+                    bulunanindex1 = tabloSayi
+                ElseIf tabloyeni.Rows(bulunanindex1).Item(16).ToString = "Alındı." AndAlso tabloyeni.Rows(tabloSayi).Item(16).ToString <> "Alındı." Then
+                    bulunanindex2 = bulunanindex1
                     bulunanindex1 = tabloSayi
                 Else
                     bulunanindex2 = tabloSayi
@@ -312,7 +318,7 @@ Partial Public Class Frm_SevkDonen_Kont
             textBox_adi.ForeColor = Color.White
             kontrolEdilenCarpan = 1
         Else
-            ' Only the first match is shown and saved, so a second line with the same barcode is
+            ' Only one match is shown and saved, so a second line with the same barcode is
             ' updated only by a later scan.
             If bulunanindex2 <> -1 Then
                 MessageBox.Show("Dikkat Fişte Bu Barkodlu Üründen Birden Fazla Satırda Var.", "Dikkat Önemli!!!")
@@ -348,7 +354,7 @@ Partial Public Class Frm_SevkDonen_Kont
             Try
                 ' Splits the invoice quantity into boxes and units. With MIKTAR 27 and CARPAN 12,
                 ' kosul is 2.25, giving 2 boxes and Round(0.25 × 12) = 3 units. If CARPAN is 0 the
-                ' division throws and both boxes keep their previous text.
+                ' division throws and the whole quantity is shown as units.
                 kosul = Convert.ToDecimal(alinan / carpan)
 
 
@@ -363,7 +369,8 @@ Partial Public Class Frm_SevkDonen_Kont
                 End If
 
             Catch
-
+                textBox_koli.Text = "0"
+                textBox_adet.Text = alinan.ToString
             End Try
         End If
 
