@@ -60,7 +60,7 @@ Public Class Frm_ToplamaOturumagoreYeni
             komut = Nothing
             MessageBox.Show("Hata Oluştu! Sistem Yöneticisine Bilgi Veriniz!.Hata Yeri Eski Yükleme Sil.", "Hata!.")
         Finally
-            komut.Dispose()
+            If Not komut Is Nothing Then komut.Dispose()
             komut = Nothing
         End Try
 
@@ -246,7 +246,13 @@ Public Class Frm_ToplamaOturumagoreYeni
 
         ' The combo index equals the row index only because the load handler adds one item per
         ' row, in row order.
-        YuklemeEmirno = tabloyuklemeEmirleri.Rows(comboBoxBolgeveoturumlar.SelectedIndex).Item(1).ToString
+        If aracyuklemesekli = 1 Then
+            If comboBoxBolgeveoturumlar.SelectedIndex < 0 Then
+                MessageBox.Show("Dikkat Bölge Seçilmemiş.")
+                Exit Sub
+            End If
+            YuklemeEmirno = tabloyuklemeEmirleri.Rows(comboBoxBolgeveoturumlar.SelectedIndex).Item(1).ToString
+        End If
 
         ' Index 1 is the "Fişler" page, since "Filtre" was added to the tab control first.
         tabControl1.SelectedIndex = 1
@@ -413,7 +419,7 @@ Public Class Frm_ToplamaOturumagoreYeni
 
         End If
 
-        YuklemeEmirno = tabloyuklemeEmirleri.Rows(comboBoxBolgeveoturumlar.SelectedIndex).Item(1).ToString
+        If aracyuklemesekli = 1 Then YuklemeEmirno = tabloyuklemeEmirleri.Rows(comboBoxBolgeveoturumlar.SelectedIndex).Item(1).ToString
         ToplanmislariListele(YuklemeEmirno)
 
     End Sub
@@ -736,6 +742,7 @@ Public Class Frm_ToplamaOturumagoreYeni
         If (aracyuklemesekli = 0) Then
             YuklenmemisleriListeleBolge(comboBoxBolgeveoturumlar.Text)
         ElseIf (aracyuklemesekli = 1) Then
+            If comboBoxBolgeveoturumlar.SelectedIndex < 0 Then Exit Sub
             YuklenmemisleriListeleEmiregore(tabloyuklemeEmirleri.Rows(comboBoxBolgeveoturumlar.SelectedIndex).Item(1).ToString)
         End If
 
