@@ -56,7 +56,7 @@ Public Class Frm_Toplama_Filtre
             MessageBox.Show("Hata Oluştu! Sistem Yöneticisine Bilgi Veriniz!.Hata Yeri Eski Yükleme Sil.", "Hata!.")
 
         Finally
-            sorgu.Dispose()
+            If sorgu IsNot Nothing Then sorgu.Dispose()
             sorgu = Nothing
 
         End Try
