@@ -98,9 +98,9 @@ Public Class Frm_Toplama_KontYeni
             Return
         End If
         Dim bosetaKalemsayisi As Integer = 0
-        For i As Integer = 0 To yuklenecekkalemsayisi - 1 Step 1
+        For i As Integer = 0 To Math.Min(yuklenecekkalemsayisi, CType(dataGrid_URUN.DataSource, DataTable).Rows.Count) - 1 Step 1
             ' Grid column 0 is DURUM, which listele turned into "T" or "B". The loop bound is the
-            ' head-office line count, so the grid must hold at least that many rows.
+            ' head-office line count, capped at the number of rows the grid holds.
             If dataGrid_URUN.Item(i, 0).ToString = "B" Then
                 bosetaKalemsayisi = bosetaKalemsayisi + 1
             End If
@@ -187,10 +187,10 @@ Public Class Frm_Toplama_KontYeni
         yuklenecekkalemsayisi = tblyuklenen.Rows.Count
         'veritabanında önceden kismi kayit varsa yenilemiyoruz toplamaya devam ediyor.
         Dim tbl As New DataTable
-        ' The existing-progress check filters on FISLOGREF only, while the deletes also filter on
-        ' TUR.
-        Dim da1 As New SqlCeDataAdapter("SELECT URUNAD,MIKTAR,CARPAN,BARKOD1,BARKOD2,ID,DURUM,MIKTAR/CARPAN AS [KOLI],BRM1,BRM2,ADRES FROM TBL_TOPLAMADETAY WHERE FISLOGREF LIKE @P1 ", Frm_Menu.baglantim)
+        ' The existing-progress check filters on FISLOGREF and TUR, as the deletes do.
+        Dim da1 As New SqlCeDataAdapter("SELECT URUNAD,MIKTAR,CARPAN,BARKOD1,BARKOD2,ID,DURUM,MIKTAR/CARPAN AS [KOLI],BRM1,BRM2,ADRES FROM TBL_TOPLAMADETAY WHERE FISLOGREF LIKE @P1 AND TUR LIKE @P2 ", Frm_Menu.baglantim)
         da1.SelectCommand.Parameters.Add("@P1", SqlDbType.NVarChar).Value = If(gelen_fislogref, "")
+        da1.SelectCommand.Parameters.Add("@P2", SqlDbType.NVarChar).Value = If(gelen_tur, "")
         Try
             da1.Fill(tbl)
         Catch ex As Exception
@@ -378,8 +378,9 @@ Public Class Frm_Toplama_KontYeni
     Private Sub listele(ByVal ilklistele As Boolean)
         Dim tbl As New DataTable
 
-        Dim da1 As New SqlCeDataAdapter("SELECT URUNAD,MIKTAR,CARPAN,BARKOD1,BARKOD2,ID,DURUM,MIKTAR/CARPAN AS [KOLI],BRM1,BRM2,ADRES FROM TBL_TOPLAMADETAY WHERE FISLOGREF LIKE @P1 ", Frm_Menu.baglantim)
+        Dim da1 As New SqlCeDataAdapter("SELECT URUNAD,MIKTAR,CARPAN,BARKOD1,BARKOD2,ID,DURUM,MIKTAR/CARPAN AS [KOLI],BRM1,BRM2,ADRES FROM TBL_TOPLAMADETAY WHERE FISLOGREF LIKE @P1 AND TUR LIKE @P2 ", Frm_Menu.baglantim)
         da1.SelectCommand.Parameters.Add("@P1", SqlDbType.NVarChar).Value = If(gelen_fislogref, "")
+        da1.SelectCommand.Parameters.Add("@P2", SqlDbType.NVarChar).Value = If(gelen_tur, "")
         Try
             da1.Fill(tbl)
         Catch ex As Exception
@@ -504,8 +505,9 @@ Public Class Frm_Toplama_KontYeni
         ' product sits on several lines, each scan picks the next unconfirmed one. Barcodes match
         ' as substrings (%text%) against either barcode column, so a short scan can hit several
         ' products.
-        da = New SqlCeDataAdapter("SELECT  URUNKOD,URUNAD,MIKTAR,CARPAN,DURUM,ID,BRM1,BRM2,ADRES FROM TBL_TOPLAMADETAY  WHERE FISLOGREF LIKE @P1 AND DURUM=0 AND(" & bulmaalanadi & " ) ", Frm_Menu.baglantim)
+        da = New SqlCeDataAdapter("SELECT  URUNKOD,URUNAD,MIKTAR,CARPAN,DURUM,ID,BRM1,BRM2,ADRES FROM TBL_TOPLAMADETAY  WHERE FISLOGREF LIKE @P1 AND TUR LIKE @P4 AND DURUM=0 AND(" & bulmaalanadi & " ) ", Frm_Menu.baglantim)
         da.SelectCommand.Parameters.Add("@P1", SqlDbType.NVarChar).Value = If(gelen_fislogref, "")
+        da.SelectCommand.Parameters.Add("@P4", SqlDbType.NVarChar).Value = If(gelen_tur, "")
         If idyegorebul = True Then
             da.SelectCommand.Parameters.Add("@P2", SqlDbType.NVarChar).Value = If(id, "")
         Else
@@ -562,8 +564,8 @@ Public Class Frm_Toplama_KontYeni
         Try
             ' Splits the ordered quantity into whole cartons and leftover units. For example,
             ' miktar 25 with carpan 12 gives 2.0833, so 2 goes to textBox_koli and Round(0.0833 ×
-            ' 12) = 1 goes to textBox_adet. If carpan is 0 the division throws, the empty Catch
-            ' swallows it, and both boxes keep their previous text.
+            ' 12) = 1 goes to textBox_adet. If carpan is 0 the division throws, and the Catch
+            ' shows the whole quantity as units.
             koliadeti = Convert.ToDecimal(miktar / carpan)
             If miktar >= 0 Then
 
@@ -577,6 +579,8 @@ Public Class Frm_Toplama_KontYeni
                 textBox_koli.Text = "0"
             End If
         Catch
+            textBox_koli.Text = "0"
+            textBox_adet.Text = miktar.ToString()
         End Try
 
     End Sub
@@ -635,7 +639,7 @@ Public Class Frm_Toplama_KontYeni
         Catch
             cmd = Nothing
         Finally
-            cmd.Dispose()
+            If Not cmd Is Nothing Then cmd.Dispose()
             cmd = Nothing
             listele(False)
             buttonKaydet.Enabled = False
