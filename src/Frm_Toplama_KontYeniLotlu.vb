@@ -118,7 +118,7 @@ Public Class Frm_Toplama_KontYeniLotlu
         checkBox1.Checked = False
         Dim toplanmamis As Integer = 0
         Dim d As Integer = 0
-        While d < yuklenecekkalemsayisi
+        While d < yuklenecekkalemsayisi AndAlso d < CType(dataGrid_URUN.DataSource, DataTable).Rows.Count
             ' Column 0 is DURUM, already turned into T or B by listele.
             If dataGrid_URUN(d, 0).ToString = "B" Then
                 toplanmamis = toplanmamis + 1
@@ -190,12 +190,15 @@ Public Class Frm_Toplama_KontYeniLotlu
                             MessageBox.Show("Hata : " + listViewLotlar.Items(lotlusats).Text + " Lot Numarasından Ürün Çıkışı Olmadı.")
                             Exit Sub
                         End If
+                        listViewLotlar.Items.RemoveAt(lotlusats)
+                        Continue While
                     End If
 
 
                     lotlusats = lotlusats + 1
                 End While
             Catch
+                Throw
             End Try
             'Merkeze Bilgi Gönderiliyor.
             If Frm_Menu.depo_webservis.pda_kontrol_bilgi_al(TBL_TOPLANAN, gelen_tur, gelen_fislogref, Frm_Menu.TerminalAdi, Frm_Menu.KullaniciAdi, Frm_Menu.FirmaNo, Frm_Menu.DonemNo) Then
@@ -651,10 +654,12 @@ Public Class Frm_Toplama_KontYeniLotlu
         End While
 
 
-        smartGrid1.Columns.Add(column1)
-        Dim newrow As New Resco.Controls.SmartGrid.Row
-        newrow.StringData = New String() {"Test"}
-        smartGrid1.Rows.Add(newrow)
+        If ilklistele Then
+            smartGrid1.Columns.Add(column1)
+            Dim newrow As New Resco.Controls.SmartGrid.Row
+            newrow.StringData = New String() {"Test"}
+            smartGrid1.Rows.Add(newrow)
+        End If
 
         'Barkodu Sıfır olanları bul
         If ilklistele Then
@@ -861,6 +866,7 @@ Public Class Frm_Toplama_KontYeniLotlu
 
         If kontrolEdilenId = "" Then
             MessageBox.Show("Ürün Seçilmeden Kontrol Edilemez!")
+            KOMUT.Dispose()
             Exit Sub
         End If
         ' YUKLENENMIKTAR is increased, not replaced, so saving the same line twice adds both
@@ -881,9 +887,9 @@ Public Class Frm_Toplama_KontYeniLotlu
         parametre3.Value = kontrolEdilenId
         Try
             KOMUT.ExecuteNonQuery()
-        Catch
+        Catch ex As Exception
 
-            KOMUT = Nothing
+            MessageBox.Show(ex.Message)
         Finally
             KOMUT.Dispose()
             KOMUT = Nothing
@@ -900,6 +906,7 @@ Public Class Frm_Toplama_KontYeniLotlu
                 newitem.SubItems.Add(KontrolEdilenLotId)
                 newitem.SubItems.Add(textBox_Kodu.Text)
                 newitem.SubItems.Add(textBox_adi.Text)
+                newitem.SubItems.Add(kontrolEdilenId)
                 listViewLotlar.Items.Add(newitem)
             End If
 
@@ -1119,7 +1126,11 @@ Public Class Frm_Toplama_KontYeniLotlu
 
                 End Try
                 textBoxKoliIci.Text = b_koliyiciadeti.ToString("N0")
-                textBoxKolimiktar.Text = (yuk / b_koliyiciadeti).ToString("N2")
+                If b_koliyiciadeti <> 0 Then
+                    textBoxKolimiktar.Text = (yuk / b_koliyiciadeti).ToString("N2")
+                Else
+                    textBoxKolimiktar.Text = ""
+                End If
                 Try
                     koli = Convert.ToDecimal(yuk / carpan)
                     Dim kalanadet As String
@@ -1208,8 +1219,8 @@ Public Class Frm_Toplama_KontYeniLotlu
     Private Sub buttonKontrolIptali_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Dim id As String
 
-        ' Column 6 is ID. Clearing returns the line to unpicked; rows already in listViewLotlar
-        ' stay and are still deducted at finish.
+        ' Column 6 is ID. Clearing returns the line to unpicked; its rows in listViewLotlar are
+        ' removed, so they are not deducted at finish.
         id = dataGrid_URUN.Item(dataGrid_URUN.CurrentCell.RowNumber, 6).ToString
         Dim KOMUT As New SqlCeCommand
         KOMUT.Connection = Frm_Menu.baglantim
@@ -1217,9 +1228,16 @@ Public Class Frm_Toplama_KontYeniLotlu
         KOMUT.Parameters.Add("@ID", SqlDbType.NVarChar).Value = id
         Try
             KOMUT.ExecuteNonQuery()
-        Catch
+            Dim lotsira As Integer = listViewLotlar.Items.Count - 1
+            While lotsira >= 0
+                If listViewLotlar.Items(lotsira).SubItems.Count > 5 AndAlso listViewLotlar.Items(lotsira).SubItems(5).Text = id Then
+                    listViewLotlar.Items.RemoveAt(lotsira)
+                End If
+                lotsira = lotsira - 1
+            End While
+        Catch ex As Exception
 
-            KOMUT = Nothing
+            MessageBox.Show(ex.Message)
         Finally
             KOMUT.Dispose()
         End Try
