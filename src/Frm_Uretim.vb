@@ -83,6 +83,7 @@ Public Class Frm_Uretim
             yeni.gelentur = 11
         End If
         yeni.ShowDialog()
+        yeni.Dispose()
     End Sub
 
     Private Sub menuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
