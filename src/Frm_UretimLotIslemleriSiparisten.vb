@@ -85,9 +85,8 @@ Partial Public Class Frm_UretimLotIslemleriSiparisten
                 Catch
                 End Try
 
-                ' Hesapla parses this text back, so a fractional multiplier reaches it already
-                ' rounded to a whole number by N0.
-                _ListViewItem.SubItems.Add(birim2carpani.ToString("N0")) 'birim2
+                ' Hesapla parses this text back, so the multiplier is written without rounding.
+                _ListViewItem.SubItems.Add(birim2carpani.ToString()) 'birim2
 
                 Dim toplammiktar As Double = 0
                 Try
