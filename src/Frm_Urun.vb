@@ -237,7 +237,7 @@ Public Class Frm_Urun
                 ' code may also match longer codes, names or barcodes that contain it.
                 If barkodlu = True Then
                     Try
-                        dataGrid_URUN.CurrentCell = New DataGridCell(1, 1)
+                        dataGrid_URUN.CurrentCell = New DataGridCell(0, 1)
                         If dt.Rows.Count > 1 Then MessageBox.Show("Dikkat! Aynı Barkodlu Birden Fazla Ürün Var!")
                     Catch
                     End Try
@@ -312,6 +312,7 @@ Public Class Frm_Urun
             da_firma.Dispose()
         End Try
 
+        comboBox_altkategori.Items.Clear()
         For sayac = 0 To dt_firma.Rows.Count - 1
             Try
                 comboBox_altkategori.Items.Add(dt_firma.Rows(sayac).Item(0).ToString)
@@ -493,7 +494,7 @@ Public Class Frm_Urun
         Catch
             sil_guncellemeyi = Nothing
         Finally
-            sil_guncellemeyi.Dispose()
+            If sil_guncellemeyi IsNot Nothing Then sil_guncellemeyi.Dispose()
             sil_guncellemeyi = Nothing
         End Try
         ' Only the name, the two barcodes, the case quantity and the note count as content.
@@ -613,6 +614,9 @@ Public Class Frm_Urun
         ' urunlistele needs a category, and SelectedItem is read below.
         If combo_kategori.Text Is Nothing OrElse combo_kategori.Text = "" Then
             MessageBox.Show("Önce Kategori Seçmelisiniz!")
+            Exit Sub
+        End If
+        If combo_kategori.SelectedItem Is Nothing OrElse comboBox_altkategori.SelectedItem Is Nothing Then
             Exit Sub
         End If
 
@@ -781,12 +785,13 @@ Public Class Frm_Urun
     Private Sub buttonAdresKaydet_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles buttonAdresKaydet.Click
         Try
 
-            ' A session is opened before every service call. Any failure here is ignored without a
-            ' message, and no confirmation is shown on success.
+            ' A session is opened before every service call. Any failure here shows a message, and
+            ' no confirmation is shown on success.
             Frm_Menu.depo_webservis.OturumAc()
             Frm_Menu.depo_webservis.pda_UrunAdresKaydiAl(comboBoxAdresBolum.Text, comboBoxAdresBlok.Text, comboBoxAdresRaf.Text, comboBoxAdresKat.Text, urun_logref, Frm_Menu.FirmaNo, Frm_Menu.TerminalAdi, Frm_Menu.KullaniciAdi)
 
-        Catch
+        Catch exp As Exception
+            MessageBox.Show("Bağlantı Hatası : " + exp.Message)
         End Try
     End Sub
 
