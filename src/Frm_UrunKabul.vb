@@ -232,7 +232,7 @@ Public Class Frm_UrunKabul
         Catch
             cmd = Nothing
         Finally
-            cmd.Dispose()
+            If cmd IsNot Nothing Then cmd.Dispose()
             cmd = Nothing
             Dim frm As New Frm_UrunKabul_filtre
             frm.Show()
@@ -249,6 +249,13 @@ Public Class Frm_UrunKabul
         If checkBoxYeniUrunIade.Checked = False Then
             kaydet(False)
         Else
+            Dim yeniurunadet As Double = 0
+            Try
+                yeniurunadet = Convert.ToDouble(textBox_adet_iade.Text)
+            Catch
+                MessageBox.Show("Adet Olarak Girilen Değer Numerik Bir Değer Olmalı!..")
+                Exit Sub
+            End Try
             Dim yeniurunaciklama As String = InputBox("Lütfen Yeni Kart İçin Açıklama Giriniz!.", "Yeni Ürün Açıklaması.", "", 10, 10)
             Dim yeniurunkoliici As Double
             ' The loop leaves only when the entry converts to a Double, so the user must give a
@@ -627,7 +634,9 @@ Public Class Frm_UrunKabul
                     urun_bul_iade()
                     textBox_adet_iade.Text = "1"
                     kaydet(True)
-                    MessageBox.Show(text_Barkodu_iade.Text & " Barkodu Girildi.")
+                    If listView_urunler_iade.Items.Count = 1 Then
+                        MessageBox.Show(text_Barkodu_iade.Text & " Barkodu Girildi.")
+                    End If
 
                 End If
             Else
@@ -995,7 +1004,7 @@ Public Class Frm_UrunKabul
             ' Looks for an existing row of this product on the same receipt, warehouse and type,
             ' so that repeated saves add to one row instead of inserting another.
             Dim veri_adaptoru0 As New SqlCeDataAdapter("SELECT ID,ANABRM FROM TBL_URUNKABUL WHERE URUNKODU LIKE @P1 AND FISNO LIKE @P2 AND AMBAR LIKE @P3 AND TUR LIKE @P4   ", baglantim)
-            veri_adaptoru0.SelectCommand.Parameters.Add("@P1", SqlDbType.NVarChar).Value = urun_kodu & "%"
+            veri_adaptoru0.SelectCommand.Parameters.Add("@P1", SqlDbType.NVarChar).Value = urun_kodu
             veri_adaptoru0.SelectCommand.Parameters.Add("@P2", SqlDbType.NVarChar).Value = gelen_no
             veri_adaptoru0.SelectCommand.Parameters.Add("@P3", SqlDbType.NVarChar).Value = gelen_ambar
             veri_adaptoru0.SelectCommand.Parameters.Add("@P4", SqlDbType.NVarChar).Value = gelen_tur
@@ -1006,8 +1015,10 @@ Public Class Frm_UrunKabul
                 veri_adaptoru0 = Nothing
                 MessageBox.Show("Ürünü Otomatik Tekrar Artırma Hata Oluştu : " & ex.Message)
             Finally
-                veri_adaptoru0.SelectCommand.Dispose()
-                veri_adaptoru0.Dispose()
+                If veri_adaptoru0 IsNot Nothing Then
+                    veri_adaptoru0.SelectCommand.Dispose()
+                    veri_adaptoru0.Dispose()
+                End If
             End Try
 
             ' No existing row means a first save for this product, and the full row including
@@ -1110,12 +1121,12 @@ Public Class Frm_UrunKabul
     ''' save updates that row by ID.
     ''' </summary>
     Private Sub button_duzenle_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        satirDuzenle = True
 
         Dim duzenlenecekSatir = dataGrid_URUN.CurrentCell.RowNumber
         If True Then
             Dim duzenlenecekUrun_bilgisi As String = dataGrid_URUN(dataGrid_URUN.CurrentCell.RowNumber, 4).ToString()
             satirDuzenlenecekId = dataGrid_URUN(dataGrid_URUN.CurrentCell.RowNumber, 3).ToString()
+            satirDuzenle = True
             If gelen_tur = "1" Then
                 textBox_barkodu_alim.Text = dataGrid_URUN(dataGrid_URUN.CurrentCell.RowNumber, 2).ToString()
                 textBox_adi_alim.Text = dataGrid_URUN(dataGrid_URUN.CurrentCell.RowNumber, 0).ToString()
@@ -1138,8 +1149,10 @@ Public Class Frm_UrunKabul
                     veri_adaptor = Nothing
                     koliici = 1
                 Finally
-                    veri_adaptor.SelectCommand.Dispose()
-                    veri_adaptor.Dispose()
+                    If veri_adaptor IsNot Nothing Then
+                        veri_adaptor.SelectCommand.Dispose()
+                        veri_adaptor.Dispose()
+                    End If
 
                 End Try
 
@@ -1148,10 +1161,10 @@ Public Class Frm_UrunKabul
                 listView_Urunler_alim.Items.Clear()
 
                 Dim urunler As New ListViewItem
-                urunler.Text = veri_tablo.Rows(0)(1).ToString()
+                If veri_tablo.Rows.Count > 0 Then urunler.Text = veri_tablo.Rows(0)(1).ToString()
                 urunler.SubItems.Add(dataGrid_URUN(dataGrid_URUN.CurrentCell.RowNumber, 0).ToString())
                 urunler.SubItems.Add(dataGrid_URUN(dataGrid_URUN.CurrentCell.RowNumber, 2).ToString())
-                urunler.SubItems.Add(veri_tablo.Rows(0)(0).ToString())
+                urunler.SubItems.Add(koliici.ToString())
                 urunler.SubItems.Add(duzenlenecekUrun_bilgisi)
 
                 listView_Urunler_alim.Items.Add(urunler)
@@ -1206,18 +1219,20 @@ Public Class Frm_UrunKabul
                     veri_adaptor = Nothing
                     koliici = 1
                 Finally
-                    veri_adaptor.SelectCommand.Dispose()
-                    veri_adaptor.Dispose()
+                    If veri_adaptor IsNot Nothing Then
+                        veri_adaptor.SelectCommand.Dispose()
+                        veri_adaptor.Dispose()
+                    End If
 
                 End Try
 
                 listView_urunler_iade.Items.Clear()
 
                 Dim urunler As New ListViewItem
-                urunler.Text = veri_tablo.Rows(0)(1).ToString()
+                If veri_tablo.Rows.Count > 0 Then urunler.Text = veri_tablo.Rows(0)(1).ToString()
                 urunler.SubItems.Add(dataGrid_URUN(dataGrid_URUN.CurrentCell.RowNumber, 0).ToString())
                 urunler.SubItems.Add(dataGrid_URUN(dataGrid_URUN.CurrentCell.RowNumber, 2).ToString())
-                urunler.SubItems.Add(veri_tablo.Rows(0)(0).ToString())
+                urunler.SubItems.Add(koliici.ToString())
                 urunler.SubItems.Add(duzenlenecekUrun_bilgisi)
 
                 listView_urunler_iade.Items.Add(urunler)
@@ -1312,6 +1327,13 @@ System.ComponentModel.CancelEventArgs)
         If checkBoxyeniUrunalim.Checked = False Then
             kaydet(False)
         Else
+            Dim yeniurunadet As Double = 0
+            Try
+                yeniurunadet = Convert.ToDouble(textBox_adet_alim.Text)
+            Catch
+                MessageBox.Show("Adet Olarak Girilen Değer Numerik Bir Değer Olmalı!..")
+                Exit Sub
+            End Try
             Dim yeniurunaciklama As String = InputBox("Lütfen Yeni Kart İçin Açıklama Giriniz!.", "Yeni Ürün Açıklaması.", "", 10, 10)
             Dim yeniurunkoliici As Double
             While True
