@@ -63,7 +63,7 @@ Public Class Frm_YuklemeKontrolOturumagore
             MessageBox.Show("Hata Oluştu! Sistem Yöneticisine Bilgi Veriniz!.Hata Yeri Eski Yükleme Sil.", "Hata!.")
 
         Finally
-            sorgu.Dispose()
+            If sorgu IsNot Nothing Then sorgu.Dispose()
             sorgu = Nothing
         End Try
         Dim m As Integer
@@ -227,18 +227,22 @@ Public Class Frm_YuklemeKontrolOturumagore
             MessageBox.Show(" Bağlantı Hatası : " & ex.Message)
         End Try
 
-        For i = 0 To tabloarac.Rows.Count - 1
-            Try
-                comboArac.Items.Add(tabloarac.Rows(i).Item(0).ToString)
-            Catch
-            End Try
-        Next
-        For i = 0 To tablosofor.Rows.Count - 1
-            Try
-                comboBoxSofor.Items.Add(tablosofor.Rows(i).Item(1).ToString)
-            Catch
-            End Try
-        Next
+        If tabloarac IsNot Nothing Then
+            For i = 0 To tabloarac.Rows.Count - 1
+                Try
+                    comboArac.Items.Add(tabloarac.Rows(i).Item(0).ToString)
+                Catch
+                End Try
+            Next
+        End If
+        If tablosofor IsNot Nothing Then
+            For i = 0 To tablosofor.Rows.Count - 1
+                Try
+                    comboBoxSofor.Items.Add(tablosofor.Rows(i).Item(1).ToString)
+                Catch
+                End Try
+            Next
+        End If
     End Sub
 
     Private Sub btnYukle_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAracaYukle.Click
@@ -262,7 +266,7 @@ Public Class Frm_YuklemeKontrolOturumagore
             MessageBox.Show("Dikkat Yükleme No Seçilmemiş.")
             Exit Sub
         End If
-        YuklemeEmirno = tabloyuklemeEmirleri.Rows(comboBoxBolgeveoturumlar.SelectedIndex).Item(1).ToString
+        If aracyuklemesekli = 1 Then YuklemeEmirno = tabloyuklemeEmirleri.Rows(comboBoxBolgeveoturumlar.SelectedIndex).Item(1).ToString
         Try
             ' Saves the order number, plate, driver code and an empty fourth value. Only a True
             ' result moves the user on to the Fişler tab.
@@ -461,7 +465,7 @@ Public Class Frm_YuklemeKontrolOturumagore
             ' before the "-".
             YuklenmemisleriListeleEmiregore(tabloyuklemeEmirleri.Rows(comboBoxBolgeveoturumlar.SelectedIndex).Item(1).ToString)
         End If
-        YuklemeEmirno = tabloyuklemeEmirleri.Rows(comboBoxBolgeveoturumlar.SelectedIndex).Item(1).ToString
+        If aracyuklemesekli = 1 Then YuklemeEmirno = tabloyuklemeEmirleri.Rows(comboBoxBolgeveoturumlar.SelectedIndex).Item(1).ToString
         Dim i As Integer
         Try
             ' The vehicle and driver already saved on this order are read back, so that a chosen
@@ -753,6 +757,7 @@ Public Class Frm_YuklemeKontrolOturumagore
         If aracyuklemesekli = 0 Then
             YuklenmemisleriListeleBolge(comboBoxBolgeveoturumlar.Text)
         ElseIf aracyuklemesekli = 1 Then
+            If comboBoxBolgeveoturumlar.SelectedIndex < 0 Then Exit Sub
             YuklenmemisleriListeleEmiregore(tabloyuklemeEmirleri.Rows(comboBoxBolgeveoturumlar.SelectedIndex).Item(1).ToString)
         End If
         YuklenmisleriListele(YuklemeEmirno)
@@ -782,10 +787,10 @@ Public Class Frm_YuklemeKontrolOturumagore
                 End If
             Next
             ' Walks backwards so that RemoveAt does not shift the items still to be checked. Only
-            ' items still marked Focused after the first loop stay in the list.
+            ' items whose number contains the search text stay in the list.
             For y = Me.listv_Yuklenmemisler.Items.Count - 1 To 0 Step -1
                 Try
-                    If Me.listv_Yuklenmemisler.Items(y).Focused = False Then
+                    If Me.listv_Yuklenmemisler.Items(y).SubItems(1).Text.Contains(fisno) = False Then
                         Me.listv_Yuklenmemisler.Items.RemoveAt(y)
                     End If
 
