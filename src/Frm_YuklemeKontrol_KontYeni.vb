@@ -113,8 +113,8 @@ Public Class Frm_YuklemeKontrol_KontYeni
     Private Sub menuItem4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
 
         ' Clearing the filter fires CheckStateChanged, which reloads the grid with every line. The
-        ' loop below then reads all yuklenecekkalemsayisi rows rather than only the unchecked
-        ' ones.
+        ' loop below then reads the listed rows, at most yuklenecekkalemsayisi, rather than only
+        ' the unchecked ones.
         checkBoxToplnmamislar.Checked = False
 
         If tabloToplanmayanlar.Rows.Count > 0 Then
@@ -130,7 +130,7 @@ Public Class Frm_YuklemeKontrol_KontYeni
             Dim satır18566 As Integer = 0
             ' Column 0 of the grid is DURUM, in the style order set by listele. Lines already
             ' marked 1 show "Yüklendi.", so only lines still at "0" are counted.
-            For row As Integer = 0 To yuklenecekkalemsayisi - 1
+            For row As Integer = 0 To Math.Min(yuklenecekkalemsayisi, CType(dataGrid_URUN.DataSource, DataTable).Rows.Count) - 1
                 Dim kontroledilmis18566 As String = dataGrid_URUN.Item(row, 0).ToString
                 If kontroledilmis18566 = "0" Then satır18566 = satır18566 + 1
             Next
@@ -161,6 +161,7 @@ Public Class Frm_YuklemeKontrol_KontYeni
             adapter.Fill(table)
         Catch ex As Exception
             MessageBox.Show(ex.Message)
+            Exit Sub
         Finally
             ' Both the command and the adapter are disposed whether or not Fill succeeded.
             CType(adapter.SelectCommand, IDisposable).Dispose()
@@ -288,6 +289,7 @@ Public Class Frm_YuklemeKontrol_KontYeni
                     Dim urun_kontrolmiktari As Double = 1
                     Dim brm1 As String = ""
                     Dim brm2 As String = ""
+                    Dim urun_barkod3_ As String = ""
 
                     Try
                         urun_line_logref = dtUruns.Rows(i).Item(0).ToString
@@ -328,12 +330,16 @@ Public Class Frm_YuklemeKontrol_KontYeni
                         urun_barkod2 = dtUruns.Rows(i).Item(4).ToString
                     Catch
                     End Try
+                    Try
+                        urun_barkod3_ = dtUruns.Rows(i).Item(11).ToString
+                    Catch
+                    End Try
 
                     Dim sonkomut As New SqlCeCommand
 
                     sonkomut.Connection = baglantim
-                    sonkomut.CommandText = "INSERT INTO TBL_YUKLEMEDETAY (FISLOGREF,MIKTAR,URUNKOD,URUNAD,BARKOD1,BARKOD2,DURUM,CARPAN,LINE_LOGREF,TUR,BRM1,BRM2,KOLICARPAN) " & _
-                        "VALUES (@P1,@P2,@P3,@P4,@P5,@P6,@P7,@P8,@P9,@P10,@P11,@P12,@P13)"
+                    sonkomut.CommandText = "INSERT INTO TBL_YUKLEMEDETAY (FISLOGREF,MIKTAR,URUNKOD,URUNAD,BARKOD1,BARKOD2,DURUM,CARPAN,LINE_LOGREF,TUR,BRM1,BRM2,KOLICARPAN,BARKOD3) " & _
+                        "VALUES (@P1,@P2,@P3,@P4,@P5,@P6,@P7,@P8,@P9,@P10,@P11,@P12,@P13,@P14)"
 
                     sonkomut.Parameters.Add("@P1", SqlDbType.NVarChar).Value = gelen_fislogref
                     sonkomut.Parameters.Add("@P2", SqlDbType.Float).Value = urun_miktar
@@ -349,12 +355,14 @@ Public Class Frm_YuklemeKontrol_KontYeni
                     sonkomut.Parameters.Add("@P11", SqlDbType.NVarChar).Value = brm1
                     sonkomut.Parameters.Add("@P12", SqlDbType.NVarChar).Value = brm2
                     sonkomut.Parameters.Add("@P13", SqlDbType.Float).Value = urun_kontrolmiktari
+                    sonkomut.Parameters.Add("@P14", SqlDbType.NVarChar).Value = urun_barkod3_
 
-                    ' Insert errors are ignored, so a line that fails to insert is simply absent
-                    ' locally.
+                    ' Insert errors are shown to the user, so a line that fails to insert is
+                    ' reported.
                     Try
                         sonkomut.ExecuteNonQuery()
-                    Catch
+                    Catch ex As Exception
+                        MessageBox.Show(ex.Message)
                     Finally
                         sonkomut.Dispose()
                         sonkomut = Nothing
@@ -439,7 +447,8 @@ Public Class Frm_YuklemeKontrol_KontYeni
 
                 Try
                     sonkomut.ExecuteNonQuery()
-                Catch
+                Catch ex As Exception
+                    MessageBox.Show(ex.Message)
                 Finally
                     sonkomut.Dispose()
                     sonkomut = Nothing
@@ -750,7 +759,11 @@ Public Class Frm_YuklemeKontrol_KontYeni
         textBoxKoliIci.Text = kolicarpani.ToString("N0")
         ' KOLICARPAN only feeds these two read-only boxes. For example, MIKTAR 48 with KOLICARPAN
         ' 24 shows 24 and 2.00. The editable quantities are split by CARPAN instead.
-        textBoxKolimiktar.Text = (toplamstokmik / kolicarpani).ToString("N2")
+        If kolicarpani <> 0 Then
+            textBoxKolimiktar.Text = (toplamstokmik / kolicarpani).ToString("N2")
+        Else
+            textBoxKolimiktar.Text = ""
+        End If
 
         Try
             Dim toplamkoli As Decimal = Convert.ToDecimal(toplamstokmik / carpan)
@@ -827,7 +840,7 @@ Public Class Frm_YuklemeKontrol_KontYeni
         Catch
             KAYNAKYAZ = Nothing
         Finally
-            KAYNAKYAZ.Dispose()
+            If KAYNAKYAZ IsNot Nothing Then KAYNAKYAZ.Dispose()
             KAYNAKYAZ = Nothing
           
             ' Reloads the grid so the saved line shows as loaded. The save button stays disabled
@@ -957,7 +970,7 @@ Public Class Frm_YuklemeKontrol_KontYeni
         Catch
             KAYNAKYAZ = Nothing
         Finally
-            KAYNAKYAZ.Dispose()
+            If KAYNAKYAZ IsNot Nothing Then KAYNAKYAZ.Dispose()
            
             listele(False)
  End Try
