@@ -136,10 +136,10 @@ Public Class Frm_sql_yapilandir
             engine.CreateDatabase()
 
         Catch
-            engine = Nothing
         Finally
             Try
                 engine.Dispose()
+                engine = Nothing
             Catch
 
             End Try
@@ -176,6 +176,8 @@ Public Class Frm_sql_yapilandir
                 End If
             End Try
         Next
+        conn.Close()
+        conn.Dispose()
         progressBar1.Value = 100
         ' Interval is 3000 ms, so the final status stays on screen about 3 seconds before the
         ' restart prompt.
