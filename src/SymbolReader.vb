@@ -55,6 +55,7 @@ Public Class SymbolReader
 
     Private Sub StartRead()
         If ((MyReader Is Nothing) And (MyReaderData Is Nothing)) Then Return
+        RemoveHandler MyReader.ReadNotify, MyEventHandler
         AddHandler MyReader.ReadNotify, MyEventHandler
         ' Queues a single read; ReadNotify fires when it completes.
         MyReader.Actions.Read(MyReaderData)
@@ -88,7 +89,7 @@ Public Class SymbolReader
         End Get
         Set(ByVal value As Boolean)
             bAc = value
-            StartRead()
+            If value Then StartRead()
         End Set
     End Property
 
