@@ -117,9 +117,9 @@ Public Class kutuphanem
     ''' </summary>
     Public Shared Function ConvertToStringArray(ByVal values As System.Array) As String()
         ' create a new string array
-        Dim theArray As String() = New String(values.Length - 1) {}
+        Dim theArray As String() = New String(values.GetLength(1) - 1) {}
         Dim i As Integer
-        For i = 1 To values.Length
+        For i = 1 To values.GetLength(1)
             If values.GetValue(1, i) Is Nothing Then
                 theArray(i - 1) = ""
             Else
@@ -181,7 +181,7 @@ Public Class kutuphanem
                     temp2 = Girdi.Substring(Girdi.IndexOf     (",")+1)
             Return (temp1.replace(".", "") & "." & temp2)
         Else
-            Return Girdi.replace("." , ",")
+            Return Girdi
         End If
 
 
@@ -341,7 +341,7 @@ Public Class kutuphanem
         If suan_onuzekler(3).ToString <> "000" Then sonekler.SetValue("bin", 3)
         Dim donenyazi As String = ""
         For i As Integer = 0 To 4
-            donenyazi += dokuzyüz(Convert.ToInt16(suan_onuzekler(i)(0).ToString)) + birsorunu(doksan(Convert.ToInt16(suan_onuzekler(i)(1).ToString)) + dokuz(Convert.ToInt16(suan_onuzekler(i)(2).ToString)) + sonekler(i))
+            donenyazi += birsorunu(dokuzyüz(Convert.ToInt16(suan_onuzekler(i)(0).ToString)) + doksan(Convert.ToInt16(suan_onuzekler(i)(1).ToString)) + dokuz(Convert.ToInt16(suan_onuzekler(i)(2).ToString)) + sonekler(i) + " ").TrimEnd()
         Next
         Return donenyazi
     End Function
@@ -377,11 +377,11 @@ Public Class kutuphanem
     Public Shared Function sayıyı_yazıya_dondur_para(ByVal sayi As String, ByVal B_K As String, ByVal anapara As String, ByVal kucukpara As String) As String
         Dim Donenstr As String = ""
         Dim Gelenbirinci As String = karekterekadar(sayi, Convert.ToChar(","))
-        Dim Gelenikinci As String = karakterdensonrası(sayi, Convert.ToChar(","))
+        Dim Gelenikinci As String = If(sayi.IndexOf(","c) >= 0, karakterdensonrası(sayi, Convert.ToChar(",")), "0")
 
 
         Gelenbirinci = kutuphanem.sayıyı_yazıya_dondur(Gelenbirinci)
-        Gelenikinci = kutuphanem.sayıyı_yazıya_dondur(Gelenikinci)
+        Gelenikinci = kutuphanem.sayıyı_yazıya_dondur(Gelenikinci.PadRight(2, "0"c))
 
         If B_K = "B" Then
             Donenstr = (Gelenbirinci).ToUpper & anapara & "," & Gelenikinci.ToUpper & kucukpara
