@@ -336,7 +336,7 @@ Public Class Frm_sayim
 
             If DtUrunListe.Rows.Count > 0 Then
                 Try
-                    dataGrid_URUN.CurrentCell = dataGrid_URUN.Item(1, 1)
+                    dataGrid_URUN.CurrentCell = New DataGridCell(0, 1)
                 Catch
                 End Try
             End If
