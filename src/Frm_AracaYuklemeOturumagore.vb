@@ -301,6 +301,10 @@ Public Class Frm_AracaYuklemeOturumagore
         ' therefore hold one entry per table row, in the same order, as filled in the Load
         ' handler.
         If aracyuklemesekli = 1 Then
+            If comboBoxBolgeveoturumlar.SelectedIndex < 0 Then
+                MessageBox.Show("Dikkat Yükleme Emri Seçilmemiş.")
+                Exit Sub
+            End If
             YuklemeEmirno = tabloyuklemeEmirleri.Rows(comboBoxBolgeveoturumlar.SelectedIndex).Item(1).ToString
         End If
         ' Yüklemeye başla denilince 
@@ -458,7 +462,7 @@ Public Class Frm_AracaYuklemeOturumagore
             Frm_AracaYukleme_KontYeni.gelen_tur = geltur
 
             Frm_AracaYukleme_KontYeni.gelenPlaka = comboArac.Text
-            Frm_AracaYukleme_KontYeni.gelenSoforKod = comboBoxSofor.Text
+            Frm_AracaYukleme_KontYeni.gelenSoforKod = textBoxSoforKod.Text
             Frm_AracaYukleme_KontYeni.gelenYuklemeNo = YuklemeEmirno.ToString
             Frm_AracaYukleme_KontYeni.gelenaracyuklemeoturum = Me
             Dim form As New Frm_AracaYukleme_KontYeni

@@ -338,7 +338,13 @@ Public Class Frm_AracaYuklemeOturumagoreLotlu
 
         ' The combo index is used as a row index into tabloyuklemeEmirleri. Combo items must
         ' therefore be added one per row, in table order.
-        YuklemeEmirno = tabloyuklemeEmirleri.Rows(comboBoxBolgeveoturumlar.SelectedIndex).Item(1).ToString
+        If aracyuklemesekli = 1 Then
+            If comboBoxBolgeveoturumlar.SelectedIndex < 0 Then
+                MessageBox.Show("Dikkat Yükleme Emri Seçilmemiş.")
+                Exit Sub
+            End If
+            YuklemeEmirno = tabloyuklemeEmirleri.Rows(comboBoxBolgeveoturumlar.SelectedIndex).Item(1).ToString
+        End If
 
 
         Try
@@ -526,7 +532,7 @@ Public Class Frm_AracaYuklemeOturumagoreLotlu
             Frm_AracaYukleme_KontYeniLotlu.gelen_tur = kontrolfistur
 
             Frm_AracaYukleme_KontYeniLotlu.gelenPlaka = comboArac.Text
-            Frm_AracaYukleme_KontYeniLotlu.gelenSoforKod = comboBoxSofor.Text
+            Frm_AracaYukleme_KontYeniLotlu.gelenSoforKod = textBoxSoforKod.Text
             Frm_AracaYukleme_KontYeniLotlu.gelenYuklemeNo = YuklemeEmirno.ToString
             ' Passes this form so the dialog can reach it. yenile is Public for the same reason.
             Frm_AracaYukleme_KontYeniLotlu.gelenaracyuklemeoturumlotlu = Me
@@ -971,6 +977,7 @@ Public Class Frm_AracaYuklemeOturumagoreLotlu
         If aracyuklemesekli = 0 Then
             YuklenmemisleriListeleBolge(comboBoxBolgeveoturumlar.Text)
         ElseIf aracyuklemesekli = 1 Then
+            If comboBoxBolgeveoturumlar.SelectedIndex < 0 Then Exit Sub
 
             YuklenmemisleriListeleEmiregore(tabloyuklemeEmirleri.Rows(comboBoxBolgeveoturumlar.SelectedIndex).Item(1).ToString)
 

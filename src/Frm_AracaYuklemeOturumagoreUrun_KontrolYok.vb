@@ -282,7 +282,13 @@ Public Class Frm_AracaYuklemeOturumagoreUrun_KontrolYok
 
         ' The combo index is used as a row index into tabloyuklemeEmirleri. This works because
         ' Load adds one combo item per row, in row order.
-        YuklemeEmirno = tabloyuklemeEmirleri.Rows(comboBoxoturumNo.SelectedIndex).Item(1).ToString
+        If aracyuklemesekli = 1 Then
+            If comboBoxoturumNo.SelectedIndex < 0 Then
+                MessageBox.Show("Dikkat Yükleme Emri Seçilmemiş.")
+                Exit Sub
+            End If
+            YuklemeEmirno = tabloyuklemeEmirleri.Rows(comboBoxoturumNo.SelectedIndex).Item(1).ToString
+        End If
         ' Column 0 of tablobolge is the region code, while the combo shows column 1. The code, not
         ' the displayed name, is what gets saved.
         Dim bolgeno As String = tablobolge.Rows(comboBoxBolgeler.SelectedIndex).Item(0).ToString
