@@ -158,6 +158,7 @@ Public Class Frm_AracaYukleme_KontYeni
                 myAdapter.Fill(tablom)
             Catch ex As Exception
                 MessageBox.Show(ex.Message)
+                Exit Sub
             Finally
                 myAdapter.SelectCommand.Dispose()
                 myAdapter.Dispose()
@@ -387,10 +388,11 @@ Public Class Frm_AracaYukleme_KontYeni
                         komutekle2.Parameters.Add("@P13", SqlDbType.Decimal).Value = bilgikoliadedi
                         komutekle2.Parameters.Add("@P14", SqlDbType.NVarChar).Value = bilgibarkod3
                         Try
-                            ' A failed insert is skipped silently. The row-count comparison on the
+                            ' A failed insert is reported. The row-count comparison on the
                             ' next opening is where the gap shows.
                             komutekle2.ExecuteNonQuery()
-                        Catch
+                        Catch ex As Exception
+                            MessageBox.Show(ex.Message)
                         Finally
                             komutekle2.Dispose()
                             komutekle2 = Nothing
@@ -493,7 +495,8 @@ Public Class Frm_AracaYukleme_KontYeni
                     komutekle2.Parameters.Add("@P14", SqlDbType.NVarChar).Value = bilgibarkod3
                     Try
                         komutekle2.ExecuteNonQuery()
-                    Catch
+                    Catch ex As Exception
+                        MessageBox.Show(ex.Message)
                     Finally
                         komutekle2.Dispose()
                         komutekle2 = Nothing
@@ -797,7 +800,11 @@ Public Class Frm_AracaYukleme_KontYeni
             Me.textBoxKoliIci.Text = koliici.ToString("N0")
             ' The box count shown here uses KOLICARPAN, not CARPAN. For example, miktar 24 with
             ' koliici 6 shows 4.00. If the column does not parse, koliici stays 1.
-            Me.textBoxKolimiktar.Text = CDec(miktar / koliici).ToString("N2")
+            If koliici <> 0 Then
+                Me.textBoxKolimiktar.Text = CDec(miktar / koliici).ToString("N2")
+            Else
+                Me.textBoxKolimiktar.Text = "0"
+            End If
             Dim koliadedi As Decimal
             Dim kalan As String
             Try
@@ -808,7 +815,7 @@ Public Class Frm_AracaYukleme_KontYeni
                     ' The quantity is split into whole boxes plus loose units. For example, miktar
                     ' 25 and carpan 12 give koliadedi 2.0833, so 2 goes in the box field and
                     ' round(0.0833 × 12) = 1 goes in the unit field. A zero carpan throws on the
-                    ' division, and the catch leaves both fields as they were.
+                    ' division, and the catch shows the whole quantity as units.
                     kalan = Decimal.Round(((koliadedi - Decimal.Floor(koliadedi)) * carpan), 0).ToString()
                     textBox_adet.Text = kalan
                 Else
@@ -818,7 +825,8 @@ Public Class Frm_AracaYukleme_KontYeni
 
 
             Catch
-
+                textBox_koli.Text = "0"
+                textBox_adet.Text = miktar.ToString()
             End Try
          End Sub
         Private Sub brc_BarcodeReadEvent(ByVal sender As Object, ByVal bre As Intermec.DataCollection.BarcodeReadEventArgs)

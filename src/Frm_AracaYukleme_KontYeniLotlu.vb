@@ -110,9 +110,9 @@ Public Class Frm_AracaYukleme_KontYeniLotlu
         If MessageBox.Show("Yükleme Tamamlanacak.Onaylıyormusunuz?", "Dikkat.", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = DialogResult.Yes Then
             Dim miktari1YuklenmeyenlerinSayisi As Integer = 0
             Dim DataMiktari1eqSifir As Integer = 0
-            ' yuklenecekkalemsayisi is the server line count taken at load. A grid row whose first
-            ' column (MIKTAR) reads "0" is counted as not loaded.
-            Do While DataMiktari1eqSifir < yuklenecekkalemsayisi
+            ' yuklenecekkalemsayisi is the server line count taken at load, capped at the grid's row
+            ' count. A grid row whose first column (MIKTAR) reads "0" is counted as not loaded.
+            Do While DataMiktari1eqSifir < Math.Min(yuklenecekkalemsayisi, CType(dataGrid_URUN.DataSource, DataTable).Rows.Count)
                 If dataGrid_URUN(DataMiktari1eqSifir, 0).ToString = "0" Then
                     miktari1YuklenmeyenlerinSayisi += 1
                 End If
@@ -143,6 +143,7 @@ Public Class Frm_AracaYukleme_KontYeniLotlu
             da_toplama_adaptor.Fill(toplama_tablo)
         Catch ex As Exception
             MessageBox.Show(ex.Message)
+            Exit Sub
         Finally
             da_toplama_adaptor.SelectCommand.Dispose()
             da_toplama_adaptor.Dispose()
@@ -325,6 +326,7 @@ Public Class Frm_AracaYukleme_KontYeniLotlu
                     Dim KoliCarpan As Double = 1
                     Dim brm1 As String = ""
                     Dim brm2 As String = ""
+                    Dim barkod3 As String = ""
 
                     ' Server columns are read by position: 0 line ref, 1 product code, 2 name, 3
                     ' and 4 barcodes, 5 quantity, 6 multiplier, 7 and 8 units, 10 box multiplier.
@@ -373,9 +375,14 @@ Public Class Frm_AracaYukleme_KontYeniLotlu
                     Catch
 
                     End Try
+                    Try
+                        barkod3 = toplama_tablo.Rows(i).Item(11).ToString
+                    Catch
+
+                    End Try
                     Dim komut As New SqlServerCe.SqlCeCommand
                     komut.Connection = Frm_Menu.baglantim
-                    komut.CommandText = "INSERT INTO TBL_YUKLEMEDETAY (FISLOGREF,MIKTAR,URUNKOD,URUNAD,BARKOD1,BARKOD2,DURUM,CARPAN,LINE_LOGREF,TUR,BRM1,BRM2,KOLICARPAN,YUKLENENMIKTAR) VALUES (@P1,@P2,@P3,@P4,@P5,@P6,@P7,@P8,@P9,@P10,@P11,@P12,@P13,@P14)"
+                    komut.CommandText = "INSERT INTO TBL_YUKLEMEDETAY (FISLOGREF,MIKTAR,URUNKOD,URUNAD,BARKOD1,BARKOD2,DURUM,CARPAN,LINE_LOGREF,TUR,BRM1,BRM2,KOLICARPAN,BARKOD3,YUKLENENMIKTAR) VALUES (@P1,@P2,@P3,@P4,@P5,@P6,@P7,@P8,@P9,@P10,@P11,@P12,@P13,@P14,@P15)"
                     komut.Parameters.Add("@P1", SqlDbType.NVarChar).Value = gelen_fislogref
                     komut.Parameters.Add("@P2", SqlDbType.Decimal).Value = miktar
                     komut.Parameters.Add("@P3", SqlDbType.NVarChar).Value = malkod
@@ -389,16 +396,18 @@ Public Class Frm_AracaYukleme_KontYeniLotlu
                     komut.Parameters.Add("@P11", SqlDbType.NVarChar).Value = brm1
                     komut.Parameters.Add("@P12", SqlDbType.NVarChar).Value = brm2
                     komut.Parameters.Add("@P13", SqlDbType.Decimal).Value = KoliCarpan
-                    komut.Parameters.Add("@P14", SqlDbType.Decimal).Value = 0
+                    komut.Parameters.Add("@P14", SqlDbType.NVarChar).Value = barkod3
+                    komut.Parameters.Add("@P15", SqlDbType.Decimal).Value = 0
 
-                    ' A row whose insert throws is skipped and the loop continues.
+                    ' A row whose insert throws is reported and the loop continues.
                     Try
 
 
                         komut.ExecuteNonQuery()
 
 
-                    Catch
+                    Catch ex As Exception
+                        MessageBox.Show(ex.Message)
                     Finally
 
 
@@ -412,7 +421,7 @@ Public Class Frm_AracaYukleme_KontYeniLotlu
         Else
 
 
-            ' No local rows exist, so the slip starts fresh. Unlike the rebuild above, this insert
+            ' No local rows exist, so the slip starts fresh. Like the rebuild above, this insert
             ' also stores BARKOD3 from server column 11, which urun_bul searches.
             Dim i As Integer = 0
             Do While i < toplama_tablo.Rows.Count
@@ -499,7 +508,8 @@ Public Class Frm_AracaYukleme_KontYeniLotlu
                     komut.ExecuteNonQuery()
 
 
-                Catch
+                Catch ex As Exception
+                    MessageBox.Show(ex.Message)
                 Finally
 
 
@@ -743,8 +753,8 @@ Public Class Frm_AracaYukleme_KontYeniLotlu
             End Try
             ' The quantity is split into whole boxes and leftover units. For example, with MIKTAR
             ' 50 and CARPAN 12, 50 / 12 = 4.1667, which gives 4 boxes and (0.1667 × 12) rounded to
-            ' three places = 2 units. A CARPAN of 0 throws here, and the boxes keep their earlier
-            ' text.
+            ' three places = 2 units. A CARPAN of 0 throws here, and the Catch shows the whole
+            ' quantity as units.
             Try
                 Dim kolimiktari As Decimal = Convert.ToDecimal(miktar / carpan)
                 If miktar >= 0 Then
@@ -758,7 +768,8 @@ Public Class Frm_AracaYukleme_KontYeniLotlu
 
                 End If
             Catch
-
+                textBox_koli.Text = "0"
+                textBox_adet.Text = miktar.ToString()
             End Try
         End If
     End Sub
@@ -1004,7 +1015,7 @@ Public Class Frm_AracaYukleme_KontYeniLotlu
         Finally
 
 
-            komut.Dispose()
+            If Not komut Is Nothing Then komut.Dispose()
             komut = Nothing
 
 
@@ -1170,7 +1181,7 @@ Public Class Frm_AracaYukleme_KontYeniLotlu
         Finally
 
 
-            otcomm1.Dispose()
+            If Not otcomm1 Is Nothing Then otcomm1.Dispose()
         End Try
         listele(False)
 

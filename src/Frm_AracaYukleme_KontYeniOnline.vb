@@ -139,6 +139,7 @@ Public Class Frm_AracaYukleme_KontYeniOnline
             veriAdaptor.Fill(tabloyupaketle)
         Catch ex As Exception
             MessageBox.Show(ex.Message)
+            Exit Sub
         Finally
             veriAdaptor.SelectCommand.Dispose()
             veriAdaptor.Dispose()
@@ -416,8 +417,8 @@ Public Class Frm_AracaYukleme_KontYeniOnline
                 veriDetayCommand.Parameters.Add("@P14", SqlDbType.NVarChar).Value = line_tur
                 Try
                     veriDetayCommand.ExecuteNonQuery()
-                Catch
-
+                Catch ex As Exception
+                    MessageBox.Show(ex.Message)
                 Finally
                     veriDetayCommand.Dispose()
                     veriDetayCommand = Nothing

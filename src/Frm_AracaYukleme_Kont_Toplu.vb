@@ -94,9 +94,9 @@ Public Class Frm_AracaYukleme_Kont_Toplu
         Dim kayit As Integer
         eksik = 0
         kayit = 0
-        While kayit < yuklenecekkalemsayisi
+        While kayit < Math.Min(yuklenecekkalemsayisi, CType(dataGrid_URUN.DataSource, DataTable).Rows.Count)
             ' Counts grid rows whose DURUM column still reads "0". The bound comes from the web
-            ' service row count, which stays 0 if that fetch failed.
+            ' service row count (0 if that fetch failed), capped at the grid's row count.
             If dataGrid_URUN(kayit, 0).ToString = "0" Then eksik = eksik + 1
             kayit = kayit + 1
         End While
@@ -117,6 +117,7 @@ Public Class Frm_AracaYukleme_Kont_Toplu
             DA_Detay.Fill(DETAY_TABLO)
         Catch mesaj As Exception
             MessageBox.Show(mesaj.Message)
+            Exit Sub
         Finally
             DA_Detay.SelectCommand.Dispose()
             DA_Detay.Dispose()
@@ -248,10 +249,11 @@ Public Class Frm_AracaYukleme_Kont_Toplu
                     ekle.Parameters.Add("@P11", SqlDbType.NVarChar).Value = brm1
                     ekle.Parameters.Add("@P12", SqlDbType.NVarChar).Value = brm2
                     Try
-                        ' A failed insert is ignored. The local count then differs from the web
+                        ' A failed insert is reported. The local count then differs from the web
                         ' count, which triggers the change warning on the next open.
                         ekle.ExecuteNonQuery()
-                    Catch
+                    Catch ex As Exception
+                        MessageBox.Show(ex.Message)
                     Finally
                         ekle.Dispose()
                         ekle = Nothing
@@ -299,8 +301,8 @@ Public Class Frm_AracaYukleme_Kont_Toplu
                 ekle.Parameters.Add("@P12", SqlDbType.NVarChar).Value = brm2
                 Try
                     ekle.ExecuteNonQuery()
-                Catch
-
+                Catch ex As Exception
+                    MessageBox.Show(ex.Message)
                 Finally
                     ekle.Dispose()
                     ekle = Nothing
@@ -498,6 +500,8 @@ Public Class Frm_AracaYukleme_Kont_Toplu
                     textBox_koli.Text = "0"
                 End If
             Catch
+                textBox_koli.Text = "0"
+                textBox_adet.Text = miktar.ToString()
             End Try
         End If
     End Sub
@@ -551,7 +555,7 @@ Public Class Frm_AracaYukleme_Kont_Toplu
         Catch
             satıgüncelle = Nothing
         Finally
-            satıgüncelle.Dispose()
+            If Not satıgüncelle Is Nothing Then satıgüncelle.Dispose()
 
 
             satıgüncelle = Nothing

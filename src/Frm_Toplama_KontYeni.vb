@@ -119,11 +119,11 @@ Public Class Frm_Toplama_KontYeni
         da.SelectCommand.Parameters.Add("@P1", SqlDbType.NVarChar).Value = If(gelen_fislogref, "")
         da.SelectCommand.Parameters.Add("@P2", SqlDbType.NVarChar).Value = If(gelen_tur, "")
         Try
-            ' If this read fails, the message is shown and the empty table is still sent to head
-            ' office.
+            ' If this read fails, the message is shown and nothing is sent to head office.
             da.Fill(tblyuklenen)
         Catch ex As Exception
             MessageBox.Show(ex.Message)
+            Exit Sub
         Finally
             da.SelectCommand.Dispose()
             da.Dispose()
@@ -289,10 +289,11 @@ Public Class Frm_Toplama_KontYeni
                 cmd3.Parameters.Add("@P13", SqlDbType.NVarChar).Value = ADRESLERI
 
                 Try
-                    ' A failed insert is skipped silently. The line is then missing locally, and
+                    ' A failed insert is shown to the user. The line is then missing locally, and
                     ' the count check above reports it on the next load.
                     cmd3.ExecuteNonQuery()
-                Catch
+                Catch ex As Exception
+                    MessageBox.Show(ex.Message)
                 Finally
                     cmd3.Dispose()
                     cmd3 = Nothing
@@ -364,7 +365,8 @@ Public Class Frm_Toplama_KontYeni
 
                 Try
                     cmd3.ExecuteNonQuery()
-                Catch
+                Catch ex As Exception
+                    MessageBox.Show(ex.Message)
                 Finally
                     cmd3.Dispose()
                     cmd3 = Nothing

@@ -140,8 +140,8 @@ Public Class Frm_Toplama_KontYeniLotlu
     ''' </summary>
     Private Sub merkeze_aktar()
 
-        ' Snapshot of the local lines sent with the report. A failed read leaves it empty and the
-        ' report still goes out.
+        ' Snapshot of the local lines sent with the report. A failed read shows the error and
+        ' nothing is sent.
         Dim TBL_TOPLANAN As New DataTable("tablom")
         Dim dbAdapter As New SqlCeDataAdapter("SELECT LINE_LOGREF,DURUM,YUKLENENMIKTAR,MIKTAR FROM TBL_TOPLAMADETAY WHERE FISLOGREF LIKE @FIS AND TUR LIKE @TUR ", Frm_Menu.baglantim)
         dbAdapter.SelectCommand.Parameters.Add("@FIS", SqlDbType.NVarChar).Value = If(gelen_fislogref, "")
@@ -150,6 +150,7 @@ Public Class Frm_Toplama_KontYeniLotlu
             dbAdapter.Fill(TBL_TOPLANAN)
         Catch e As Exception
             MessageBox.Show(e.Message)
+            Exit Sub
         Finally
             dbAdapter.SelectCommand.Dispose()
             dbAdapter.Dispose()
@@ -261,9 +262,10 @@ Public Class Frm_Toplama_KontYeniLotlu
         yuklenecekkalemsayisi = yuklenecekler_veritabani.Rows.Count
 
         ' Only the row count of this read is used, to tell whether the device already holds a
-        ' saved picking for this FISLOGREF.
-        Dim dbAdapter As New SqlCeDataAdapter("SELECT URUNAD,MIKTAR,CARPAN,BARKOD1,BARKOD2,ID,DURUM,MIKTAR/CARPAN AS [KOLI],BRM1,BRM2,ADRES FROM TBL_TOPLAMADETAY WHERE FISLOGREF LIKE @FIS ", Frm_Menu.baglantim)
+        ' saved picking for this FISLOGREF and TUR.
+        Dim dbAdapter As New SqlCeDataAdapter("SELECT URUNAD,MIKTAR,CARPAN,BARKOD1,BARKOD2,ID,DURUM,MIKTAR/CARPAN AS [KOLI],BRM1,BRM2,ADRES FROM TBL_TOPLAMADETAY WHERE FISLOGREF LIKE @FIS AND TUR LIKE @TUR ", Frm_Menu.baglantim)
         dbAdapter.SelectCommand.Parameters.Add("@FIS", SqlDbType.NVarChar).Value = If(gelen_fislogref, "")
+        dbAdapter.SelectCommand.Parameters.Add("@TUR", SqlDbType.NVarChar).Value = If(gelen_tur, "")
 
         Dim TBL_URUNLER As New DataTable
         Try
@@ -407,11 +409,11 @@ Public Class Frm_Toplama_KontYeniLotlu
                     parametre20.Value = L_KoliCarpan
 
                     Try
-                        ' A failed insert is skipped silently, so the local line count can end up
+                        ' A failed insert is shown to the user; the local line count can end up
                         ' below the service count.
                         com_2.ExecuteNonQuery()
-                    Catch
-
+                    Catch e As Exception
+                        MessageBox.Show(e.Message)
                     Finally
                         com_2.Dispose()
                         com_2 = Nothing
@@ -520,8 +522,8 @@ Public Class Frm_Toplama_KontYeniLotlu
 
                 Try
                     com_2.ExecuteNonQuery()
-                Catch
-
+                Catch e As Exception
+                    MessageBox.Show(e.Message)
                 Finally
                     com_2.Dispose()
                     com_2 = Nothing
@@ -541,7 +543,7 @@ Public Class Frm_Toplama_KontYeniLotlu
     Private Sub listele(ByVal ilklistele As Boolean)
         ' KOLI is computed in SQL as MIKTAR/CARPAN, e.g. MIKTAR 120 with CARPAN 12 gives KOLI 10.
         Dim str As String = "SELECT URUNAD,MIKTAR,CARPAN,BARKOD1,BARKOD2,ID,DURUM,MIKTAR/CARPAN AS [KOLI],BRM1,BRM2,ADRES,URUNKOD FROM TBL_TOPLAMADETAY "
-        str = str & " WHERE FISLOGREF LIKE @FIS "
+        str = str & " WHERE FISLOGREF LIKE @FIS AND TUR LIKE @TUR "
         str = str & ""
         ' Checked shows only DURUM 0 lines.
         If checkBox1.Checked Then
@@ -551,6 +553,7 @@ Public Class Frm_Toplama_KontYeniLotlu
 
         Dim dbAdapter As New SqlCeDataAdapter(str, Frm_Menu.baglantim)
         dbAdapter.SelectCommand.Parameters.Add("@FIS", SqlDbType.NVarChar).Value = If(gelen_fislogref, "")
+        dbAdapter.SelectCommand.Parameters.Add("@TUR", SqlDbType.NVarChar).Value = If(gelen_tur, "")
         Dim TBL_URUNLER As New DataTable
         Try
             dbAdapter.Fill(TBL_URUNLER)
@@ -707,8 +710,9 @@ Public Class Frm_Toplama_KontYeniLotlu
         Else
             str = " BARKOD1  LIKE @B1 OR BARKOD2  LIKE @B2 OR URUNKOD LIKE @B3   "
         End If
-        Dim dbAdapter As New SqlCeDataAdapter("SELECT  URUNKOD,URUNAD,MIKTAR-YUKLENENMIKTAR,CARPAN,DURUM,ID,BRM1,BRM2,ADRES,KOLICARPAN FROM TBL_TOPLAMADETAY  WHERE FISLOGREF LIKE @FIS AND DURUM<>1 AND(" & str & " ) ", Frm_Menu.baglantim)
+        Dim dbAdapter As New SqlCeDataAdapter("SELECT  URUNKOD,URUNAD,MIKTAR-YUKLENENMIKTAR,CARPAN,DURUM,ID,BRM1,BRM2,ADRES,KOLICARPAN FROM TBL_TOPLAMADETAY  WHERE FISLOGREF LIKE @FIS AND TUR LIKE @TUR AND DURUM<>1 AND(" & str & " ) ", Frm_Menu.baglantim)
         dbAdapter.SelectCommand.Parameters.Add("@FIS", SqlDbType.NVarChar, 4000).Value = If(gelen_fislogref, "")
+        dbAdapter.SelectCommand.Parameters.Add("@TUR", SqlDbType.NVarChar, 4000).Value = If(gelen_tur, "")
         If idyegorebul Then
             dbAdapter.SelectCommand.Parameters.Add("@ID", SqlDbType.NVarChar, 4000).Value = If(id, "")
         Else
@@ -773,8 +777,7 @@ Public Class Frm_Toplama_KontYeniLotlu
             Try
                 ' The remaining quantity is split into whole boxes and loose units: 30 remaining
                 ' with CARPAN 12 gives 2.5, so 2 boxes and round(0.5 × 12) = 6 units. A zero
-                ' CARPAN or KOLICARPAN ends the split inside this Try and leaves the boxes as they
-                ' were.
+                ' CARPAN ends the split inside this Try and the whole quantity is shown as units.
                 koli = Convert.ToDecimal(yuk / carpan)
                 Try
                     b_koliyiciadeti = Convert.ToDecimal(TBL_ID.Rows(0).Item(9).ToString)
@@ -783,7 +786,11 @@ Public Class Frm_Toplama_KontYeniLotlu
                 End Try
                 textBoxKoliIci.Text = b_koliyiciadeti.ToString("N0")
                 ' Box count by KOLICARPAN, e.g. 30 units at 6 per box shows 5.00.
-                textBoxKolimiktar.Text = (yuk / b_koliyiciadeti).ToString("N2")
+                If b_koliyiciadeti <> 0 Then
+                    textBoxKolimiktar.Text = (yuk / b_koliyiciadeti).ToString("N2")
+                Else
+                    textBoxKolimiktar.Text = ""
+                End If
                 ' A negative remainder, left when more was picked than ordered, proposes 0 and 0.
                 If yuk >= 0 Then
                     textBox_koli.Text = Decimal.Floor(koli).ToString
@@ -795,7 +802,8 @@ Public Class Frm_Toplama_KontYeniLotlu
                 End If
 
             Catch
-
+                textBox_koli.Text = "0"
+                textBox_adet.Text = yuk.ToString()
             End Try
 
 
@@ -1060,8 +1068,9 @@ Public Class Frm_Toplama_KontYeniLotlu
             ' qualify, so a partly saved line is not found by lot.
             str = " URUNKOD  LIKE @KOD  "
 
-            Dim dbAdapter As New SqlCeDataAdapter("SELECT  URUNKOD,URUNAD,MIKTAR-YUKLENENMIKTAR,CARPAN,DURUM,ID,BRM1,BRM2,ADRES,KOLICARPAN FROM TBL_TOPLAMADETAY  WHERE FISLOGREF LIKE @FIS AND DURUM=0 AND(" & str & " ) ", Frm_Menu.baglantim)
+            Dim dbAdapter As New SqlCeDataAdapter("SELECT  URUNKOD,URUNAD,MIKTAR-YUKLENENMIKTAR,CARPAN,DURUM,ID,BRM1,BRM2,ADRES,KOLICARPAN FROM TBL_TOPLAMADETAY  WHERE FISLOGREF LIKE @FIS AND TUR LIKE @TUR AND DURUM=0 AND(" & str & " ) ", Frm_Menu.baglantim)
             dbAdapter.SelectCommand.Parameters.Add("@FIS", SqlDbType.NVarChar, 4000).Value = If(gelen_fislogref, "")
+            dbAdapter.SelectCommand.Parameters.Add("@TUR", SqlDbType.NVarChar, 4000).Value = If(gelen_tur, "")
             dbAdapter.SelectCommand.Parameters.Add("@KOD", SqlDbType.NVarChar, 4000).Value = kodustu
             dbAdapter.SelectCommand.Prepare()
             Try
@@ -1144,7 +1153,8 @@ Public Class Frm_Toplama_KontYeniLotlu
                     End If
 
                 Catch
-
+                    textBox_koli.Text = "0"
+                    textBox_adet.Text = yuk.ToString()
                 End Try
 
             End If

@@ -235,10 +235,10 @@ Public Class Frm_YuklemeKontrol_KontYeni
         End Try
         yuklenecekkalemsayisi = dtUruns.Rows.Count
         Dim tablokontrol As New System.Data.DataTable
-        ' The existing-rows check matches FISLOGREF only, while the delete below also filters on
-        ' TUR.
-        Dim adapter As SqlCeDataAdapter = New SqlCeDataAdapter("SELECT URUNAD,MIKTAR,CARPAN,BARKOD1,BARKOD2,ID,DURUM,MIKTAR/CARPAN AS [KOLI],BRM1,BRM2 FROM TBL_YUKLEMEDETAY WHERE FISLOGREF LIKE @P1 ", baglantim)
+        ' The existing-rows check matches FISLOGREF and TUR, as the delete below does.
+        Dim adapter As SqlCeDataAdapter = New SqlCeDataAdapter("SELECT URUNAD,MIKTAR,CARPAN,BARKOD1,BARKOD2,ID,DURUM,MIKTAR/CARPAN AS [KOLI],BRM1,BRM2 FROM TBL_YUKLEMEDETAY WHERE FISLOGREF LIKE @P1 AND TUR LIKE @P2 ", baglantim)
         adapter.SelectCommand.Parameters.Add("@P1", SqlDbType.NVarChar).Value = gelen_fislogref
+        adapter.SelectCommand.Parameters.Add("@P2", SqlDbType.NVarChar).Value = gelen_tur
         Try
             adapter.Fill(tablokontrol)
         Catch ex As Exception
@@ -467,7 +467,7 @@ Public Class Frm_YuklemeKontrol_KontYeni
             listeleKomut = listeleKomut & "URUNAD,MIKTAR,CARPAN,BARKOD1,BARKOD2,ID,DURUM,MIKTAR/CARPAN AS [KOLI],BRM1,BRM2 FROM TBL_YUKLEMEDETAY "
         End If
 
-        listeleKomut = listeleKomut & "WHERE FISLOGREF LIKE @P1  "
+        listeleKomut = listeleKomut & "WHERE FISLOGREF LIKE @P1 AND TUR LIKE @P2  "
         listeleKomut = listeleKomut + ""
 
         ' With the filter on, only lines not yet checked (DURUM=0) are listed.
@@ -476,6 +476,7 @@ Public Class Frm_YuklemeKontrol_KontYeni
 
         Dim adapter As SqlCeDataAdapter = New SqlCeDataAdapter(listeleKomut, baglantim)
         adapter.SelectCommand.Parameters.Add("@P1", SqlDbType.NVarChar).Value = gelen_fislogref
+        adapter.SelectCommand.Parameters.Add("@P2", SqlDbType.NVarChar).Value = gelen_tur
         Dim tablo1 As New DataTable
         Try
             adapter.Fill(tablo1)
@@ -680,8 +681,9 @@ Public Class Frm_YuklemeKontrol_KontYeni
         ' Only lines still at DURUM=0 can be found. A line already saved has to be reset with
         ' Kont. İptali before it can be scanned again.
         Dim ARASADAPTER As SqlCeDataAdapter = New SqlCeDataAdapter("SELECT  URUNKOD,URUNAD,MIKTAR,CARPAN,DURUM,ID,BRM1,BRM2,KOLICARPAN FROM TBL_YUKLEMEDETAY  " & _
-                                                                   "WHERE FISLOGREF LIKE @P1 AND DURUM=0 AND(" + halihazirda_bagliyim + " ) ", baglantim)
+                                                                   "WHERE FISLOGREF LIKE @P1 AND TUR LIKE @P6 AND DURUM=0 AND(" + halihazirda_bagliyim + " ) ", baglantim)
         ARASADAPTER.SelectCommand.Parameters.Add("@P1", SqlDbType.NVarChar, 4000).Value = gelen_fislogref
+        ARASADAPTER.SelectCommand.Parameters.Add("@P6", SqlDbType.NVarChar, 4000).Value = gelen_tur
         If idyegorebul = True Then
             ARASADAPTER.SelectCommand.Parameters.Add("@P2", SqlDbType.NVarChar, 4000).Value = id
         Else
@@ -781,6 +783,8 @@ Public Class Frm_YuklemeKontrol_KontYeni
                 textBox_adet.Text = sede
             End If
         Catch
+            textBox_koli.Text = "0"
+            textBox_adet.Text = toplamstokmik.ToString()
         End Try
 
       
