@@ -13,11 +13,21 @@ Partial Public Class FormUretimFisiYeni
             If (brc IsNot Nothing) Then
                 AddHandler brc.BarcodeRead, AddressOf brc_BarcodeReadEvent
                 brc.ThreadedRead(True)
+                AddHandler Me.Closed, AddressOf okuyucuKapat
             End If
         Catch
 
         End Try
 
+    End Sub
+
+    Private Sub okuyucuKapat(ByVal sender As Object, ByVal e As System.EventArgs)
+        If brc IsNot Nothing Then
+            RemoveHandler brc.BarcodeRead, AddressOf brc_BarcodeReadEvent
+            brc.ThreadedRead(False)
+            brc.Dispose()
+            brc = Nothing
+        End If
     End Sub
 
     Private Sub FormUretimFisiYeni_Load(ByVal sender As Object, ByVal e As System.EventArgs)

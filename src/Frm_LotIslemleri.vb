@@ -21,9 +21,19 @@ Public Class Frm_LotIslemleri
             If (Not (brc Is Nothing)) Then
                 AddHandler brc.BarcodeRead, AddressOf Me.brc_BarcodeReadEvent
                 brc.ThreadedRead(True)
+                AddHandler Me.Closed, AddressOf okuyucuKapat
             End If
         Catch
         End Try
+    End Sub
+
+    Private Sub okuyucuKapat(ByVal sender As Object, ByVal e As System.EventArgs)
+        If brc IsNot Nothing Then
+            RemoveHandler brc.BarcodeRead, AddressOf Me.brc_BarcodeReadEvent
+            brc.ThreadedRead(False)
+            brc.Dispose()
+            brc = Nothing
+        End If
     End Sub
     Private Sub brc_BarcodeReadEvent(ByVal sender As System.Object, ByVal bre As Intermec.DataCollection.BarcodeReadEventArgs)
         ' Tab index decides where a scan goes: 0 is Lot Yerleştirme, 1 is Ürün Lot Çıkar Ve İptal

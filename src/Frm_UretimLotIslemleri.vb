@@ -15,9 +15,19 @@ Public Class Frm_UretimLotIslemleri
                     ' without a handler.
                     AddHandler brc.BarcodeRead, AddressOf brc_BarcodeReadEvent
                     brc.ThreadedRead(True)
+                    AddHandler Me.Closed, AddressOf okuyucuKapat
                 End If
         Catch
         End Try
+    End Sub
+
+    Private Sub okuyucuKapat(ByVal sender As Object, ByVal e As System.EventArgs)
+        If brc IsNot Nothing Then
+            RemoveHandler brc.BarcodeRead, AddressOf brc_BarcodeReadEvent
+            brc.ThreadedRead(False)
+            brc.Dispose()
+            brc = Nothing
+        End If
     End Sub
 
     Dim brc As BarcodeReader
@@ -228,7 +238,7 @@ Public Class Frm_UretimLotIslemleri
         Dim stokKartKodu As String = ""
         Dim lotNo As String = ""
         If listViewLotListesi.Items.Count <= 0 Then : MessageBox.Show("Lütfen Lotu Okutunuz Veya Listeden Bulunuz!") : Exit Sub : End If
-        If listViewLotListesi.FocusedItem Is Nothing Then : MessageBox.Show("Lütfen Lotu Listeden Seçiniz!") : Exit Sub : End If
+        If listViewLotListesi.SelectedIndices.Count = 0 Then : MessageBox.Show("Lütfen Lotu Listeden Seçiniz!") : Exit Sub : End If
         ' Parse failures are swallowed, so an unparseable id is sent as 0 and an unparseable
         ' quantity as 0.
         Try
@@ -239,6 +249,7 @@ Public Class Frm_UretimLotIslemleri
             urunMiktari = Convert.ToDouble(listViewLotListesi.Items.Item(listViewLotListesi.SelectedIndices(0)).SubItems.Item(2).Text)
         Catch : End Try
         adres = listViewLotListesi.Items.Item(listViewLotListesi.SelectedIndices(0)).SubItems.Item(7).Text
+        Try
         Frm_Menu.depo_webservis.OturumAc()
         If radioButtonmiktardegistir.Checked = True Then
             Dim serverbirim2Miktar As Double = 0
@@ -286,6 +297,9 @@ Public Class Frm_UretimLotIslemleri
             MessageBox.Show("İptal Edildi.")
 
         End If
+        Catch ex As Exception
+            MessageBox.Show("Bağlantı Hatası : " & ex.Message)
+        End Try
 
     End Sub
 
@@ -425,7 +439,7 @@ Public Class Frm_UretimLotIslemleri
 
     Private Sub button_Kaydet_Click_3(ByVal sender As System.Object, ByVal e As System.EventArgs)
         If listViewUrun.Items.Count <= 0 Then : MessageBox.Show("Lütfen Yerleştirilecek Ürün Okutunuz Veya Listeden Bulunuz!") : Exit Sub : End If
-        If listViewUrun.FocusedItem Is Nothing Then : MessageBox.Show("Yerleştirilecek Ürünü Listeden Seçiniz!") : Exit Sub : End If
+        If listViewUrun.SelectedIndices.Count = 0 Then : MessageBox.Show("Yerleştirilecek Ürünü Listeden Seçiniz!") : Exit Sub : End If
         Dim urunKodu As String
         urunKodu = listViewUrun.Items.Item(listViewUrun.SelectedIndices(0)).Text
         Dim sktt As TimeSpan = (dateTimePickerSkt.Value.Date - DateTime.Today)
@@ -483,10 +497,10 @@ Public Class Frm_UretimLotIslemleri
     End Sub
 
     Private Sub buttonkaydetLotyerlestir_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        ' Both an address cell and a lot must be focused before a placement is sent.
-        If listViewAdresler.FocusedItem Is Nothing Then : MessageBox.Show("Lot Kaydedilecek Hücreyi Listeden Seçiniz!") : Exit Sub
+        ' Both an address cell and a lot must be selected before a placement is sent.
+        If listViewAdresler.SelectedIndices.Count = 0 Then : MessageBox.Show("Lot Kaydedilecek Hücreyi Listeden Seçiniz!") : Exit Sub
         End If
-        If listViewLotlistesiLotyerlestirme.FocusedItem Is Nothing Then : MessageBox.Show("Yerleştirilecek Lotu Listeden Seçiniz!") : Exit Sub
+        If listViewLotlistesiLotyerlestirme.SelectedIndices.Count = 0 Then : MessageBox.Show("Yerleştirilecek Lotu Listeden Seçiniz!") : Exit Sub
         End If
 
         'seçilen adresin bilgileri alınır

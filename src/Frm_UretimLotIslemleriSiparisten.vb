@@ -15,9 +15,19 @@ Partial Public Class Frm_UretimLotIslemleriSiparisten
             If brc IsNot Nothing Then
                 AddHandler brc.BarcodeRead, AddressOf brc_BarcodeReadEvent
                 brc.ThreadedRead(True)
+                AddHandler Me.Closed, AddressOf okuyucuKapat
             End If
         Catch
         End Try
+    End Sub
+
+    Private Sub okuyucuKapat(ByVal sender As Object, ByVal e As System.EventArgs)
+        If brc IsNot Nothing Then
+            RemoveHandler brc.BarcodeRead, AddressOf brc_BarcodeReadEvent
+            brc.ThreadedRead(False)
+            brc.Dispose()
+            brc = Nothing
+        End If
     End Sub
     Private Sub brc_BarcodeReadEvent(ByVal sender As Object, ByVal bre As BarcodeReadEventArgs)
         ' Tab indexes follow the Controls.Add order in the designer: 0 orders, 1 lot creation, 2
@@ -325,7 +335,7 @@ Partial Public Class Frm_UretimLotIslemleriSiparisten
             MessageBox.Show("Lütfen Lotu Okutunuz Veya Listeden Bulunuz!")
             Return
         Else
-            If listViewLotListesi.FocusedItem Is Nothing Then
+            If listViewLotListesi.SelectedIndices.Count = 0 Then
                 MessageBox.Show("Lütfen Lotu Listeden Seçiniz!")
                 Return
             End If
@@ -346,6 +356,7 @@ Partial Public Class Frm_UretimLotIslemleriSiparisten
         End Try
         urunkodu = listViewLotListesi.Items(listViewLotListesi.SelectedIndices(0)).SubItems(7).Text
 
+        Try
         Frm_Menu.depo_webservis.OturumAc()
 
         If radioButtonmiktardegistir.Checked Then
@@ -392,6 +403,9 @@ Partial Public Class Frm_UretimLotIslemleriSiparisten
             Frm_Menu.depo_webservis.pda_UrunLotIptalEt(lotid, False, lotmiktari, urunkodu, lotno)
             MessageBox.Show("İptal Edildi.")
         End If
+        Catch ex As Exception
+            MessageBox.Show("Bağlantı Hatası : " & ex.Message)
+        End Try
 
     End Sub
 
@@ -562,7 +576,7 @@ Partial Public Class Frm_UretimLotIslemleriSiparisten
             MessageBox.Show("Üretim Yapılacak Emir Ürün Listeden Bulunuz!")
             Return
         Else
-            If listViewUrun.FocusedItem Is Nothing Then
+            If listViewUrun.SelectedIndices.Count = 0 Then
                 MessageBox.Show("Üretim Yapılacak Emir Listeden Seçiniz!")
                 Return
             End If
@@ -682,10 +696,10 @@ Partial Public Class Frm_UretimLotIslemleriSiparisten
     End Sub
 
     Private Sub buttonkaydetLotyerlestir_Click(ByVal sender As Object, ByVal e As EventArgs)
-        If listViewAdresler.FocusedItem Is Nothing Then
+        If listViewAdresler.SelectedIndices.Count = 0 Then
             MessageBox.Show("Lot Kaydedilecek Hücreyi Listeden Seçiniz!")
         Else
-            If listViewLotlistesiLotyerlestirme.FocusedItem Is Nothing Then
+            If listViewLotlistesiLotyerlestirme.SelectedIndices.Count = 0 Then
                 MessageBox.Show("Yerleştirilecek Lotu Listeden Seçiniz!")
             Else
                 Dim adreskodu As Integer = listViewAdresler.SelectedIndices(0)
@@ -765,7 +779,7 @@ Partial Public Class Frm_UretimLotIslemleriSiparisten
             MessageBox.Show("Üretim Yapılacak Emir Ürün Listeden Bulunuz!")
             Return
         Else
-            If listViewUrun.FocusedItem Is Nothing Then
+            If listViewUrun.SelectedIndices.Count = 0 Then
                 MessageBox.Show("Üretim Yapılacak Emir Listeden Seçiniz!")
                 Return
             End If

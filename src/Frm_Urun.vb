@@ -778,6 +778,12 @@ Public Class Frm_Urun
             FullScreen.StopFullScreen(Me)
         Catch
         End Try
+        If brc IsNot Nothing Then
+            RemoveHandler brc.BarcodeRead, AddressOf brc_BarcodeReadEvent
+            brc.ThreadedRead(False)
+            brc.Dispose()
+            brc = Nothing
+        End If
 
     End Sub
 
