@@ -27,7 +27,13 @@ Public Class Frm_Bilgi_Al
         Dim kategori_Table As New DataTable
 
         ' Called before any other service call on Frm_Menu.depo_webservis.
+        Try
         Frm_Menu.depo_webservis.OturumAc()
+        Catch ex As Exception
+            listBox1.Items.Add("Merkeze Bağlanılamadı!...")
+            listBox1.Items.Add(ex.Message)
+            Exit Sub
+        End Try
 
         ' The connection is shared through Frm_Menu and may already be open, so it is only
         ' opened when its state reads "Closed".

@@ -412,6 +412,7 @@ Partial Public Class Frm_Donemsayim
         End Try
 
 
+        comboBox_altkategori.Items.Clear()
         For foruz = 0 To stokds.Rows.Count - 1
             Try
                 comboBox_altkategori.Items.Add(CType(stokds.Rows(foruz).Item(0), Object).ToString)
@@ -1011,13 +1012,19 @@ Partial Public Class Frm_Donemsayim
     ''' The search text stays as an extra filter within the chosen category and subcategory.
     ''' </summary>
     Private Sub comboBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles comboBox_altkategori.SelectedIndexChanged
+        If combo_kategori.SelectedItem Is Nothing OrElse comboBox_altkategori.SelectedItem Is Nothing Then
+            Exit Sub
+        End If
         urunlistele(combo_kategori.SelectedItem.ToString, comboBox_altkategori.SelectedItem.ToString, textBox_aranan.Text, False)
     End Sub
 
     Private Sub button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles button1.Click
         ' Empty search text lists the selected category and subcategory, while any text searches
-        ' the whole table instead. Both combos need a selection, or SelectedItem.ToString throws.
+        ' the whole table instead. Both combos need a selection, or nothing is listed.
         If textBox_aranan.Text = "" Then
+            If combo_kategori.SelectedItem Is Nothing OrElse comboBox_altkategori.SelectedItem Is Nothing Then
+                Exit Sub
+            End If
             urunlistele(combo_kategori.SelectedItem.ToString, comboBox_altkategori.SelectedItem.ToString, textBox_aranan.Text, False)
         Else
             urunlistele("", "", textBox_aranan.Text, False)
@@ -1044,7 +1051,12 @@ Partial Public Class Frm_Donemsayim
     End Sub
 
     Private Sub Frm_sayim_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
-
+        If brc IsNot Nothing Then
+            RemoveHandler brc.BarcodeRead, AddressOf brc_BarcodeReadEvent
+            brc.ThreadedRead(False)
+            brc.Dispose()
+            brc = Nothing
+        End If
     End Sub
 
     Private Sub combo_kategori_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)

@@ -418,7 +418,9 @@ Public Class Frm_DonemsayimLotlu
             Catch
 
             End Try
-            topkoli = topkoli + yenimik / koliici
+            If koliici <> 0 Then
+                topkoli = topkoli + yenimik / koliici
+            End If
             x += 1
         End While
         text_topkl.Text = (Decimal.Floor(topkoli)).ToString
@@ -595,6 +597,9 @@ Public Class Frm_DonemsayimLotlu
     Private Sub comboBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles comboBox_altkategori.SelectedIndexChanged
         ' Uses the current search text as well, so a subcategory change keeps narrowing the last
         ' search.
+        If combo_kategori.SelectedItem Is Nothing OrElse comboBox_altkategori.SelectedItem Is Nothing Then
+            Exit Sub
+        End If
         urunlistele(CType(combo_kategori.SelectedItem, Object).ToString, CType(comboBox_altkategori.SelectedItem, Object).ToString, textBox_aranan.Text, False, False)
     End Sub
 
@@ -602,6 +607,9 @@ Public Class Frm_DonemsayimLotlu
         ' Empty text lists by category. Any text searches all products and ignores both category
         ' filters.
         If textBox_aranan.Text = "" Then
+            If combo_kategori.SelectedItem Is Nothing OrElse comboBox_altkategori.SelectedItem Is Nothing Then
+                Exit Sub
+            End If
             urunlistele(CType(combo_kategori.SelectedItem, Object).ToString, CType(comboBox_altkategori.SelectedItem, Object).ToString, textBox_aranan.Text, False, False)
         Else
             urunlistele("", "", textBox_aranan.Text, False, False)
@@ -634,7 +642,12 @@ Public Class Frm_DonemsayimLotlu
     End Sub
 
     Private Sub Frm_sayim_Closing(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
-
+        If brc IsNot Nothing Then
+            RemoveHandler brc.BarcodeRead, AddressOf brc_BarcodeReadEvent
+            brc.ThreadedRead(False)
+            brc.Dispose()
+            brc = Nothing
+        End If
     End Sub
 
     Private Sub combo_kategori_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)

@@ -535,6 +535,9 @@ Partial Public Class Frm_PaletSayim
     ''' </summary>
     Private Sub comboBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles comboBox_altkategori.SelectedIndexChanged
 
+        If combo_kategori.SelectedItem Is Nothing OrElse comboBox_altkategori.SelectedItem Is Nothing Then
+            Exit Sub
+        End If
         urunlistele(combo_kategori.SelectedItem.ToString, comboBox_altkategori.SelectedItem.ToString, textBox_aranan.Text, False, False)
 
     End Sub
@@ -546,6 +549,9 @@ Partial Public Class Frm_PaletSayim
     Private Sub button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles buttonbul.Click
 
         If textBox_aranan.Text = "" Then
+            If combo_kategori.SelectedItem Is Nothing OrElse comboBox_altkategori.SelectedItem Is Nothing Then
+                Exit Sub
+            End If
             urunlistele(combo_kategori.SelectedItem.ToString, comboBox_altkategori.SelectedItem.ToString, textBox_aranan.Text, False, False)
         Else
             urunlistele("", "", textBox_aranan.Text, False, False)
@@ -569,6 +575,12 @@ Partial Public Class Frm_PaletSayim
     End Sub
 
     Private Sub Frm_sayim_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
+        If brc IsNot Nothing Then
+            RemoveHandler brc.BarcodeRead, AddressOf Me.brc_BarcodeReadEvent
+            brc.ThreadedRead(False)
+            brc.Dispose()
+            brc = Nothing
+        End If
     End Sub
     Private Sub combo_kategori_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
 
