@@ -56,6 +56,9 @@ Public Class BaslangicTestleri
                      Assert.True(Bekle(Function() Kutu(urun, "textBox_urunkod").Text = "TM002"))
                      Assert.Equal("Çamaşır Suyu 1 lt", Kutu(urun, "text_urunad").Text)
                      Assert.Equal("8692222000042", Kutu(urun, "text_barkod2").Text)
+                     ' The sub-groups of the first group are listed once.
+                     Dim altgruplar As List(Of Object) = Ogesi(Of ComboBox)(urun, "comboBox_altkategori").Items.Cast(Of Object)().ToList()
+                     Assert.Equal(altgruplar.Distinct().Count(), altgruplar.Count)
                      urun.Close()
                  End Sub)
     End Sub
@@ -174,6 +177,9 @@ Public Class BaslangicTestleri
                      Assert.Equal("BEŞ Kr.", kutuphanem.YaziyaCevirYeni(0.05D))
                      Assert.Equal("ikibinüçyüzkırkbeş", kutuphanem.sayıyı_yazıya_dondur("2345"))
                      Assert.Equal("yüzon", kutuphanem.sayıyı_yazıya_dondur("110"))
+                     Assert.Equal("bin", kutuphanem.sayıyı_yazıya_dondur("1000"))
+                     Assert.Equal("yüzbirbin", kutuphanem.sayıyı_yazıya_dondur("101000"))
+                     Assert.Equal("onikitl,ellikr", kutuphanem.sayıyı_yazıya_dondur_para("12,5", "K", "tl", "kr"))
                      Dim hata As String = Assert.ThrowsAny(Of FormatException)(Function() Convert.ToDouble("on iki")).Message
                      Assert.Equal(hata, kutuphanem.sayıyı_yazıya_dondur("on iki"))
                      Assert.Equal("OTUZBEŞTL,OTUZKR", kutuphanem.sayıyı_yazıya_dondur_para("35,30", "B", "TL", "KR"))

@@ -254,6 +254,29 @@ Public Class YuklemeTestleri
         End Try
     End Sub
 
+    ' "Güncelle" before an order is chosen lists nothing on each screen that lists by order; the
+    ' search on the loading screen keeps every document whose number matches.
+    <Fact>
+    Public Sub EmirSecilmedenGuncellenirAramaEslesenleriTutar()
+        Dim menu As Frm_Menu = Kurulum.Menu()
+        YuklenmemisYap()
+        Calistir(Sub()
+                     menu.Close()
+                     For Each etiket As String In {"4", "13", "14", "21", "24"}
+                         MenudenAc(etiket)
+                         Dim ekran As Form = Application.OpenForms.Cast(Of Form)().Last()
+                         Bas(ekran, "buttonGuncelle")
+                         Assert.Equal(0, Ogesi(Of ListView)(ekran, "listv_Yuklenmemisler").Items.Count)
+                         ekran.Close()
+                     Next
+                     Dim oturum As Frm_AracaYuklemeOturumagore = EmirEkrani(Of Frm_AracaYuklemeOturumagore)("13", "YE2001")
+                     Kutu(oturum, "textBoxArananno").Text = "200"
+                     Bas(oturum, "buttonBul")
+                     Assert.Equal({"YF-2001", "YI-2002"}, Ogesi(Of ListView)(oturum, "listv_Yuklenmemisler").Items.Cast(Of ListViewItem)().Select(Function(o) o.SubItems(1).Text).ToArray())
+                     oturum.Close()
+                 End Sub)
+    End Sub
+
     ' ----- helpers -----
 
     ' Opens the session screen with this menu tag and chooses the loading order.
