@@ -154,7 +154,8 @@ Public Class ToplamaTestleri
     End Sub
 
     ' Issue 9 item 5: in the lot picking form a line saved for less than its quantity stays open
-    ' (DURUM 2) and the next scan offers the rest; the pick is then cancelled.
+    ' (DURUM 2) and the next scan offers the rest; cancelling the line's check drops its lot; the
+    ' pick is then cancelled.
     <Fact>
     Public Sub LotluToplamadaEksikToplananSatirAcikKalir()
         Dim menu As Frm_Menu = Kurulum.Menu()
@@ -166,11 +167,20 @@ Public Class ToplamaTestleri
                      Dokun(bekleyen, Satir(bekleyen, 1, "SF-1004"))
                      Dialogda(Of Frm_Toplama_KontYeniLotlu)(Sub() Bas(oturum, "buttonEkle"),
                          Sub(topla)
+                             Ogesi(Of CheckBox)(topla, "checkBox1").Checked = False
                              Okut(topla, "LT000101", "GD001", "1", "0", "0", "5")
                              Assert.Equal("2,0", Durumlar("1004"))
                              Dim lot As ListViewItem = Ogesi(Of ListView)(topla, "listViewLotlar").Items.Cast(Of ListViewItem).Single()
                              Assert.Equal({"LT000101", "GD001"}, {lot.Text, lot.SubItems(3).Text})
                              Assert.Equal(5.0, Convert.ToDouble(lot.SubItems(1).Text))
+                             ' Cancelling the line's check also drops its lot, which is then not deducted.
+                             Dim izgara As DataGrid = Ogesi(Of DataGrid)(topla, "dataGrid_URUN")
+                             Dim id As String = Sorgu("SELECT ID FROM TBL_TOPLAMADETAY WHERE FISLOGREF = '1004' ORDER BY ID").Rows(0)(0).ToString()
+                             izgara.CurrentCell = New DataGridCell(Enumerable.Range(0, CType(izgara.DataSource, DataTable).Rows.Count).First(Function(r) izgara(r, 6).ToString() = id), 0)
+                             Bas(topla, "buttonKontrolIptali")
+                             Assert.Equal("0,0", Durumlar("1004"))
+                             Assert.Empty(Ogesi(Of ListView)(topla, "listViewLotlar").Items)
+                             Okut(topla, "LT000101", "GD001", "1", "0", "0", "5")
                              Ogesi(Of CheckBox)(topla, "checkBoxLotlu").Checked = False
                              Okut(topla, "8690000000017", "GD001", "0", "15")
                              Assert.Equal("1,0", Durumlar("1004"))
