@@ -1,5 +1,5 @@
 ' Stand-in for the head-office SOAP web service (deposerviceerp.asmx): the operations of master
-' data, counts, receiving, orders, debt slips and delivery/material slips (issue 4). The other
+' data, counts, receiving, orders, debt slips and delivery/material slips. The other
 ' Servis_*.vb files are further parts of this class.
 <WebService(Namespace:="http://tempuri.org/")>
 <WebServiceBinding(Name:="Service1Soap", [Namespace]:="http://tempuri.org/")>

@@ -1,5 +1,5 @@
 ' Stand-in for the head-office SOAP web service (deposerviceerp.asmx): lots, shelf addresses and
-' production orders (issue 7). A lot is a LOT row and its location row LOTYERI; the forms carry
+' production orders. A lot is a LOT row and its location row LOTYERI; the forms carry
 ' the LOTYERI.ID ("LotUrunYeriId", lot list column 0). The lot forms send the product CODE where
 ' the proxy says urunlogref/stokkodu.
 Partial Public Class Servis

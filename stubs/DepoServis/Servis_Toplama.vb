@@ -1,5 +1,5 @@
 ' Stand-in for the head-office SOAP web service (deposerviceerp.asmx): picking, returned
-' shipments and invoices (issue 5), plus the region / loading-order lists the picking and loading
+' shipments and invoices, plus the region / loading-order lists the picking and loading
 ' forms share.
 Partial Public Class Servis
 

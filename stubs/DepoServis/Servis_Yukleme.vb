@@ -1,5 +1,5 @@
 ' Stand-in for the head-office SOAP web service (deposerviceerp.asmx): truck loading and the
-' loading check (issue 6). Vehicles, drivers, the vehicle/driver of a loading order, the documents
+' loading check. Vehicles, drivers, the vehicle/driver of a loading order, the documents
 ' of an order to load or check, their lines, and the upload of what was loaded or checked.
 ' A document is found by its FISLOGREF alone (unique in the store); the type code the forms send
 ' with it is not needed to find it.

@@ -97,7 +97,7 @@ CREATE TABLE BORCFIS (TAKIPKOD TEXT PRIMARY KEY, TARIH datetime, DURUM TEXT DEFA
 CREATE TABLE BORCFIS_SATIR (ID INTEGER PRIMARY KEY AUTOINCREMENT, TAKIPKOD TEXT, URUNKOD TEXT, URUNAD TEXT,
   MIKTAR numeric(18,2), BIRIM TEXT, ACIKLAMA TEXT);
 
--- ===== Sales side: regions, documents, loading orders, vehicles, drivers (issues 5 and 6) =====
+-- ===== Sales side: regions, documents, loading orders, vehicles, drivers =====
 CREATE TABLE BOLGE (KOD TEXT PRIMARY KEY, ADI TEXT);
 CREATE TABLE ARAC (PLAKA TEXT PRIMARY KEY, KOD TEXT, HACIM numeric(18,2), BRUTKG numeric(18,2));
 CREATE TABLE SOFOR (KOD TEXT PRIMARY KEY, ADI TEXT);
@@ -125,7 +125,7 @@ CREATE TABLE SEVKDONEN (ID INTEGER PRIMARY KEY AUTOINCREMENT, FISLOGREF INTEGER,
   URUNKOD TEXT, MIKTAR numeric(18,2), ALINANMIKTAR numeric(18,2), ACIKLAMA TEXT, TERMINAL TEXT,
   KULLANICI TEXT, FIRMANO TEXT, TARIH datetime);
 
--- ===== Lots, shelf addresses, production (issue 7) =====
+-- ===== Lots, shelf addresses, production =====
 -- Address part names; SEVIYE 1 Bölüm, 2 Blok, 3 Raf, 4 Kat.
 CREATE TABLE ADRESBOLUM (ID INTEGER PRIMARY KEY AUTOINCREMENT, ADI TEXT, SEVIYE INTEGER);
 -- Address cells (one bölüm/blok/raf/kat combination).

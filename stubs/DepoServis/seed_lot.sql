@@ -1,5 +1,5 @@
 -- Stand-in for the head-office SOAP web service: demo data of the lot, shelf-address and
--- production jobs (issue 7). Runs after seed.sql (tables are made there). Keys: address cells
+-- production jobs. Runs after seed.sql (tables are made there). Keys: address cells
 -- 101-108, lots and lot locations 7001-7010 (LOT.ID = LOTYERI.ID here), production orders
 -- 71-72 with lines 7101-7104, lot numbers LT000101-LT000110 (new ones start at LT000201).
 

@@ -1,8 +1,8 @@
 -- Stand-in for the head-office SOAP web service: demo data of the picking, returned-shipment
--- and invoice jobs (issue 5). Runs after seed.sql (name order). Keys: BELGE.FISLOGREF 1000-1999,
+-- and invoice jobs. Runs after seed.sql (name order). Keys: BELGE.FISLOGREF 1000-1999,
 -- BELGE_SATIR.LINE_LOGREF 10000-19999, YUKLEMEEMRI.NO 'YE1...'.
 -- Products (seed.sql LOGICALREF): 1 GD001 (20/koli), 2 GD002 (10), 3 GD003 (12), 4 IC001 (24),
--- 5 IC002 (12), 6 TM001 (16), 7 TM002 (12). Plate 34ABC001 and driver S01 are seeded by issue 6.
+-- 5 IC002 (12), 6 TM001 (16), 7 TM002 (12). Plate 34ABC001 and driver S01 are seeded by seed_yukleme.sql.
 
 -- ===== Regions (also used by the loading forms) =====
 INSERT INTO BOLGE (KOD, ADI) VALUES ('B01', 'Çankaya');

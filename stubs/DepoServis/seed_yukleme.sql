@@ -1,8 +1,8 @@
 -- Stand-in for the head-office SOAP web service: demo data of truck loading and the loading
--- check (issue 6). Runs after seed.sql (tables are made there). Keys: loading orders 'YE2001'-
+-- check. Runs after seed.sql (tables are made there). Keys: loading orders 'YE2001'-
 -- 'YE2004' (SEVKIYAT_ID 2001-2004), documents FISLOGREF 2001-2011, lines LINE_LOGREF 20001-20020.
 -- Quantities in base units (ADET); CARPAN = KOLICARPAN = the product's units per case.
--- Regions are issue 5's: BOLGE_KOD is left empty here.
+-- Regions are seed_toplama.sql's: BOLGE_KOD is left empty here.
 
 -- Vehicles and drivers.
 INSERT INTO ARAC (PLAKA, KOD, HACIM, BRUTKG) VALUES ('34ABC001', 'A01', 30, 12000);

@@ -1,4 +1,4 @@
-' The start (issue 2) and the SQL Server Compact stand-in under it (issue 3).
+' The start and the SQL Server Compact stand-in under it.
 Public Class BaslangicTestleri
     <Fact>
     Public Sub IlkBaslatmaVeritabaniniKurarIkincisiMenuyuAyarlarlaAcar()

@@ -1,4 +1,4 @@
-' The goods-receipt list (Frm_UrunKabul_filtre) and the debt slip (Frm_BorclanmaFis) of issue 8,
+' The goods-receipt list (Frm_UrunKabul_filtre) and the debt slip (Frm_BorclanmaFis),
 ' through the menu, the lists and the forms they open.
 Public Class KabulBorcTestleri
 

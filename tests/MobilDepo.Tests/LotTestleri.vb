@@ -1,4 +1,4 @@
-' Lots, production lots and the lot-tracked period-end count (issue 7), through the program's forms
+' Lots, production lots and the lot-tracked period-end count, through the program's forms
 ' against the central service stand-in.
 Public Class LotTestleri
     Private Const KartonKoliBarkodu As String = "8693333000018" ' PK001, 50 per PAKET; no seed lots

@@ -1,4 +1,4 @@
-' Every screen joined to the menu, and the values that stopped at a wrong name (issue 9).
+' Every screen joined to the menu, and the values that stopped at a wrong name.
 Public Class MenuTestleri
     Private Shared ReadOnly Ekranlar As New Dictionary(Of String, Type) From {
         {"2", GetType(Frm_sayim_filtre)}, {"3", GetType(Frm_UrunKabul_filtre)}, {"4", GetType(Frm_ToplamaOturumagoreYeni)},
@@ -9,7 +9,7 @@ Public Class MenuTestleri
         {"22", GetType(Frm_PaletSayimFis)}, {"23", GetType(Frm_UretimLotIslemleriSiparisten)},
         {"24", GetType(Frm_YuklemeKontrolOturumagore)}, {"25", GetType(Frm_Toplama_Filtre)}}
 
-    ' Item 1 (and 2's menu item): the menu offers each screen, and tapping it opens its form.
+    ' The menu offers each screen, and tapping it opens its form.
     <Fact>
     Public Sub MenuHerEkraniSunarVeAcar()
         Dim menu As Frm_Menu = Kurulum.Menu()
@@ -31,7 +31,7 @@ Public Class MenuTestleri
                  End Sub)
     End Sub
 
-    ' Item 6: on a fresh database nothing has loaded the shared firm number; the warehouses come
+    ' On a fresh database nothing has loaded the shared firm number; the warehouses come
     ' down for the firm "Merkezden Parametreleri Al" has just downloaded.
     <Fact>
     Public Sub ParametrelerYeniVeritabanindaAmbarlarlaIner()
@@ -54,7 +54,7 @@ Public Class MenuTestleri
                  End Sub)
     End Sub
 
-    ' Item 8: "Bilgi Al" reports, per product group and for the ungrouped ones, the number of
+    ' "Bilgi Al" reports, per product group and for the ungrouped ones, the number of
     ' products it inserted.
     <Fact>
     Public Sub BilgiAlAktardigiUrunSayisiniBildirir()
@@ -75,7 +75,7 @@ Public Class MenuTestleri
                  End Sub)
     End Sub
 
-    ' Item 9: "Güncelle", answered Yes, starts the updater beside the program.
+    ' "Güncelle", answered Yes, starts the updater beside the program.
     <Fact>
     Public Sub GuncelleGuncelleyiciyiBaslatir()
         Dim menu As Frm_Menu = Kurulum.Menu()
@@ -90,7 +90,7 @@ Public Class MenuTestleri
                  End Sub)
     End Sub
 
-    ' Item 7: the loading screens list only the lines not yet done (DURUM=0 … ORDER BY ID, the
+    ' The loading screens list only the lines not yet done (DURUM=0 … ORDER BY ID, the
     ' "Yüklenmemişler Lis" box ticked as they open).
     <Fact>
     Public Sub YuklemeEkranlariYapilmamislariListeler()

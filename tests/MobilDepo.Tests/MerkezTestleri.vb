@@ -1,4 +1,4 @@
-' The central service stand-in (issue 4) through the program's own forms and proxy: parameters and
+' The central service stand-in through the program's own forms and proxy: parameters and
 ' warehouses, products, counts and product corrections, goods receipts, orders, debt slips and
 ' delivery notes.
 Imports System.Net

@@ -1,4 +1,4 @@
-' Shelf count and period-end count from the menu (issue 12): a scan with "Barkod Okuyunca Oto
+' Shelf count and period-end count from the menu: a scan with "Barkod Okuyunca Oto
 ' Seç" opens the one product found, and a save refused for a wrong value keeps the stored count.
 Public Class SayimTestleri
 

@@ -1,5 +1,5 @@
-' Picking, returned invoices and online loading against the central service (issue 5), picking
-' from the document list (issue 9 item 2) and the part-picked lot line (issue 9 item 5).
+' Picking, returned invoices and online loading against the central service, picking
+' from the document list and the part-picked lot line.
 Public Class ToplamaTestleri
 
     ' Menu "4": the documents of loading order YE1001; SF-1001 is picked by barcode and finished,
@@ -109,7 +109,7 @@ Public Class ToplamaTestleri
                  End Sub)
     End Sub
 
-    ' Menu "25" (issue 9 item 2): the downloaded document list opens Frm_Toplama_KontYeni; a
+    ' Menu "25": the downloaded document list opens Frm_Toplama_KontYeni; a
     ' cancelled pick (SS-1002) and a finished one (SI-1003) both return to the refreshed list.
     <Fact>
     Public Sub FiltredenAcilanToplamaIptalVeBitirSonrasiListeyeDoner()
@@ -153,7 +153,7 @@ Public Class ToplamaTestleri
                  End Sub)
     End Sub
 
-    ' Issue 9 item 5: in the lot picking form a line saved for less than its quantity stays open
+    ' In the lot picking form a line saved for less than its quantity stays open
     ' (DURUM 2) and the next scan offers the rest; cancelling the line's check drops its lot; the
     ' pick is then cancelled.
     <Fact>

@@ -1,6 +1,6 @@
-' Truck loading and its check against the central service stand-in (issue 6) and the loading items
-' of issue 9 (3: the loading order number reaches the server; 4: the bulk upload; 5: a part-loaded
-' lot line stays open). Loading seed: orders YE2001-YE2004, documents 2001-2011.
+' Truck loading and its check against the central service stand-in: the loading order number
+' reaching the server, the bulk upload, a part-loaded lot line staying open. Loading seed: orders
+' YE2001-YE2004, documents 2001-2011.
 Public Class YuklemeTestleri
 
     ' The list screen gives a loading order with none its vehicle and driver; head office then
@@ -70,7 +70,7 @@ Public Class YuklemeTestleri
                  End Sub)
     End Sub
 
-    ' Issue 9 item 3: the loading order chosen on the list screen goes with the upload. Head office
+    ' The loading order chosen on the list screen goes with the upload. Head office
     ' has taken document 2002 off its order meanwhile, so only the number the device sends puts it
     ' back on YE2001.
     <Fact>
@@ -128,7 +128,7 @@ Public Class YuklemeTestleri
                  End Sub)
     End Sub
 
-    ' Bulk loading of YE2003 (issue 9 item 4): 2007 and 2008 marked (2009 marked and taken off
+    ' Bulk loading of YE2003: 2007 and 2008 marked (2009 marked and taken off
     ' again), their lines loaded together, "Bitir Ve Yükle" uploads them as loaded.
     <Fact>
     Public Sub TopluYuklemeMerkezeAktarilir()
@@ -192,7 +192,7 @@ Public Class YuklemeTestleri
                  End Sub)
     End Sub
 
-    ' Issue 9 item 5: in the lot loading, one 20-unit case of lot LT000101 on the 40-unit GD001 line
+    ' In the lot loading, one 20-unit case of lot LT000101 on the 40-unit GD001 line
     ' of document 2010 leaves the line open (DURUM 2); the second case completes it (DURUM 1).
     <Fact>
     Public Sub KismenYuklenenLotluSatirAcikKalir()
@@ -216,7 +216,7 @@ Public Class YuklemeTestleri
                  End Sub)
     End Sub
 
-    ' Issue 13: loading without product check (tag 15) in order mode lists the chosen order's
+    ' Loading without product check (tag 15) in order mode lists the chosen order's
     ' documents still to load; one loaded there leaves the list and head office has it loaded on the
     ' order's vehicle and driver. Documents 2001 and 2002 are set back to not loaded around it.
     <Fact>
