@@ -576,20 +576,20 @@ Public Class Frm_AracaYuklemeOturumagoreUrun_KontrolYok
             listv_Yuklenmemisler.Items.Clear()
             Dim k As Integer = 0
             While k < Tablo.Rows.Count
-                Dim Tutar As Double = 0
-                Dim ToplamKg As Double = 0
+                Dim NetKg As Double = 0
+                Dim BelgeTutari As Double = 0
                 Dim BrutKg As Double = 0
                 Dim ToplamHacim As Double = 0
 
                 Try
-                    Tutar = System.Convert.ToDouble(Tablo.Rows(k).Item(9).ToString)
+                    NetKg = System.Convert.ToDouble(Tablo.Rows(k).Item(9).ToString)
                 Catch
-                    Tutar = 0
+                    NetKg = 0
                 End Try
                 Try
-                    ToplamKg = System.Convert.ToDouble(Tablo.Rows(k).Item(10).ToString)
+                    BelgeTutari = System.Convert.ToDouble(Tablo.Rows(k).Item(10).ToString)
                 Catch
-                    ToplamKg = 0
+                    BelgeTutari = 0
                 End Try
                 Try
                     BrutKg = System.Convert.ToDouble(Tablo.Rows(k).Item(11).ToString)
@@ -637,8 +637,8 @@ Public Class Frm_AracaYuklemeOturumagoreUrun_KontrolYok
                 YeniKayit.SubItems.Add(Tablo.Rows(k).Item(7).ToString) 'aciklamasi
 
                 YeniKayit.SubItems.Add(Tablo.Rows(k).Item(0).ToString) ' fislogref
-                YeniKayit.SubItems.Add(Tutar.ToString("N2"))
-                YeniKayit.SubItems.Add(ToplamKg.ToString("C"))
+                YeniKayit.SubItems.Add(NetKg.ToString("N2"))
+                YeniKayit.SubItems.Add(BelgeTutari.ToString("C"))
                 YeniKayit.SubItems.Add(BrutKg.ToString("N2")) 'Brut KG
                 YeniKayit.SubItems.Add(ToplamHacim.ToString("N2")) 'Hacim
 
@@ -670,20 +670,20 @@ Public Class Frm_AracaYuklemeOturumagoreUrun_KontrolYok
             Dim k As Integer = 0
             While k < Tablo.Rows.Count
 
-                Dim Tutar As Double = 0
-                Dim SatirKg As Double = 0
+                Dim NetKg As Double = 0
+                Dim BelgeTutari As Double = 0
                 Dim BrutKg As Double = 0
                 Dim Hacim As Double = 0
 
                 Try
-                    Tutar = System.Convert.ToDouble(Tablo.Rows(k).Item(9).ToString)
+                    NetKg = System.Convert.ToDouble(Tablo.Rows(k).Item(9).ToString)
                 Catch
-                    Tutar = 0
+                    NetKg = 0
                 End Try
                 Try
-                    SatirKg = System.Convert.ToDouble(Tablo.Rows(k).Item(10).ToString)
+                    BelgeTutari = System.Convert.ToDouble(Tablo.Rows(k).Item(10).ToString)
                 Catch
-                    SatirKg = 0
+                    BelgeTutari = 0
                 End Try
                 Try
                     BrutKg = System.Convert.ToDouble(Tablo.Rows(k).Item(11).ToString)
@@ -725,8 +725,8 @@ Public Class Frm_AracaYuklemeOturumagoreUrun_KontrolYok
                 YeniKayit.SubItems.Add(Tablo.Rows(k).Item(7).ToString) 'aciklamasi
 
                 YeniKayit.SubItems.Add(Tablo.Rows(k).Item(0).ToString) ' fislogref
-                YeniKayit.SubItems.Add(Tutar.ToString("N2"))
-                YeniKayit.SubItems.Add(SatirKg.ToString("C"))
+                YeniKayit.SubItems.Add(NetKg.ToString("N2"))
+                YeniKayit.SubItems.Add(BelgeTutari.ToString("C"))
                 YeniKayit.SubItems.Add(BrutKg.ToString("N2")) 'Brut KG
                 YeniKayit.SubItems.Add(Hacim.ToString("N2")) 'Hacim
                 listViewYuklenmisler.Items.Add(YeniKayit)
@@ -770,21 +770,21 @@ Public Class Frm_AracaYuklemeOturumagoreUrun_KontrolYok
             Dim k As Integer = 0
             While k < Tablo.Rows.Count
 
-                Dim Tutar As Double = 0
-                Dim SatirKg As Double = 0
+                Dim NetKg As Double = 0
+                Dim BelgeTutari As Double = 0
                 Dim BrutKg As Double = 0
                 Dim Hacim As Double = 0
 
                 Try
-                    Tutar = System.Convert.ToDouble(Tablo.Rows(k).Item(9).ToString)
+                    NetKg = System.Convert.ToDouble(Tablo.Rows(k).Item(9).ToString)
                 Catch
-                    Tutar = 0
+                    NetKg = 0
 
                 End Try
                 Try
-                    SatirKg = System.Convert.ToDouble(Tablo.Rows(k).Item(10).ToString)
+                    BelgeTutari = System.Convert.ToDouble(Tablo.Rows(k).Item(10).ToString)
                 Catch
-                    SatirKg = 0
+                    BelgeTutari = 0
                 End Try
                 Try
                     BrutKg = System.Convert.ToDouble(Tablo.Rows(k).Item(11).ToString)
@@ -824,8 +824,8 @@ Public Class Frm_AracaYuklemeOturumagoreUrun_KontrolYok
                 YeniKayit.SubItems.Add(Tablo.Rows(k).Item(7).ToString) 'aciklamasi
 
                 YeniKayit.SubItems.Add(Tablo.Rows(k).Item(0).ToString) ' fislogref
-                YeniKayit.SubItems.Add(Tutar.ToString("N2"))
-                YeniKayit.SubItems.Add(SatirKg.ToString("C"))
+                YeniKayit.SubItems.Add(NetKg.ToString("N2"))
+                YeniKayit.SubItems.Add(BelgeTutari.ToString("C"))
                 YeniKayit.SubItems.Add(BrutKg.ToString("N2")) 'Brut KG
                 YeniKayit.SubItems.Add(Hacim.ToString("N2")) 'Hacim
                 listViewYuklenmisler.Items.Add(YeniKayit)
