@@ -127,18 +127,18 @@ Public Class Frm_ToplamaOturumagoreYeni
                 End Try
 
 
-                Dim fistutar As Double = 0
+                Dim netkg As Double = 0
                 Try
-                    fistutar = Convert.ToDouble(tablo.Rows(loop1).Item(9).ToString)
+                    netkg = Convert.ToDouble(tablo.Rows(loop1).Item(9).ToString)
                 Catch
-                    fistutar = 0
+                    netkg = 0
                 End Try
 
-                Dim brutkg As Double = 0
+                Dim belgetutari As Double = 0
                 Try
-                    brutkg = Convert.ToDouble(tablo.Rows(loop1).Item(10).ToString)
+                    belgetutari = Convert.ToDouble(tablo.Rows(loop1).Item(10).ToString)
                 Catch
-                    brutkg = 0
+                    belgetutari = 0
                 End Try
 
 
@@ -167,8 +167,8 @@ Public Class Frm_ToplamaOturumagoreYeni
                 komut1.Parameters.Add("@P8", SqlDbType.NVarChar).Value = fislogref
                 komut1.Parameters.Add("@P9", SqlDbType.NVarChar).Value = bolge
                 komut1.Parameters.Add("@P10", SqlDbType.DateTime).Value = fistarihi
-                komut1.Parameters.Add("@P11", SqlDbType.Decimal).Value = brutkg
-                komut1.Parameters.Add("@P12", SqlDbType.Decimal).Value = fistutar
+                komut1.Parameters.Add("@P11", SqlDbType.Decimal).Value = belgetutari
+                komut1.Parameters.Add("@P12", SqlDbType.Decimal).Value = netkg
                 komut1.Parameters.Add("@P13", SqlDbType.NVarChar).Value = sube
                 komut1.Parameters.Add("@P14", SqlDbType.NVarChar).Value = sevkadres
 
@@ -443,21 +443,21 @@ Public Class Frm_ToplamaOturumagoreYeni
             listv_Yuklenmemisler.Items.Clear()
 
             For loop1 As Integer = 0 To yuklenentablo.Rows.Count - 1
-                Dim fistutar As Double = 0
-                Dim belgedovizkuru As Double = 0
+                Dim netkg As Double = 0
+                Dim belgetutari As Double = 0
                 Dim brutkg As Double = 0
-                Dim takimsayisi As Double = 0
+                Dim hacim As Double = 0
 
                 Try
-                    fistutar = Convert.ToDouble(yuklenentablo.Rows(loop1).Item(9).ToString)
+                    netkg = Convert.ToDouble(yuklenentablo.Rows(loop1).Item(9).ToString)
                 Catch
-                    fistutar = 0
+                    netkg = 0
                 End Try
 
                 Try
-                    belgedovizkuru = Convert.ToDouble(yuklenentablo.Rows(loop1).Item(10).ToString)
+                    belgetutari = Convert.ToDouble(yuklenentablo.Rows(loop1).Item(10).ToString)
                 Catch
-                    belgedovizkuru = 0
+                    belgetutari = 0
                 End Try
 
                 Try
@@ -467,17 +467,17 @@ Public Class Frm_ToplamaOturumagoreYeni
                 End Try
 
                 Try
-                    takimsayisi = Convert.ToDouble(yuklenentablo.Rows(loop1).Item(12).ToString)
+                    hacim = Convert.ToDouble(yuklenentablo.Rows(loop1).Item(12).ToString)
 
                 Catch
-                    takimsayisi = 0
+                    hacim = 0
                 End Try
 
                 ' Rows whose weight or volume did not parse still appear and add 0. Example: brüt
                 ' 12.5 and 7.25 show as 19.75 in the box, formatted with N2 using the device's
                 ' separators.
                 kbrut += brutkg
-                ktakl += takimsayisi
+                ktakl += hacim
 
                 Dim turu As String = "Diğer"
                 ' Maps the type code to a label. The Topla and Çıkar buttons map these labels back
@@ -508,11 +508,11 @@ Public Class Frm_ToplamaOturumagoreYeni
                 ' Fislogref sits under a 5-pixel-wide column, so it is carried for the buttons but
                 ' nearly hidden from the user.
                 liste.SubItems.Add(yuklenentablo.Rows(loop1).Item(0).ToString)
-                liste.SubItems.Add(fistutar.ToString("N2"))
+                liste.SubItems.Add(netkg.ToString("N2"))
                 ' "C" formats with the device culture's currency symbol.
-                liste.SubItems.Add(belgedovizkuru.ToString("C"))
+                liste.SubItems.Add(belgetutari.ToString("C"))
                 liste.SubItems.Add(brutkg.ToString("N2"))
-                liste.SubItems.Add(takimsayisi.ToString("N2"))
+                liste.SubItems.Add(hacim.ToString("N2"))
                 liste.SubItems.Add(yuklenentablo.Rows(loop1).Item(15).ToString)
                 liste.SubItems.Add(yuklenentablo.Rows(loop1).Item(16).ToString) ' sevk adresi eklendi...
 
@@ -549,21 +549,21 @@ Public Class Frm_ToplamaOturumagoreYeni
             listv_Yuklenmemisler.Items.Clear()
 
             For loop1 As Integer = 0 To yuklenentablo.Rows.Count - 1
-                Dim fistutar As Double = 0
-                Dim belgedovizkuru As Double = 0
+                Dim netkg As Double = 0
+                Dim belgetutari As Double = 0
                 Dim brutkg As Double = 0
-                Dim takimsayisi As Double = 0
+                Dim hacim As Double = 0
 
                 Try
-                    fistutar = Convert.ToDouble(yuklenentablo.Rows(loop1).Item(9).ToString)
+                    netkg = Convert.ToDouble(yuklenentablo.Rows(loop1).Item(9).ToString)
                 Catch
-                    fistutar = 0
+                    netkg = 0
                 End Try
 
                 Try
-                    belgedovizkuru = Convert.ToDouble(yuklenentablo.Rows(loop1).Item(10).ToString)
+                    belgetutari = Convert.ToDouble(yuklenentablo.Rows(loop1).Item(10).ToString)
                 Catch
-                    belgedovizkuru = 0
+                    belgetutari = 0
                 End Try
 
                 Try
@@ -573,14 +573,14 @@ Public Class Frm_ToplamaOturumagoreYeni
                 End Try
 
                 Try
-                    takimsayisi = Convert.ToDouble(yuklenentablo.Rows(loop1).Item(12).ToString)
+                    hacim = Convert.ToDouble(yuklenentablo.Rows(loop1).Item(12).ToString)
 
                 Catch
-                    takimsayisi = 0
+                    hacim = 0
                 End Try
 
                 kbrut += brutkg
-                ktakl += takimsayisi
+                ktakl += hacim
 
                 Dim turu As String = "Diğer"
                 If yuklenentablo.Rows(loop1).Item(3).ToString = "1" Then
@@ -610,10 +610,10 @@ Public Class Frm_ToplamaOturumagoreYeni
                 liste.SubItems.Add(yuklenentablo.Rows(loop1).Item(6).ToString)
                 liste.SubItems.Add(yuklenentablo.Rows(loop1).Item(7).ToString)
                 liste.SubItems.Add(yuklenentablo.Rows(loop1).Item(0).ToString)
-                liste.SubItems.Add(fistutar.ToString("N2"))
-                liste.SubItems.Add(belgedovizkuru.ToString("C"))
+                liste.SubItems.Add(netkg.ToString("N2"))
+                liste.SubItems.Add(belgetutari.ToString("C"))
                 liste.SubItems.Add(brutkg.ToString("N2"))
-                liste.SubItems.Add(takimsayisi.ToString("N2"))
+                liste.SubItems.Add(hacim.ToString("N2"))
                 liste.SubItems.Add(yuklenentablo.Rows(loop1).Item(15).ToString)
                 liste.SubItems.Add(yuklenentablo.Rows(loop1).Item(16).ToString) ' sevk adresi eklendi...
 
@@ -651,24 +651,24 @@ Public Class Frm_ToplamaOturumagoreYeni
 
 
             For loop1 As Integer = 0 To yuklenentablo.Rows.Count - 1
-                Dim fistutar As Double = 0
-                Dim belgedovizkuru As Double = 0
+                Dim netkg As Double = 0
+                Dim belgetutari As Double = 0
                 Dim brutkg As Double = 0
-                Dim takimsayisi As Double = 0
+                Dim hacim As Double = 0
 
                 Try
-                    fistutar = Convert.ToDouble(yuklenentablo.Rows(loop1).Item(9).ToString)
+                    netkg = Convert.ToDouble(yuklenentablo.Rows(loop1).Item(9).ToString)
 
 
                 Catch
-                    fistutar = 0
+                    netkg = 0
                 End Try
 
                 Try
-                    belgedovizkuru = Convert.ToDouble(yuklenentablo.Rows(loop1).Item(10).ToString)
+                    belgetutari = Convert.ToDouble(yuklenentablo.Rows(loop1).Item(10).ToString)
 
                 Catch
-                    belgedovizkuru = 0
+                    belgetutari = 0
                 End Try
 
                 Try
@@ -679,14 +679,14 @@ Public Class Frm_ToplamaOturumagoreYeni
                 End Try
 
                 Try
-                    takimsayisi = Convert.ToDouble(yuklenentablo.Rows(loop1).Item(12).ToString)
+                    hacim = Convert.ToDouble(yuklenentablo.Rows(loop1).Item(12).ToString)
 
                 Catch
-                    takimsayisi = 0
+                    hacim = 0
                 End Try
 
 
-                ktakl += takimsayisi
+                ktakl += hacim
                 kbrut += brutkg
 
                 Dim turu As String = "Diğer"
@@ -714,10 +714,10 @@ Public Class Frm_ToplamaOturumagoreYeni
                 liste.SubItems.Add(yuklenentablo.Rows(loop1).Item(6).ToString)
                 liste.SubItems.Add(yuklenentablo.Rows(loop1).Item(7).ToString)
                 liste.SubItems.Add(yuklenentablo.Rows(loop1).Item(0).ToString)
-                liste.SubItems.Add(fistutar.ToString("N2"))
-                liste.SubItems.Add(belgedovizkuru.ToString("C"))
+                liste.SubItems.Add(netkg.ToString("N2"))
+                liste.SubItems.Add(belgetutari.ToString("C"))
                 liste.SubItems.Add(brutkg.ToString("N2"))
-                liste.SubItems.Add(takimsayisi.ToString("N2"))
+                liste.SubItems.Add(hacim.ToString("N2"))
 
                 listViewYuklenmisler.Items.Add(liste)
             Next
