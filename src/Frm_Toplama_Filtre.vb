@@ -104,9 +104,9 @@ Public Class Frm_Toplama_Filtre
                 End Try
 
 
-                Dim bolge As String = ""
+                Dim fistur As String = ""
                 Try
-                    bolge = dt_fisler.Rows(t).Item(3).ToString
+                    fistur = dt_fisler.Rows(t).Item(3).ToString
                 Catch
                 End Try
 
@@ -128,19 +128,19 @@ Public Class Frm_Toplama_Filtre
 
                 ' Numbers that are missing or fail to parse are stored as 0 and add nothing to the
                 ' totals.
-                Dim TL As Double = 0
+                Dim KG As Double = 0
                 Try
-                    TL = Convert.ToDouble(dt_fisler.Rows(t).Item(9).ToString)
+                    KG = Convert.ToDouble(dt_fisler.Rows(t).Item(9).ToString)
                 Catch
-                    TL = 0
+                    KG = 0
 
                 End Try
 
-                Dim KG As Double = 0
+                Dim TL As Double = 0
                 Try
-                    KG = Convert.ToDouble(dt_fisler.Rows(t).Item(10).ToString)
+                    TL = Convert.ToDouble(dt_fisler.Rows(t).Item(10).ToString)
                 Catch
-                    KG = 0
+                    TL = 0
 
                 End Try
 
@@ -172,12 +172,12 @@ Public Class Frm_Toplama_Filtre
                 sorg.Parameters.Add("@P6", SqlDbType.NVarChar).Value = 0
                 ' FISTUR is filled from column 3 of the service row and BOLGE from column 8. The
                 ' type labels and the region combo read these stored columns.
-                sorg.Parameters.Add("@P7", SqlDbType.NVarChar).Value = bolge
+                sorg.Parameters.Add("@P7", SqlDbType.NVarChar).Value = fistur
                 sorg.Parameters.Add("@P8", SqlDbType.NVarChar).Value = FISLOGREF
                 sorg.Parameters.Add("@P9", SqlDbType.NVarChar).Value = BOLGEADI
                 sorg.Parameters.Add("@P10", SqlDbType.DateTime).Value = fistarih
-                sorg.Parameters.Add("@P11", SqlDbType.Decimal).Value = KG
-                sorg.Parameters.Add("@P12", SqlDbType.Decimal).Value = TL
+                sorg.Parameters.Add("@P11", SqlDbType.Decimal).Value = TL
+                sorg.Parameters.Add("@P12", SqlDbType.Decimal).Value = KG
                 sorg.Parameters.Add("@P13", SqlDbType.Decimal).Value = BRUTKG
                 sorg.Parameters.Add("@P14", SqlDbType.Decimal).Value = HACIM
 
