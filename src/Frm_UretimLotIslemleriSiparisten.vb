@@ -622,8 +622,8 @@ Partial Public Class Frm_UretimLotIslemleriSiparisten
             MessageBox.Show("Vardiya Seçilmemiş!")
             Return
         End If
-        Dim siparisid As String = listViewUrun.Items(listViewUrun.SelectedIndices(0)).SubItems(8).Text
-        Dim urunkodu As String = listViewUrun.Items(listViewUrun.SelectedIndices(0)).Text
+        Dim urunkodu As String = listViewUrun.Items(listViewUrun.SelectedIndices(0)).SubItems(8).Text
+        Dim siparisid As String = listViewUrun.Items(listViewUrun.SelectedIndices(0)).Text
 
         ' Only whole days count. For example, an expiry 59 days from today, or any past date,
         ' warns; 60 days passes. The confirmation defaults to Yes.
@@ -674,7 +674,7 @@ Partial Public Class Frm_UretimLotIslemleriSiparisten
             While lotsayisi < numericUpDown1.Value
 
                 Dim lotno As String = Frm_Menu.depo_webservis.pda_LotNumarasiGetir(Frm_Menu.FirmaNo)
-                Frm_Menu.depo_webservis.pda_UrunLotAcVeKaydetUretim(siparisid, Frm_Menu.FirmaNo, Frm_Menu.TerminalAdi, Frm_Menu.KullaniciAdi, adet, koli, dateTimePickerSkt.Value.Date, True, lotno, uretimtarihi, partino, personelkodu, personeladi, makinekodu, makineadi, vardiya, urunkodu, enerji)
+                Frm_Menu.depo_webservis.pda_UrunLotAcVeKaydetUretim(urunkodu, Frm_Menu.FirmaNo, Frm_Menu.TerminalAdi, Frm_Menu.KullaniciAdi, adet, koli, dateTimePickerSkt.Value.Date, True, lotno, uretimtarihi, partino, personelkodu, personeladi, makinekodu, makineadi, vardiya, siparisid, enerji)
 
                 sayac = sayac + 1
                 lotsayisi = lotsayisi + 1
