@@ -133,7 +133,7 @@ Partial Public Class Frm_Donemsayim
 
         For foruz = 0 To dset.Rows.Count - 1
             ' Item(0) is LOGICALREF, the key used to find the saved count.
-            urunref = CType(dset.Rows(foruz).Item(0), Object).ToString
+            urunref = dset.Rows(foruz).Item(0).ToString
             Dim sayim_adapter As SqlCeDataAdapter
             Dim stokds As DataTable
             ' One query runs per listed product to fetch its saved count for the current count
@@ -144,7 +144,7 @@ Partial Public Class Frm_Donemsayim
             sayim_adapter.SelectCommand.Parameters.Add("@P1", SqlDbType.NVarChar, 4000).Value = urunref
             ' gelen_sayimno must be set before any listing, because ToString throws here if it is
             ' Nothing. It is bound as an Int, so it must be whole-number text.
-            sayim_adapter.SelectCommand.Parameters.Add("@P2", SqlDbType.Int).Value = CType(gelen_sayimno, Object).ToString
+            sayim_adapter.SelectCommand.Parameters.Add("@P2", SqlDbType.Int).Value = gelen_sayimno.ToString
             stokds = New DataTable()
             sayim_adapter.SelectCommand.Prepare()
             Try
@@ -377,7 +377,7 @@ Partial Public Class Frm_Donemsayim
 
         For foruz = 0 To sttbl.Rows.Count - 1
             Try
-                combo_kategori.Items.Add(CType(sttbl.Rows(foruz).Item(0), Object).ToString)
+                combo_kategori.Items.Add(sttbl.Rows(foruz).Item(0).ToString)
             Catch
 
             End Try
@@ -415,7 +415,7 @@ Partial Public Class Frm_Donemsayim
         comboBox_altkategori.Items.Clear()
         For foruz = 0 To stokds.Rows.Count - 1
             Try
-                comboBox_altkategori.Items.Add(CType(stokds.Rows(foruz).Item(0), Object).ToString)
+                comboBox_altkategori.Items.Add(stokds.Rows(foruz).Item(0).ToString)
             Catch
 
             End Try
@@ -454,26 +454,26 @@ Partial Public Class Frm_Donemsayim
 
         duzenlenen_satirno = dataGrid_URUN.CurrentCell.RowNumber
         ' These column numbers are grid style positions set in urunlistele, not DataTable indexes.
-        textBox_urunkod.Text = CType(dataGrid_URUN.Item(dataGrid_URUN.CurrentCell.RowNumber, 0), Object).ToString
-        text_urunad.Text = CType(dataGrid_URUN.Item(dataGrid_URUN.CurrentCell.RowNumber, 1), Object).ToString
-        urun_logref = CType(dataGrid_URUN.Item(dataGrid_URUN.CurrentCell.RowNumber, 16), Object).ToString
-        text_barkod.Text = "Barkodu : " & CType(dataGrid_URUN.Item(dataGrid_URUN.CurrentCell.RowNumber, 5), Object).ToString
-        urun_kodu = CType(dataGrid_URUN.Item(dataGrid_URUN.CurrentCell.RowNumber, 0), Object).ToString
+        textBox_urunkod.Text = dataGrid_URUN.Item(dataGrid_URUN.CurrentCell.RowNumber, 0).ToString
+        text_urunad.Text = dataGrid_URUN.Item(dataGrid_URUN.CurrentCell.RowNumber, 1).ToString
+        urun_logref = dataGrid_URUN.Item(dataGrid_URUN.CurrentCell.RowNumber, 16).ToString
+        text_barkod.Text = "Barkodu : " & dataGrid_URUN.Item(dataGrid_URUN.CurrentCell.RowNumber, 5).ToString
+        urun_kodu = dataGrid_URUN.Item(dataGrid_URUN.CurrentCell.RowNumber, 0).ToString
         ' koliici is read before the count boxes are filled because each box assignment raises
         ' TextChanged, and that recalculates with koliici. KOLIICI must be numeric text. An empty
         ' value makes Convert.ToDecimal throw here, and this handler has no catch.
-        koliici = Convert.ToDecimal(CType(dataGrid_URUN.Item(dataGrid_URUN.CurrentCell.RowNumber, 2), Object).ToString)
+        koliici = Convert.ToDecimal(dataGrid_URUN.Item(dataGrid_URUN.CurrentCell.RowNumber, 2).ToString)
 
-        text_s_koli1.Text = CType(dataGrid_URUN.Item(dataGrid_URUN.CurrentCell.RowNumber, 6), Object).ToString
-        text_s_adet1.Text = CType(dataGrid_URUN.Item(dataGrid_URUN.CurrentCell.RowNumber, 7), Object).ToString
-        text_s_koli2.Text = CType(dataGrid_URUN.Item(dataGrid_URUN.CurrentCell.RowNumber, 8), Object).ToString
-        text_s_adet2.Text = CType(dataGrid_URUN.Item(dataGrid_URUN.CurrentCell.RowNumber, 9), Object).ToString
-        text_s_koli3.Text = CType(dataGrid_URUN.Item(dataGrid_URUN.CurrentCell.RowNumber, 10), Object).ToString
-        text_s_adet3.Text = CType(dataGrid_URUN.Item(dataGrid_URUN.CurrentCell.RowNumber, 11), Object).ToString
-        text_s_koli4.Text = CType(dataGrid_URUN.Item(dataGrid_URUN.CurrentCell.RowNumber, 12), Object).ToString
-        text_s_adet4.Text = CType(dataGrid_URUN.Item(dataGrid_URUN.CurrentCell.RowNumber, 13), Object).ToString
-        text_s_koli5.Text = CType(dataGrid_URUN.Item(dataGrid_URUN.CurrentCell.RowNumber, 14), Object).ToString
-        text_s_adet5.Text = CType(dataGrid_URUN.Item(dataGrid_URUN.CurrentCell.RowNumber, 15), Object).ToString
+        text_s_koli1.Text = dataGrid_URUN.Item(dataGrid_URUN.CurrentCell.RowNumber, 6).ToString
+        text_s_adet1.Text = dataGrid_URUN.Item(dataGrid_URUN.CurrentCell.RowNumber, 7).ToString
+        text_s_koli2.Text = dataGrid_URUN.Item(dataGrid_URUN.CurrentCell.RowNumber, 8).ToString
+        text_s_adet2.Text = dataGrid_URUN.Item(dataGrid_URUN.CurrentCell.RowNumber, 9).ToString
+        text_s_koli3.Text = dataGrid_URUN.Item(dataGrid_URUN.CurrentCell.RowNumber, 10).ToString
+        text_s_adet3.Text = dataGrid_URUN.Item(dataGrid_URUN.CurrentCell.RowNumber, 11).ToString
+        text_s_koli4.Text = dataGrid_URUN.Item(dataGrid_URUN.CurrentCell.RowNumber, 12).ToString
+        text_s_adet4.Text = dataGrid_URUN.Item(dataGrid_URUN.CurrentCell.RowNumber, 13).ToString
+        text_s_koli5.Text = dataGrid_URUN.Item(dataGrid_URUN.CurrentCell.RowNumber, 14).ToString
+        text_s_adet5.Text = dataGrid_URUN.Item(dataGrid_URUN.CurrentCell.RowNumber, 15).ToString
 
         hesapla()
     End Sub
@@ -501,24 +501,24 @@ Partial Public Class Frm_Donemsayim
             End If
 
             duzenlenen_satirno = satirno
-            textBox_urunkod.Text = CType(dataGrid_URUN.Item(satirno, 0), Object).ToString
-            text_barkod.Text = "Bar:" & CType(dataGrid_URUN.Item(satirno, 5), Object).ToString
+            textBox_urunkod.Text = dataGrid_URUN.Item(satirno, 0).ToString
+            text_barkod.Text = "Bar:" & dataGrid_URUN.Item(satirno, 5).ToString
             ' koliici is set before the count boxes for the same TextChanged reason. Any failure
             ' in this method is swallowed, and the fields assigned before it keep their new
             ' values.
-            koliici = Convert.ToDecimal(CType(dataGrid_URUN.Item(satirno, 2), Object).ToString)
-            text_urunad.Text = CType(dataGrid_URUN.Item(satirno, 1), Object).ToString
-            urun_logref = CType(dataGrid_URUN.Item(satirno, 16), Object).ToString
-            text_s_koli1.Text = CType(dataGrid_URUN.Item(satirno, 6), Object).ToString
-            text_s_adet1.Text = CType(dataGrid_URUN.Item(satirno, 7), Object).ToString
-            text_s_koli2.Text = CType(dataGrid_URUN.Item(satirno, 8), Object).ToString
-            text_s_adet2.Text = CType(dataGrid_URUN.Item(satirno, 9), Object).ToString
-            text_s_koli3.Text = CType(dataGrid_URUN.Item(satirno, 10), Object).ToString
-            text_s_adet3.Text = CType(dataGrid_URUN.Item(satirno, 11), Object).ToString
-            text_s_koli4.Text = CType(dataGrid_URUN.Item(satirno, 12), Object).ToString
-            text_s_adet4.Text = CType(dataGrid_URUN.Item(satirno, 13), Object).ToString
-            text_s_koli5.Text = CType(dataGrid_URUN.Item(satirno, 14), Object).ToString
-            text_s_adet5.Text = CType(dataGrid_URUN.Item(satirno, 15), Object).ToString
+            koliici = Convert.ToDecimal(dataGrid_URUN.Item(satirno, 2).ToString)
+            text_urunad.Text = dataGrid_URUN.Item(satirno, 1).ToString
+            urun_logref = dataGrid_URUN.Item(satirno, 16).ToString
+            text_s_koli1.Text = dataGrid_URUN.Item(satirno, 6).ToString
+            text_s_adet1.Text = dataGrid_URUN.Item(satirno, 7).ToString
+            text_s_koli2.Text = dataGrid_URUN.Item(satirno, 8).ToString
+            text_s_adet2.Text = dataGrid_URUN.Item(satirno, 9).ToString
+            text_s_koli3.Text = dataGrid_URUN.Item(satirno, 10).ToString
+            text_s_adet3.Text = dataGrid_URUN.Item(satirno, 11).ToString
+            text_s_koli4.Text = dataGrid_URUN.Item(satirno, 12).ToString
+            text_s_adet4.Text = dataGrid_URUN.Item(satirno, 13).ToString
+            text_s_koli5.Text = dataGrid_URUN.Item(satirno, 14).ToString
+            text_s_adet5.Text = dataGrid_URUN.Item(satirno, 15).ToString
             hesapla()
         Catch
 
@@ -739,7 +739,7 @@ Partial Public Class Frm_Donemsayim
         Try
             Dim dondur As Integer
 
-            dondur = CType(Int32.Parse(strDeger), Int32)
+            dondur = Int32.Parse(strDeger)
         Catch
             Return False
         End Try
@@ -1076,7 +1076,7 @@ Partial Public Class Frm_Donemsayim
         Dim adapTer As SqlCeDataAdapter
         Dim stokds As DataTable
         adapTer = New SqlCeDataAdapter(marka_kod, Frm_Menu.baglantim)
-        adapTer.SelectCommand.Parameters.Add("@P1", SqlDbType.NVarChar, 4000).Value = CType(combo_kategori.SelectedItem, Object).ToString
+        adapTer.SelectCommand.Parameters.Add("@P1", SqlDbType.NVarChar, 4000).Value = combo_kategori.SelectedItem.ToString
         stokds = New DataTable()
         Try
             adapTer.Fill(stokds)
@@ -1087,7 +1087,7 @@ Partial Public Class Frm_Donemsayim
         Dim foruz As Integer
         For foruz = 0 To stokds.Rows.Count - 1
             Try
-                comboBox_altkategori.Items.Add(CType(stokds.Rows(foruz).Item(0), Object).ToString)
+                comboBox_altkategori.Items.Add(stokds.Rows(foruz).Item(0).ToString)
             Catch
 
             End Try

@@ -120,9 +120,9 @@ Public Class Frm_DonemsayimLotlu
         Dim x As Integer = 0
 
         While x <= mytable.Rows.Count - 1
-            Dim urunlogref As String = CType(mytable.Rows(x)(0), Object).ToString
+            Dim urunlogref As String = mytable.Rows(x)(0).ToString
             ' sayım değerlerini kontrol ediyoruz.
-            Dim sayimadapter As New SqlCeDataAdapter("SELECT SUM(SAYIM_ANABRM_TOP),SUM(SAYIM_KOLI),SUM(SAYIM_ADET) FROM TBL_DSONUSAYIMDETAY WHERE URUN_LOGREF='" + SqlMetin(urunlogref) + "' AND SAYIMNO=" + CType(gelen_sayimno, Object).ToString + " ", Frm_Menu.baglantim)
+            Dim sayimadapter As New SqlCeDataAdapter("SELECT SUM(SAYIM_ANABRM_TOP),SUM(SAYIM_KOLI),SUM(SAYIM_ADET) FROM TBL_DSONUSAYIMDETAY WHERE URUN_LOGREF='" + SqlMetin(urunlogref) + "' AND SAYIMNO=" + gelen_sayimno.ToString + " ", Frm_Menu.baglantim)
             Dim mytable3 As New DataTable
             sayimadapter.SelectCommand.Prepare()
             Try
@@ -288,7 +288,7 @@ Public Class Frm_DonemsayimLotlu
         While x < mytable.Rows.Count
 
             Try
-                combo_kategori.Items.Add(CType(mytable.Rows(x)(0), Object).ToString)
+                combo_kategori.Items.Add(mytable.Rows(x)(0).ToString)
             Catch
 
             End Try
@@ -307,7 +307,7 @@ Public Class Frm_DonemsayimLotlu
         Dim kategori As String = ""
         Dim aranacaksey As String = ""
         Try
-            kategori = CType(combo_kategori.SelectedItem, Object).ToString
+            kategori = combo_kategori.SelectedItem.ToString
         Catch
         End Try
         '################################################################
@@ -325,7 +325,7 @@ Public Class Frm_DonemsayimLotlu
         If comboBox_altkategori.Items.Count > 0 Then y = mytable2.Rows.Count
         While y < mytable2.Rows.Count
             Try
-                comboBox_altkategori.Items.Add(CType(mytable2.Rows(y)(0), Object).ToString)
+                comboBox_altkategori.Items.Add(mytable2.Rows(y)(0).ToString)
             Catch
 
             End Try
@@ -340,7 +340,7 @@ Public Class Frm_DonemsayimLotlu
         End Try
 
         Try
-            aranacaksey = CType(comboBox_altkategori.SelectedItem, Object).ToString
+            aranacaksey = comboBox_altkategori.SelectedItem.ToString
         Catch
 
         End Try
@@ -359,14 +359,14 @@ Public Class Frm_DonemsayimLotlu
     Private Sub Satirsec(ByVal satirno As Integer)
         Try
             duzenlenen_satirno = satirno
-            textBox_urunkod.Text = CType(dataGrid_URUN(satirno, 0), Object).ToString
-            text_urunad.Text = CType(dataGrid_URUN(satirno, 1), Object).ToString
-            urun_logref = CType(dataGrid_URUN(satirno, 8), Object).ToString
-            text_barkod.Text = "Barkodu : " & CType(dataGrid_URUN(satirno, 5), Object).ToString
-            urun_kodu = CType(dataGrid_URUN(satirno, 0), Object).ToString
+            textBox_urunkod.Text = dataGrid_URUN(satirno, 0).ToString
+            text_urunad.Text = dataGrid_URUN(satirno, 1).ToString
+            urun_logref = dataGrid_URUN(satirno, 8).ToString
+            text_barkod.Text = "Barkodu : " & dataGrid_URUN(satirno, 5).ToString
+            urun_kodu = dataGrid_URUN(satirno, 0).ToString
             ' Koliici is the box multiplier for every total on the count tab. hesaplaToplam
             ' divides by it, so it must not be zero when lots are listed.
-            koliici = System.Convert.ToDecimal(CType(dataGrid_URUN(satirno, 2), Object).ToString)
+            koliici = System.Convert.ToDecimal(dataGrid_URUN(satirno, 2).ToString)
             labelCarpani.Text = "Çarpanı : " & koliici.ToString("N0")
             SayimlariListele(urun_logref)
         Catch
@@ -379,12 +379,12 @@ Public Class Frm_DonemsayimLotlu
         ' Same loading as Satirsec, but with no Try, so a conversion failure escapes this event
         ' handler.
         duzenlenen_satirno = dataGrid_URUN.CurrentCell.RowNumber
-        textBox_urunkod.Text = CType(dataGrid_URUN(dataGrid_URUN.CurrentCell.RowNumber, 0), Object).ToString
-        text_urunad.Text = CType(dataGrid_URUN(dataGrid_URUN.CurrentCell.RowNumber, 1), Object).ToString
-        urun_logref = CType(dataGrid_URUN(dataGrid_URUN.CurrentCell.RowNumber, 8), Object).ToString
-        text_barkod.Text = "Barkodu : " & CType(dataGrid_URUN(dataGrid_URUN.CurrentCell.RowNumber, 5), Object).ToString
-        urun_kodu = CType(dataGrid_URUN(dataGrid_URUN.CurrentCell.RowNumber, 0), Object).ToString
-        koliici = System.Convert.ToDecimal(CType(dataGrid_URUN(dataGrid_URUN.CurrentCell.RowNumber, 2), Object).ToString)
+        textBox_urunkod.Text = dataGrid_URUN(dataGrid_URUN.CurrentCell.RowNumber, 0).ToString
+        text_urunad.Text = dataGrid_URUN(dataGrid_URUN.CurrentCell.RowNumber, 1).ToString
+        urun_logref = dataGrid_URUN(dataGrid_URUN.CurrentCell.RowNumber, 8).ToString
+        text_barkod.Text = "Barkodu : " & dataGrid_URUN(dataGrid_URUN.CurrentCell.RowNumber, 5).ToString
+        urun_kodu = dataGrid_URUN(dataGrid_URUN.CurrentCell.RowNumber, 0).ToString
+        koliici = System.Convert.ToDecimal(dataGrid_URUN(dataGrid_URUN.CurrentCell.RowNumber, 2).ToString)
         labelCarpani.Text = "Çarpanı : " & koliici.ToString("N0")
         SayimlariListele(urun_logref)
      
@@ -490,9 +490,9 @@ Public Class Frm_DonemsayimLotlu
 
         If Not (LotNo = "" OrElse LotNo Is Nothing) Then
             Dim dt As New DataTable
-            dt = kutuphanem.SqlceDatatableDoldur("SELECT LOTNO,URUNKOD,URUNAD FROM TBL_DSONUSAYIMDETAY WHERE LOTNO='" & SqlMetin(LotNo) & "' AND SAYIMNO=" & (CType(gelen_sayimno, Object)).ToString, True)
+            dt = kutuphanem.SqlceDatatableDoldur("SELECT LOTNO,URUNKOD,URUNAD FROM TBL_DSONUSAYIMDETAY WHERE LOTNO='" & SqlMetin(LotNo) & "' AND SAYIMNO=" & gelen_sayimno.ToString, True)
             If dt.Rows.Count > 0 Then
-                MessageBox.Show("Bu Lot Numarası :" & CType(dt.Rows(0)(1), Object).ToString & " Kodlu " & CType(dt.Rows(0)(2), Object).ToString & " İsimli Üründe Sayılmış! ", "Dikkart Bu Lot Sayılmış!")
+                MessageBox.Show("Bu Lot Numarası :" & dt.Rows(0)(1).ToString & " Kodlu " & dt.Rows(0)(2).ToString & " İsimli Üründe Sayılmış! ", "Dikkart Bu Lot Sayılmış!")
                 Exit Sub
             End If
         End If
@@ -600,7 +600,7 @@ Public Class Frm_DonemsayimLotlu
         If combo_kategori.SelectedItem Is Nothing OrElse comboBox_altkategori.SelectedItem Is Nothing Then
             Exit Sub
         End If
-        urunlistele(CType(combo_kategori.SelectedItem, Object).ToString, CType(comboBox_altkategori.SelectedItem, Object).ToString, textBox_aranan.Text, False, False)
+        urunlistele(combo_kategori.SelectedItem.ToString, comboBox_altkategori.SelectedItem.ToString, textBox_aranan.Text, False, False)
     End Sub
 
     Private Sub button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles button1.Click
@@ -610,7 +610,7 @@ Public Class Frm_DonemsayimLotlu
             If combo_kategori.SelectedItem Is Nothing OrElse comboBox_altkategori.SelectedItem Is Nothing Then
                 Exit Sub
             End If
-            urunlistele(CType(combo_kategori.SelectedItem, Object).ToString, CType(comboBox_altkategori.SelectedItem, Object).ToString, textBox_aranan.Text, False, False)
+            urunlistele(combo_kategori.SelectedItem.ToString, comboBox_altkategori.SelectedItem.ToString, textBox_aranan.Text, False, False)
         Else
             urunlistele("", "", textBox_aranan.Text, False, False)
         End If
@@ -659,7 +659,7 @@ Public Class Frm_DonemsayimLotlu
         If combo_kategori.SelectedItem Is Nothing Then
             Exit Sub
         End If
-        Dim sqlstr2 As String = "SELECT SINIF FROM TBL_URUN  WHERE KATEGORI LIKE'" & SqlMetin(CType(combo_kategori.SelectedItem, Object).ToString) & "' GROUP BY SINIF "
+        Dim sqlstr2 As String = "SELECT SINIF FROM TBL_URUN  WHERE KATEGORI LIKE'" & SqlMetin(combo_kategori.SelectedItem.ToString) & "' GROUP BY SINIF "
         Dim dr2 As New SqlCeDataAdapter(sqlstr2, Frm_Menu.baglantim)
         Dim mytable2 As New DataTable
         Try
@@ -671,7 +671,7 @@ Public Class Frm_DonemsayimLotlu
         Dim y As Integer = 0
         While y < mytable2.Rows.Count
             Try
-                comboBox_altkategori.Items.Add(CType(mytable2.Rows(y)(0), Object).ToString)
+                comboBox_altkategori.Items.Add(mytable2.Rows(y)(0).ToString)
             Catch
 
             End Try
@@ -684,7 +684,7 @@ Public Class Frm_DonemsayimLotlu
 
         End Try
 
-        urunlistele(CType(combo_kategori.SelectedItem, Object).ToString, CType(comboBox_altkategori.SelectedItem, Object).ToString, "", False, False)
+        urunlistele(combo_kategori.SelectedItem.ToString, comboBox_altkategori.SelectedItem.ToString, "", False, False)
 
 
     End Sub
@@ -749,7 +749,7 @@ Public Class Frm_DonemsayimLotlu
     End Sub
 
     Private Sub buttonLotBul_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles buttonLotBul.Click
-        Lotlistele(CType(textBoxLotno.Text, Object).ToString)
+        Lotlistele(textBoxLotno.Text.ToString)
     End Sub
     ''' <summary>
     ''' Looks up a lot through the web service. Only exactly one match is used. No match changes
@@ -765,14 +765,14 @@ Public Class Frm_DonemsayimLotlu
             tablom = Frm_Menu.depo_webservis.pda_LotListesiGetir(Frm_Menu.FirmaNo, Frm_Menu.Logo, aranan_lotno, False)
 
             If tablom.Rows.Count = 1 Then
-                LotId = CType(tablom.Rows(0)(0), Object).ToString
-                LotNo = CType(tablom.Rows(0)(1), Object).ToString
-                LotAdres = (CType(tablom.Rows(0)(8), Object).ToString) & "-" & (CType(tablom.Rows(0)(9), Object).ToString) & "-" & (CType(tablom.Rows(0)(10), Object).ToString) & "-" & (CType(tablom.Rows(0)(11), Object).ToString)
+                LotId = tablom.Rows(0)(0).ToString
+                LotNo = tablom.Rows(0)(1).ToString
+                LotAdres = (tablom.Rows(0)(8).ToString) & "-" & (tablom.Rows(0)(9).ToString) & "-" & (tablom.Rows(0)(10).ToString) & "-" & (tablom.Rows(0)(11).ToString)
 
                 ' This must run before the division below, because it selects the product through
                 ' Satirsec and sets koliici. The lot fields set above survive only because lot is
                 ' True.
-                urunlistele("", "", (CType(tablom.Rows(0)(2), Object).ToString), False, True)
+                urunlistele("", "", (tablom.Rows(0)(2).ToString), False, True)
                 Dim lotUrunleri As DataTable = TryCast(dataGrid_URUN.DataSource, DataTable)
                 If lotUrunleri Is Nothing OrElse lotUrunleri.Rows.Count = 0 Then
                     LotAdres = ""
@@ -786,7 +786,7 @@ Public Class Frm_DonemsayimLotlu
                 Try
                     ' Units to boxes, for example 120 / 12 = 10. When koliici is 0 the division
                     ' throws and the amount stays 0.
-                    koli_miktarihe = System.Convert.ToDecimal(CType(tablom.Rows(0)(4), Object).ToString) / koliici
+                    koli_miktarihe = System.Convert.ToDecimal(tablom.Rows(0)(4).ToString) / koliici
                 Catch
 
                 End Try
@@ -818,7 +818,7 @@ Public Class Frm_DonemsayimLotlu
 
 
         Dim mytable As New DataTable
-        Dim dr As New SqlCeDataAdapter("SELECT  ID,LOTNO,SAYIM_KOLI,SAYIM_ADET,ADRES  FROM TBL_DSONUSAYIMDETAY   WHERE URUN_LOGREF='" & SqlMetin(urun_logref) & "' AND SAYIMNO=" & CType(gelen_sayimno, Object).ToString, Frm_Menu.baglantim)
+        Dim dr As New SqlCeDataAdapter("SELECT  ID,LOTNO,SAYIM_KOLI,SAYIM_ADET,ADRES  FROM TBL_DSONUSAYIMDETAY   WHERE URUN_LOGREF='" & SqlMetin(urun_logref) & "' AND SAYIMNO=" & gelen_sayimno.ToString, Frm_Menu.baglantim)
 
         dr.SelectCommand.Prepare()
         Try
@@ -833,11 +833,11 @@ Public Class Frm_DonemsayimLotlu
             Dim x As Integer = 0
             While x < mytable.Rows.Count
                 Dim yenilotlar As New ListViewItem
-                yenilotlar.Text = (CType(mytable.Rows(x)(0), Object).ToString)
-                yenilotlar.SubItems.Add(CType(mytable.Rows(x)(1), Object).ToString)
-                yenilotlar.SubItems.Add(CType(mytable.Rows(x)(2), Object).ToString)
-                yenilotlar.SubItems.Add(CType(mytable.Rows(x)(3), Object).ToString)
-                yenilotlar.SubItems.Add(CType(mytable.Rows(x)(4), Object).ToString)
+                yenilotlar.Text = (mytable.Rows(x)(0).ToString)
+                yenilotlar.SubItems.Add(mytable.Rows(x)(1).ToString)
+                yenilotlar.SubItems.Add(mytable.Rows(x)(2).ToString)
+                yenilotlar.SubItems.Add(mytable.Rows(x)(3).ToString)
+                yenilotlar.SubItems.Add(mytable.Rows(x)(4).ToString)
                 listViewLotlistesiSayimlar.Items.Add(yenilotlar)
 
                 x += 1
