@@ -451,7 +451,7 @@ Public Class Frm_AracaYuklemeOturumagore
             ' The detail form receives its input through members of Frm_AracaYukleme_KontYeni set
             ' here, all before the instance is created. gelenaracyuklemeoturum passes this form,
             ' whose public yenile refreshes both lists.
-            Frm_AracaYukleme_KontYeni.gelen_no = listv_Yuklenmemisler.FocusedItem.SubItems(0 + kaydir).Text
+            Frm_AracaYukleme_KontYeni.gelen_no = listv_Yuklenmemisler.FocusedItem.SubItems(kaydir).Text
             ' The date is parsed back from the displayed text with the current culture. A parse
             ' failure also lands in the Catch below.
             Frm_AracaYukleme_KontYeni.gelen_tarih = Convert.ToDateTime(listv_Yuklenmemisler.FocusedItem.SubItems(1 + kaydir).Text)

@@ -412,8 +412,7 @@ Public Class Frm_sayim
         duzenlenen_satirno = dataGrid_URUN.CurrentCell.RowNumber()
 
         ' Indexes here are grid column style positions, not DataTable column positions. For
-        ' example, 17 is LOGICALREF in the grid but ALTKATEGORI... no, column 17 of the table is
-        ' SAYIM_KL2.
+        ' example, 17 is LOGICALREF in the grid, while column 17 of the table is SAYIM_KL2.
         textBox_urunkod.Text = dataGrid_URUN.Item(dataGrid_URUN.CurrentCell.RowNumber(), 0).ToString
         text_urunad.Text = dataGrid_URUN.Item(dataGrid_URUN.CurrentCell.RowNumber(), 1).ToString
 
