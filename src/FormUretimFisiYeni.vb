@@ -22,12 +22,8 @@ Partial Public Class FormUretimFisiYeni
     End Sub
 
     Private Sub okuyucuKapat(ByVal sender As Object, ByVal e As System.EventArgs)
-        If brc IsNot Nothing Then
-            RemoveHandler brc.BarcodeRead, AddressOf brc_BarcodeReadEvent
-            brc.ThreadedRead(False)
-            brc.Dispose()
-            brc = Nothing
-        End If
+        kutuphanem.OkuyucuyuKapat(brc, AddressOf brc_BarcodeReadEvent)
+        brc = Nothing
     End Sub
 
     Private Sub FormUretimFisiYeni_Load(ByVal sender As Object, ByVal e As System.EventArgs)

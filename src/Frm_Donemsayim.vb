@@ -1051,12 +1051,8 @@ Partial Public Class Frm_Donemsayim
     End Sub
 
     Private Sub Frm_sayim_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
-        If brc IsNot Nothing Then
-            RemoveHandler brc.BarcodeRead, AddressOf brc_BarcodeReadEvent
-            brc.ThreadedRead(False)
-            brc.Dispose()
-            brc = Nothing
-        End If
+        kutuphanem.OkuyucuyuKapat(brc, AddressOf brc_BarcodeReadEvent)
+        brc = Nothing
     End Sub
 
     Private Sub combo_kategori_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)

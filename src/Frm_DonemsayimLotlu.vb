@@ -642,12 +642,8 @@ Public Class Frm_DonemsayimLotlu
     End Sub
 
     Private Sub Frm_sayim_Closing(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
-        If brc IsNot Nothing Then
-            RemoveHandler brc.BarcodeRead, AddressOf brc_BarcodeReadEvent
-            brc.ThreadedRead(False)
-            brc.Dispose()
-            brc = Nothing
-        End If
+        kutuphanem.OkuyucuyuKapat(brc, AddressOf brc_BarcodeReadEvent)
+        brc = Nothing
     End Sub
 
     Private Sub combo_kategori_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)

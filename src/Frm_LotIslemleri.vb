@@ -28,12 +28,8 @@ Public Class Frm_LotIslemleri
     End Sub
 
     Private Sub okuyucuKapat(ByVal sender As Object, ByVal e As System.EventArgs)
-        If brc IsNot Nothing Then
-            RemoveHandler brc.BarcodeRead, AddressOf Me.brc_BarcodeReadEvent
-            brc.ThreadedRead(False)
-            brc.Dispose()
-            brc = Nothing
-        End If
+        kutuphanem.OkuyucuyuKapat(brc, AddressOf Me.brc_BarcodeReadEvent)
+        brc = Nothing
     End Sub
     Private Sub brc_BarcodeReadEvent(ByVal sender As System.Object, ByVal bre As Intermec.DataCollection.BarcodeReadEventArgs)
         ' Tab index decides where a scan goes: 0 is Lot Yerleştirme, 1 is Ürün Lot Çıkar Ve İptal

@@ -575,12 +575,8 @@ Partial Public Class Frm_PaletSayim
     End Sub
 
     Private Sub Frm_sayim_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
-        If brc IsNot Nothing Then
-            RemoveHandler brc.BarcodeRead, AddressOf Me.brc_BarcodeReadEvent
-            brc.ThreadedRead(False)
-            brc.Dispose()
-            brc = Nothing
-        End If
+        kutuphanem.OkuyucuyuKapat(brc, AddressOf Me.brc_BarcodeReadEvent)
+        brc = Nothing
     End Sub
     Private Sub combo_kategori_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
 

@@ -22,12 +22,8 @@ Public Class Frm_UretimLotIslemleri
     End Sub
 
     Private Sub okuyucuKapat(ByVal sender As Object, ByVal e As System.EventArgs)
-        If brc IsNot Nothing Then
-            RemoveHandler brc.BarcodeRead, AddressOf brc_BarcodeReadEvent
-            brc.ThreadedRead(False)
-            brc.Dispose()
-            brc = Nothing
-        End If
+        kutuphanem.OkuyucuyuKapat(brc, AddressOf brc_BarcodeReadEvent)
+        brc = Nothing
     End Sub
 
     Dim brc As BarcodeReader

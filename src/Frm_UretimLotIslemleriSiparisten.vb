@@ -22,12 +22,8 @@ Partial Public Class Frm_UretimLotIslemleriSiparisten
     End Sub
 
     Private Sub okuyucuKapat(ByVal sender As Object, ByVal e As System.EventArgs)
-        If brc IsNot Nothing Then
-            RemoveHandler brc.BarcodeRead, AddressOf brc_BarcodeReadEvent
-            brc.ThreadedRead(False)
-            brc.Dispose()
-            brc = Nothing
-        End If
+        kutuphanem.OkuyucuyuKapat(brc, AddressOf brc_BarcodeReadEvent)
+        brc = Nothing
     End Sub
     Private Sub brc_BarcodeReadEvent(ByVal sender As Object, ByVal bre As BarcodeReadEventArgs)
         ' Tab indexes follow the Controls.Add order in the designer: 0 orders, 1 lot creation, 2

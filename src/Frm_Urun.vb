@@ -778,12 +778,8 @@ Public Class Frm_Urun
             FullScreen.StopFullScreen(Me)
         Catch
         End Try
-        If brc IsNot Nothing Then
-            RemoveHandler brc.BarcodeRead, AddressOf brc_BarcodeReadEvent
-            brc.ThreadedRead(False)
-            brc.Dispose()
-            brc = Nothing
-        End If
+        kutuphanem.OkuyucuyuKapat(brc, AddressOf brc_BarcodeReadEvent)
+        brc = Nothing
 
     End Sub
 

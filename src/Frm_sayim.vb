@@ -1004,12 +1004,8 @@ Public Class Frm_sayim
     End Sub
 
     Private Sub Frm_sayim_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
-        If brc IsNot Nothing Then
-            RemoveHandler brc.BarcodeRead, AddressOf brc_BarcodeReadEvent
-            brc.ThreadedRead(False)
-            brc.Dispose()
-            brc = Nothing
-        End If
+        kutuphanem.OkuyucuyuKapat(brc, AddressOf brc_BarcodeReadEvent)
+        brc = Nothing
     End Sub
 
     Private Sub dataGrid_URUN_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles dataGrid_URUN.DoubleClick

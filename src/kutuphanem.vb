@@ -442,4 +442,14 @@ Public Class kutuphanem
         End If
     Return Donen
     End Function
+    ''' <summary>
+    ''' Releases a form's scanner when the form closes: the form's handler is removed, the threaded
+    ''' read stopped and the reader disposed. A reader that was never created is left alone.
+    ''' </summary>
+    Public Shared Sub OkuyucuyuKapat(ByVal okuyucu As Intermec.DataCollection.BarcodeReader, ByVal olay As Intermec.DataCollection.BarcodeReadEventHandler)
+        If okuyucu Is Nothing Then Return
+        RemoveHandler okuyucu.BarcodeRead, olay
+        okuyucu.ThreadedRead(False)
+        okuyucu.Dispose()
+    End Sub
 End Class
