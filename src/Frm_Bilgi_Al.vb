@@ -42,12 +42,12 @@ Public Class Frm_Bilgi_Al
         End If
 
         Try
-            ' If this call fails, kategori_Table stays the empty table created above. The
-            ' group loop then runs zero times, but the deletes below still run.
+            ' If this call fails, nothing is deleted and the local product data stays.
             kategori_Table = Frm_Menu.depo_webservis.pda_kategori_Liste_Getir(Frm_Menu.FirmaNo, Frm_Menu.Logo)
         Catch ex As Exception
             listBox1.Items.Add("Merkeze Bağlanılamadı!...")
             listBox1.Items.Add(ex.Message)
+            Exit Sub
         End Try
 
         listBox1.Items.Add("Veritabanı Düzenleniyor...")
@@ -88,6 +88,7 @@ Public Class Frm_Bilgi_Al
             Catch ex As Exception
                 listBox1.Items.Add("Merkeze Bağlanılamadı!...")
                 listBox1.Items.Add("Hata pda_Urun_Liste_Getir_kategroiye_gore : " & ex.Message)
+                urun_Table = New DataTable
             End Try
             If Frm_Menu.baglantim.State.ToString() = "Closed" Then
                 Frm_Menu.baglantim.Open()
@@ -256,6 +257,7 @@ Public Class Frm_Bilgi_Al
         Catch ex As Exception
             listBox1.Items.Add("Merkeze Bağlanılamadı!...")
             listBox1.Items.Add("Hata pda_Urun_Liste_Getir_kategroiye_gore : " & ex.Message)
+            urun_Table = New DataTable
         End Try
         ' The connection is checked again because the service call above may take long. It is
         ' reopened only if its state reads "Closed".

@@ -259,4 +259,38 @@ Public Module Arayuz
     Public Sub Cagir(ByVal nesne As Object, ByVal ad As String, ParamArray argumanlar() As Object)
         nesne.GetType().GetMethod(ad, BindingFlags.Instance Or BindingFlags.Static Or BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.IgnoreCase).Invoke(nesne, argumanlar)
     End Sub
+
+    ' Runs the steps while head office can't be reached for the sira-th call of one operation, then
+    ' gives the program its own proxy back.
+    Public Sub Kesikken(ByVal islem As String, ByVal sira As Integer, ByVal adimlar As Action)
+        Dim asil As depowebservice.Service1 = Frm_Menu.depo_webservis
+        Frm_Menu.depo_webservis = New KesikMerkez(islem, sira, asil.Url)
+        Try
+            adimlar()
+        Finally
+            Frm_Menu.depo_webservis = asil
+        End Try
+    End Sub
+
+    ' The program's proxy, with one call of one operation failing as an unreachable server does.
+    Private Class KesikMerkez
+        Inherits depowebservice.Service1
+        Private ReadOnly islem As String
+        Private ReadOnly sira As Integer
+        Private sayac As Integer
+
+        Public Sub New(ByVal islem As String, ByVal sira As Integer, ByVal adres As String)
+            Me.islem = islem
+            Me.sira = sira
+            Url = adres
+        End Sub
+
+        Protected Overrides Function GetWebResponse(ByVal istek As Net.WebRequest) As Net.WebResponse
+            If istek.Headers("SOAPAction").Trim(""""c).EndsWith("/" & islem) Then
+                sayac += 1
+                If sayac = sira Then Throw New Net.WebException("Merkeze ulaşılamıyor.")
+            End If
+            Return MyBase.GetWebResponse(istek)
+        End Function
+    End Class
 End Module
