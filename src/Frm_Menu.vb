@@ -523,6 +523,9 @@ deneme11:
                 komut2.ExecuteNonQuery()
             Catch ex As Exception
                 MessageBox.Show(ex.Message, "Merkezden Kullanıcı Paremetre Aktarım Sonrası Kayıt!")
+                ' The user table is already empty, so the transfer is not reported as done: the
+                ' outer handler retries it.
+                Throw
             Finally
                 komut2.Dispose()
             End Try

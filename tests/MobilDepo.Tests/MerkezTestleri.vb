@@ -278,6 +278,28 @@ Public Class MerkezTestleri
         End Try
     End Sub
 
+    ' When the user row can't be written after the user table is emptied, the transfer is not
+    ' reported as done; once it can, the next transfer writes it.
+    <Fact>
+    Public Sub KullaniciYazilamazsaParametreAktarimiTamamlanmaz()
+        Dim menu As Frm_Menu = Kurulum.Menu()
+        Calistir(Sub()
+                     kutuphanem.SqlceKomutCalistir("CREATE TRIGGER KULLANICI_DOLU BEFORE INSERT ON TBL_KULLANICI BEGIN SELECT RAISE(ABORT, 'Veritabanı dolu'); END", False)
+                     Try
+                         Mesajlar.Clear()
+                         Tikla(menu, "menuItem5")
+                         Assert.True(MesajGeldi("Veritabanı dolu"))
+                         Assert.DoesNotContain(Mesajlar, Function(m) m.Contains("Aktarımları Tamamlandı"))
+                     Finally
+                         kutuphanem.SqlceKomutCalistir("DROP TRIGGER KULLANICI_DOLU", False)
+                     End Try
+                     Mesajlar.Clear()
+                     Tikla(Baslat(), "menuItem5")
+                     Assert.True(MesajGeldi("Paremetre Aktarımları Tamamlandı"))
+                     Assert.Equal(1, Sorgu("SELECT ADI FROM TBL_KULLANICI").Rows.Count)
+                 End Sub)
+    End Sub
+
     ' The local rows of a query as one text, to compare before and after.
     Private Function Satirlar(ByVal sql As String) As String
         Return String.Join("|", Sorgu(sql).Rows.Cast(Of DataRow).Select(Function(r) String.Join(",", r.ItemArray)))
