@@ -593,9 +593,10 @@ Partial Public Class Frm_Donemsayim
             text_s_adet5.Text = ""
         End Try
 
-        ' koliici must be non-zero, or this division throws. Example: koliici 12, slot 1 with 2
-        ' boxes and 5 units, and slot 2 with 1 box give 41 units. 41 / 12 = 3.41666..., so 3 boxes
-        ' are shown.
+        ' With no product loaded, or a box quantity of 0, the totals are left as they are.
+        ' Example: koliici 12, slot 1 with 2 boxes and 5 units, and slot 2 with 1 box give 41
+        ' units. 41 / 12 = 3.41666..., so 3 boxes are shown.
+        If koliici = 0 Then Exit Sub
         Dim toplamurun As Decimal = (sayilanurunkoli1 + sayilanurunkoli2 + sayilanurunkoli3 + sayilanurunkoli4 + sayilanurunkoli5) / koliici
         text_topkl.Text = Decimal.Floor(toplamurun).ToString
         ' The leftover fraction times koliici is not exact in Decimal (0.4166...67 × 12 gives
@@ -966,20 +967,20 @@ Partial Public Class Frm_Donemsayim
             ' unsaved-count guard in place.
             sonkaydedilenkod = textBox_urunkod.Text
             ' Updates the visible row without a new query, using grid style positions: 3 total, 4
-            ' status, 6 to 15 box and unit per slot. The row written is the grid's current cell
-            ' row.
-            dataGrid_URUN.Item(dataGrid_URUN.CurrentCell.RowNumber, 3) = sayim_top_anabirim
-            dataGrid_URUN.Item(dataGrid_URUN.CurrentCell.RowNumber, 4) = "Tamam Sayıldı."
-            dataGrid_URUN.Item(dataGrid_URUN.CurrentCell.RowNumber, 6) = sayim_kl1
-            dataGrid_URUN.Item(dataGrid_URUN.CurrentCell.RowNumber, 7) = sayim_ad1
-            dataGrid_URUN.Item(dataGrid_URUN.CurrentCell.RowNumber, 8) = sayim_kl2
-            dataGrid_URUN.Item(dataGrid_URUN.CurrentCell.RowNumber, 9) = sayim_ad2
-            dataGrid_URUN.Item(dataGrid_URUN.CurrentCell.RowNumber, 10) = sayim_kl3
-            dataGrid_URUN.Item(dataGrid_URUN.CurrentCell.RowNumber, 11) = sayim_ad3
-            dataGrid_URUN.Item(dataGrid_URUN.CurrentCell.RowNumber, 12) = sayim_kl4
-            dataGrid_URUN.Item(dataGrid_URUN.CurrentCell.RowNumber, 13) = sayim_ad4
-            dataGrid_URUN.Item(dataGrid_URUN.CurrentCell.RowNumber, 14) = sayim_kl5
-            dataGrid_URUN.Item(dataGrid_URUN.CurrentCell.RowNumber, 15) = sayim_ad5
+            ' status, 6 to 15 box and unit per slot. The row written is the one loaded for editing,
+            ' even when the current cell has moved since.
+            dataGrid_URUN.Item(duzenlenen_satirno, 3) = sayim_top_anabirim
+            dataGrid_URUN.Item(duzenlenen_satirno, 4) = "Tamam Sayıldı."
+            dataGrid_URUN.Item(duzenlenen_satirno, 6) = sayim_kl1
+            dataGrid_URUN.Item(duzenlenen_satirno, 7) = sayim_ad1
+            dataGrid_URUN.Item(duzenlenen_satirno, 8) = sayim_kl2
+            dataGrid_URUN.Item(duzenlenen_satirno, 9) = sayim_ad2
+            dataGrid_URUN.Item(duzenlenen_satirno, 10) = sayim_kl3
+            dataGrid_URUN.Item(duzenlenen_satirno, 11) = sayim_ad3
+            dataGrid_URUN.Item(duzenlenen_satirno, 12) = sayim_kl4
+            dataGrid_URUN.Item(duzenlenen_satirno, 13) = sayim_ad4
+            dataGrid_URUN.Item(duzenlenen_satirno, 14) = sayim_kl5
+            dataGrid_URUN.Item(duzenlenen_satirno, 15) = sayim_ad5
 
         Catch ex As Exception
             MessageBox.Show("Hata Oluştu : " & ex.Message)

@@ -40,6 +40,37 @@ Public Class SayimTestleri
                  End Sub)
     End Sub
 
+    ' In the period-end count, a count typed before any product is shown changes nothing, and
+    ' tapping another row before saving is refused: the save then shows on the counted product's
+    ' row.
+    <Fact>
+    Public Sub UrunsuzYazilanSayimDegismezKayitSayilanSatiraYazilir()
+        Kurulum.Menu()
+        Calistir(Sub()
+                     Dim donem As Frm_Donemsayim = DonemSayiminiAc("1")
+                     Assert.Equal("", Kutu(donem, "textBox_urunkod").Text)
+                     Kutu(donem, "text_s_koli1").Text = "2"
+                     Dim izgara As DataGrid = Ogesi(Of DataGrid)(donem, "dataGrid_URUN")
+                     Dim kodlar As List(Of String) = Enumerable.Range(0, CType(izgara.DataSource, DataTable).Rows.Count).Select(Function(i) izgara(i, 0).ToString()).ToList()
+                     Dim sayilan As Integer = kodlar.IndexOf("GD002")
+                     Dim diger As Integer = kodlar.IndexOf("GD001")
+                     Dim onceki As String = izgara(diger, 3).ToString()
+                     izgara.CurrentCell = New DataGridCell(sayilan, 1)
+                     Assert.Equal("GD002", Kutu(donem, "textBox_urunkod").Text)
+                     For i As Integer = 1 To 5
+                         Kutu(donem, "text_s_koli" & i).Text = ""
+                         Kutu(donem, "text_s_adet" & i).Text = ""
+                     Next
+                     Kutu(donem, "text_s_koli1").Text = "2"
+                     Mesajlar.Clear()
+                     izgara.CurrentCell = New DataGridCell(diger, 1)
+                     Assert.True(MesajGeldi("Sayım Kaydedilmemiş Kaydediniz!"))
+                     Bas(donem, "btn_guncelle")
+                     Assert.Equal({"20", onceki}, {CDec(izgara(sayilan, 3)).ToString("0"), izgara(diger, 3).ToString()})
+                     donem.Close()
+                 End Sub)
+    End Sub
+
     ' ----- helpers -----
 
     ' "Sayım İçin Seçim Yapınız" with the first warehouse and the group GIDA, then "Sayıma Başla".
