@@ -1067,13 +1067,15 @@ Public Class Frm_UrunKabul
                 Dim cmd As New SqlCeCommand
 
                 cmd.Connection = Frm_Menu.baglantim
-                cmd.CommandText = "UPDATE TBL_URUNKABUL SET ANABRM=@P1 WHERE ID LIKE @P2"
+                cmd.CommandText = "UPDATE TBL_URUNKABUL SET ANABRM=@P1,EKSIK=COALESCE(EKSIK,0)+@P3,FAZLA=COALESCE(FAZLA,0)+@P4,HASARLI=COALESCE(HASARLI,0)+@P5 WHERE ID LIKE @P2"
 
-                ' Only ANABRM is summed here. For example, 41 existing units plus 12 new gives 53.
-                ' The missing, surplus and damaged counts of this save are not written to the
-                ' existing row.
+                ' The counts of this save are added to the existing row. For example, 41 existing
+                ' units plus 12 new gives 53; missing, surplus and damaged counts add up the same way.
                 cmd.Parameters.Add("@P1", SqlDbType.Decimal).Value = eski_adet + gercekadet
                 cmd.Parameters.Add("@P2", SqlDbType.NVarChar).Value = urun_id
+                cmd.Parameters.Add("@P3", SqlDbType.Decimal).Value = eksikadet
+                cmd.Parameters.Add("@P4", SqlDbType.Decimal).Value = fazlaadet
+                cmd.Parameters.Add("@P5", SqlDbType.Decimal).Value = hasarliadet
 
                 Try
                     cmd.ExecuteNonQuery()

@@ -103,6 +103,37 @@ Public Class KabulBorcTestleri
                  End Sub)
     End Sub
 
+    ' A product saved twice on one receipt stays one line: its units and its missing, surplus and
+    ' damaged counts add up.
+    <Fact>
+    Public Sub AyniUrunIkinciKezKaydedilinceSayilarToplanir()
+        Kurulum.Menu()
+        Calistir(Sub()
+                     Mesajlar.Clear()
+                     MenudenAc("3")
+                     Dim filtre As Frm_UrunKabul_filtre = Acik(Of Frm_UrunKabul_filtre)()
+                     Ogesi(Of ComboBox)(filtre, "comboBoxTur").SelectedIndex = 0
+                     Ogesi(Of ComboBox)(filtre, "comboBoxAmbar").SelectedIndex = 0
+                     Ogesi(Of TextBox)(filtre, "textBoxAciklama").Text = "İki kez okutulan pirinç"
+                     Tikla(filtre, "buttonYeni")
+                     Dim kabul As Frm_UrunKabul = Acik(Of Frm_UrunKabul)()
+                     Dim urunler As ListView = Ogesi(Of ListView)(kabul, "listView_Urunler_alim")
+                     For Each eksik As String In {"1", "2"}
+                         urunler.Items.Clear()
+                         Tara("8690000000031")
+                         Assert.True(Bekle(Function() urunler.Items.Count = 1))
+                         Ogesi(Of TextBox)(kabul, "textBox_koli_alim").Text = "1"
+                         Ogesi(Of TextBox)(kabul, "textBoxEksikAdet").Text = eksik
+                         Ogesi(Of TextBox)(kabul, "textBoxFazlaAdet").Text = "3"
+                         Ogesi(Of TextBox)(kabul, "textBoxHasarliAdet").Text = "1"
+                         Tikla(kabul, "button2")
+                     Next
+                     Dim satir As DataRow = Sorgu("SELECT ANABRM,EKSIK,FAZLA,HASARLI FROM TBL_URUNKABUL WHERE FISNO=" & Frm_UrunKabul.gelen_no).Rows.Cast(Of DataRow)().Single()
+                     Assert.Equal({20D, 3D, 6D, 2D}, satir.ItemArray.Select(Function(o) Convert.ToDecimal(o)).ToArray())
+                     kabul.Close()
+                 End Sub)
+    End Sub
+
     <Fact>
     Public Sub EksikBilgiyleFisAcilmazVeBorcKaydedilmez()
         Kurulum.Menu()
