@@ -156,8 +156,9 @@ Public Class Frm_AracaYukleme_KontYeniLotlu
 
                 ' Each lot entry is deducted on the central service in list order. Subitem 2 holds
                 ' the lot ID and subitem 1 the summed quantity. If the ID does not parse as an
-                ' integer it stays 0, and that lot is passed over. The first rejected deduction
-                ' ends the method, leaving earlier lots deducted and the local rows in place.
+                ' integer it stays 0, and that lot is passed over. A deducted lot leaves the list.
+                ' The first rejected deduction ends the method, leaving the local rows in place, so
+                ' finishing again deducts only the lots still listed.
                 Do Until i >= listViewLotlar.Items.Count
                     Dim icMiktar As Integer = 0
                     Dim Miktar As Double = 0
@@ -182,7 +183,8 @@ Public Class Frm_AracaYukleme_KontYeniLotlu
                             MessageBox.Show("Hata : " & listViewLotlar.Items(i).Text & " Lot Numarasından Ürün Çıkışı Olmadı.")
                             Exit Sub
                         End If
-
+                        listViewLotlar.Items.RemoveAt(i)
+                        Continue Do
                     End If
                     i = i + 1
 
@@ -677,6 +679,7 @@ Public Class Frm_AracaYukleme_KontYeniLotlu
     ''' substring of BARKOD1, BARKOD2, BARKOD3 or URUNKOD, and the id argument is ignored.
     ''' </summary>
     Private Sub urun_bul(ByVal id As String, ByVal idyegorebul As Boolean)
+        KontrolEdilenLot = ""
         If baglantimKapali() Then Frm_Menu.baglantim.Open()
         Dim tablo As New DataTable
         Dim vericek As String
@@ -848,6 +851,11 @@ Public Class Frm_AracaYukleme_KontYeniLotlu
             Catch
 
             End Try
+            ' What is already recorded from this lot here is deducted only at the finish, so it is
+            ' not offered again.
+            For Each item1 As ListViewItem In listViewLotlar.Items
+                If item1.Text = KontrolEdilenLot Then lotmiktari -= Convert.ToDecimal(item1.SubItems(1).Text)
+            Next
 
             If baglantimKapali() Then Frm_Menu.baglantim.Open()
             Dim tablo As New DataTable

@@ -216,6 +216,46 @@ Public Class YuklemeTestleri
                  End Sub)
     End Sub
 
+    ' In the lot loading of document 2010, lot LT000101 holding 30 gives one 20-unit case and then
+    ' only the 10 it has left; TM001 scanned with the lot box unticked takes no lot. When the upload
+    ' fails after the lot was deducted, the next "Bitir" does not deduct it again and completes.
+    <Fact>
+    Public Sub LotluYuklemeLotStogunuAsmazDusulenLotTekrarDusulmez()
+        Dim menu As Frm_Menu = Kurulum.Menu()
+        DepoYaz("UPDATE LOTYERI SET MIKTAR = 30 WHERE ID = 7001")
+        Try
+            Calistir(Sub()
+                         menu.Close()
+                         Mesajlar.Clear()
+                         Dim oturum As Frm_AracaYuklemeOturumagoreLotlu = EmirEkrani(Of Frm_AracaYuklemeOturumagoreLotlu)("21", "YE2004")
+                         BelgeyiYukle(Of Frm_AracaYukleme_KontYeniLotlu)(oturum, "YF-2010",
+                             Sub(lotlu)
+                                 Tara("LT000101")
+                                 Assert.True(Bekle(Function() Yerelde("2010").StartsWith("20017:20:")), Yerelde("2010"))
+                                 Tara("LT000101")
+                                 Assert.True(Bekle(Function() Yerelde("2010").StartsWith("20017:30:")), Yerelde("2010"))
+                                 Ogesi(Of CheckBox)(lotlu, "checkBoxLot").Checked = False
+                                 Okut(lotlu, "8692222000011", "TM001")
+                                 Bas(lotlu, "buttonKaydet")
+                                 Assert.Equal("20017:30:2,20018:16:1", Yerelde("2010"))
+                                 Dim lot As ListViewItem = Ogesi(Of ListView)(lotlu, "listViewLotlar").Items.Cast(Of ListViewItem)().Single()
+                                 Assert.Equal({"LT000101", "30"}, {lot.Text, Convert.ToDecimal(lot.SubItems(1).Text).ToString("0")})
+                                 Mesajlar.Clear()
+                                 Kesikken("pda_yukleme_bilgi_al", 1, Sub() Bas(lotlu, "menuItem4"))
+                                 Assert.True(MesajGeldi("Merkez İle Bağlantı Kurulamadı!"))
+                                 Bas(lotlu, "menuItem4")
+                             End Sub)
+                         oturum.Close()
+                     End Sub)
+            Assert.Equal({"0"}, Merkezde("SELECT CAST(MIKTAR AS INTEGER) FROM LOTYERI WHERE ID = 7001"))
+            Assert.Equal({"20017:30:2", "20018:16:1"}, Merkezde("SELECT LINE_LOGREF || ':' || CAST(YUKLENEN AS INTEGER) || ':' || YUKLEMEDURUM FROM BELGE_SATIR WHERE FISLOGREF = 2010 ORDER BY LINE_LOGREF"))
+        Finally
+            DepoYaz("UPDATE LOTYERI SET MIKTAR = 200 WHERE ID = 7001")
+            DepoYaz("UPDATE BELGE SET YUKLEMEDURUM = 0, PLAKA = NULL, SOFOR = NULL, TERMINAL = NULL, KULLANICI = NULL, ISLEMTARIH = NULL WHERE FISLOGREF = 2010")
+            DepoYaz("UPDATE BELGE_SATIR SET YUKLENEN = NULL, YUKLEMEDURUM = '0' WHERE FISLOGREF = 2010")
+        End Try
+    End Sub
+
     ' Loading without product check (tag 15) in order mode lists the chosen order's
     ' documents still to load; one loaded there leaves the list and head office has it loaded on the
     ' order's vehicle and driver. Documents 2001 and 2002 are set back to not loaded around it.
