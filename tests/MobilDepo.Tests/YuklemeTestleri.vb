@@ -199,19 +199,15 @@ Public Class YuklemeTestleri
         Dim menu As Frm_Menu = Kurulum.Menu()
         Calistir(Sub()
                      menu.Close()
-                     Mesajlar.Clear()
-                     Dim oturum As Frm_AracaYuklemeOturumagoreLotlu = EmirEkrani(Of Frm_AracaYuklemeOturumagoreLotlu)("21", "YE2004")
-                     BelgeyiYukle(Of Frm_AracaYukleme_KontYeniLotlu)(oturum, "YF-2010",
-                         Sub(lotlu)
-                             Tara("LT000101")
-                             Assert.True(Bekle(Function() Yerelde("2010").StartsWith("20017:20:")), Yerelde("2010"))
-                             Assert.Equal("20017:20:2,20018:0:0", Yerelde("2010"))
-                             Tara("LT000101")
-                             Assert.True(Bekle(Function() Yerelde("2010").StartsWith("20017:40:")), Yerelde("2010"))
-                             Assert.Equal("20017:40:1,20018:0:0", Yerelde("2010"))
-                             Bas(lotlu, "menuItem1")
-                         End Sub)
-                     oturum.Close()
+                     LotluBelge2010(Sub(lotlu)
+                                        Tara("LT000101")
+                                        Assert.True(Bekle(Function() Yerelde("2010").StartsWith("20017:20:")), Yerelde("2010"))
+                                        Assert.Equal("20017:20:2,20018:0:0", Yerelde("2010"))
+                                        Tara("LT000101")
+                                        Assert.True(Bekle(Function() Yerelde("2010").StartsWith("20017:40:")), Yerelde("2010"))
+                                        Assert.Equal("20017:40:1,20018:0:0", Yerelde("2010"))
+                                        Bas(lotlu, "menuItem1")
+                                    End Sub)
                      Assert.Equal(0, Sorgu("SELECT ID FROM TBL_YUKLEMEDETAY WHERE FISLOGREF = '2010'").Rows.Count)
                  End Sub)
     End Sub
@@ -226,26 +222,22 @@ Public Class YuklemeTestleri
         Try
             Calistir(Sub()
                          menu.Close()
-                         Mesajlar.Clear()
-                         Dim oturum As Frm_AracaYuklemeOturumagoreLotlu = EmirEkrani(Of Frm_AracaYuklemeOturumagoreLotlu)("21", "YE2004")
-                         BelgeyiYukle(Of Frm_AracaYukleme_KontYeniLotlu)(oturum, "YF-2010",
-                             Sub(lotlu)
-                                 Tara("LT000101")
-                                 Assert.True(Bekle(Function() Yerelde("2010").StartsWith("20017:20:")), Yerelde("2010"))
-                                 Tara("LT000101")
-                                 Assert.True(Bekle(Function() Yerelde("2010").StartsWith("20017:30:")), Yerelde("2010"))
-                                 Ogesi(Of CheckBox)(lotlu, "checkBoxLot").Checked = False
-                                 Okut(lotlu, "8692222000011", "TM001")
-                                 Bas(lotlu, "buttonKaydet")
-                                 Assert.Equal("20017:30:2,20018:16:1", Yerelde("2010"))
-                                 Dim lot As ListViewItem = Ogesi(Of ListView)(lotlu, "listViewLotlar").Items.Cast(Of ListViewItem)().Single()
-                                 Assert.Equal({"LT000101", "30"}, {lot.Text, Convert.ToDecimal(lot.SubItems(1).Text).ToString("0")})
-                                 Mesajlar.Clear()
-                                 Kesikken("pda_yukleme_bilgi_al", 1, Sub() Bas(lotlu, "menuItem4"))
-                                 Assert.True(MesajGeldi("Merkez İle Bağlantı Kurulamadı!"))
-                                 Bas(lotlu, "menuItem4")
-                             End Sub)
-                         oturum.Close()
+                         LotluBelge2010(Sub(lotlu)
+                                            Tara("LT000101")
+                                            Assert.True(Bekle(Function() Yerelde("2010").StartsWith("20017:20:")), Yerelde("2010"))
+                                            Tara("LT000101")
+                                            Assert.True(Bekle(Function() Yerelde("2010").StartsWith("20017:30:")), Yerelde("2010"))
+                                            Ogesi(Of CheckBox)(lotlu, "checkBoxLot").Checked = False
+                                            Okut(lotlu, "8692222000011", "TM001")
+                                            Bas(lotlu, "buttonKaydet")
+                                            Assert.Equal("20017:30:2,20018:16:1", Yerelde("2010"))
+                                            Dim lot As ListViewItem = Ogesi(Of ListView)(lotlu, "listViewLotlar").Items.Cast(Of ListViewItem)().Single()
+                                            Assert.Equal({"LT000101", "30"}, {lot.Text, Convert.ToDecimal(lot.SubItems(1).Text).ToString("0")})
+                                            Mesajlar.Clear()
+                                            Kesikken("pda_yukleme_bilgi_al", 1, Sub() Bas(lotlu, "menuItem4"))
+                                            Assert.True(MesajGeldi("Merkez İle Bağlantı Kurulamadı!"))
+                                            Bas(lotlu, "menuItem4")
+                                        End Sub)
                      End Sub)
             Assert.Equal({"0"}, Merkezde("SELECT CAST(MIKTAR AS INTEGER) FROM LOTYERI WHERE ID = 7001"))
             Assert.Equal({"20017:30:2", "20018:16:1"}, Merkezde("SELECT LINE_LOGREF || ':' || CAST(YUKLENEN AS INTEGER) || ':' || YUKLEMEDURUM FROM BELGE_SATIR WHERE FISLOGREF = 2010 ORDER BY LINE_LOGREF"))
@@ -326,6 +318,14 @@ Public Class YuklemeTestleri
         EmriSec(ekran, emir)
         Return ekran
     End Function
+
+    ' Document 2010 of YE2004 (lot loading, tag 21) opened; the steps run on its loading form.
+    Private Shared Sub LotluBelge2010(ByVal adimlar As Action(Of Frm_AracaYukleme_KontYeniLotlu))
+        Mesajlar.Clear()
+        Dim oturum As Frm_AracaYuklemeOturumagoreLotlu = EmirEkrani(Of Frm_AracaYuklemeOturumagoreLotlu)("21", "YE2004")
+        BelgeyiYukle(oturum, "YF-2010", adimlar)
+        oturum.Close()
+    End Sub
 
     ' Taps the document on the session screen and "Ekle"; the steps run on its loading form T. A local
     ' copy left by an earlier opening is discarded ("No" to continuing it).
