@@ -86,24 +86,24 @@ Public Class MenuTestleri
                      Dim gruplar As String() = Frm_Menu.depo_webservis.pda_kategori_Liste_Getir(Frm_Menu.FirmaNo, Frm_Menu.Logo).Rows.Cast(Of DataRow)().Select(Function(r) r(0).ToString()).ToArray()
                      Dim tumu As DataTable = Nothing
                      Dim urunler As Func(Of String, String()) = Function(disarida) tumu.Rows.Cast(Of DataRow)().Where(Function(r) r(1).ToString() <> disarida).Select(Function(r) r(0).ToString()).ToArray()
+                     Dim yerelde As Func(Of String()) = Function() Sorgu("SELECT KODU FROM TBL_URUN ORDER BY KODU").Rows.Cast(Of DataRow)().Select(Function(r) r(0).ToString()).ToArray()
+                     Dim bilgiAl As Action = Sub()
+                                                 MenudenAc("6")
+                                                 Dim bilgi As Frm_Bilgi_Al = Acik(Of Frm_Bilgi_Al)()
+                                                 Tikla(bilgi, "btn_bilgial")
+                                                 bilgi.Close()
+                                             End Sub
                      Try
-                         Dim bilgiAl As Action = Sub()
-                                                     MenudenAc("6")
-                                                     Dim bilgi As Frm_Bilgi_Al = Acik(Of Frm_Bilgi_Al)()
-                                                     Tikla(bilgi, "btn_bilgial")
-                                                     bilgi.Close()
-                                                 End Sub
                          bilgiAl()
                          tumu = Sorgu("SELECT KODU,KATEGORI FROM TBL_URUN ORDER BY KODU")
                          Kesikken("pda_kategori_Liste_Getir", 1, bilgiAl)
-                         Assert.Equal(urunler("-"), Sorgu("SELECT KODU FROM TBL_URUN ORDER BY KODU").Rows.Cast(Of DataRow)().Select(Function(r) r(0).ToString()))
+                         Assert.Equal(urunler("-"), yerelde())
                          Kesikken("pda_Urun_Liste_Getir_kategroiye_gore", 2, bilgiAl)
-                         Assert.Equal(urunler(gruplar(1)), Sorgu("SELECT KODU FROM TBL_URUN ORDER BY KODU").Rows.Cast(Of DataRow)().Select(Function(r) r(0).ToString()))
+                         Assert.Equal(urunler(gruplar(1)), yerelde())
                          Kesikken("pda_Urun_Liste_Getir_kategroiye_gore", gruplar.Length + 1, bilgiAl)
-                         Assert.Equal(urunler("KATEGORI YOK"), Sorgu("SELECT KODU FROM TBL_URUN ORDER BY KODU").Rows.Cast(Of DataRow)().Select(Function(r) r(0).ToString()))
+                         Assert.Equal(urunler("KATEGORI YOK"), yerelde())
                      Finally
-                         MenudenAc("6")
-                         Tikla(Acik(Of Frm_Bilgi_Al)(), "btn_bilgial")
+                         bilgiAl()
                      End Try
                  End Sub)
     End Sub
